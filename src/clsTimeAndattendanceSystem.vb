@@ -1,0 +1,5 @@
+Imports CyrofenInventoryBusinessFramework.CyrofenInventoryManager
+
+Public Class clsTimeAndattendanceSystem
+    Dim strDayStartTime As String
+End Class

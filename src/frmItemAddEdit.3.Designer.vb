@@ -1,0 +1,4 @@
+Partial Class frmItemAddEdit
+    Inherits System.Windows.Forms.Form
+
+End Class

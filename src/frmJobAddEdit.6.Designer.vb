@@ -1,0 +1,72 @@
+Partial Class frmJobAddEdit
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents cmbEmployee As Infragistics.Win.UltraWinGrid.UltraCombo
+    Friend WithEvents ugcpTaskAssignToID As Infragistics.Win.UltraWinGrid.UltraGridCellProxy
+    Friend WithEvents lblTaskAssignToID As Infragistics.Win.Misc.UltraLabel
+    Friend WithEvents lblJobTotalTime As Infragistics.Win.Misc.UltraLabel
+    Friend WithEvents UltraTabPageControl4 As Infragistics.Win.UltraWinTabControl.UltraTabPageControl
+    Friend WithEvents dgKPI As Infragistics.Win.UltraWinGrid.UltraGrid
+    Friend WithEvents cmbContact As Infragistics.Win.UltraWinGrid.UltraCombo
+    Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
+    Friend WithEvents ugcpJobKPIIsActive As Infragistics.Win.UltraWinGrid.UltraGridCellProxy
+    Friend WithEvents btnTemplateOk1 As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents ugcpJobKPIID As Infragistics.Win.UltraWinGrid.UltraGridCellProxy
+    Friend WithEvents btnTemplateCancel1 As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents lblJobKPIIsActive As Infragistics.Win.Misc.UltraLabel
+    Friend WithEvents ugcpJobKPILastCheckDate As Infragistics.Win.UltraWinGrid.UltraGridCellProxy
+    Friend WithEvents ugcpJobKPIDate As Infragistics.Win.UltraWinGrid.UltraGridCellProxy
+    Friend WithEvents lblJobKPILastCheckDate As Infragistics.Win.Misc.UltraLabel
+    Friend WithEvents lblJobKPIDescription As Infragistics.Win.Misc.UltraLabel
+    Friend WithEvents ugcpJobKPIStartDate As Infragistics.Win.UltraWinGrid.UltraGridCellProxy
+    Friend WithEvents ugcpJobKPIDescription As Infragistics.Win.UltraWinGrid.UltraGridCellProxy
+    Friend WithEvents lblJobKPIStartDate As Infragistics.Win.Misc.UltraLabel
+    Friend WithEvents lblContactID As Infragistics.Win.Misc.UltraLabel
+    Friend WithEvents ugcpJobKPICompletePercentage As Infragistics.Win.UltraWinGrid.UltraGridCellProxy
+    Friend WithEvents ugcpContactID As Infragistics.Win.UltraWinGrid.UltraGridCellProxy
+    Friend WithEvents lblJobKPICompletePercentage As Infragistics.Win.Misc.UltraLabel
+    Friend WithEvents ugcpJobKPIDurationPercentage As Infragistics.Win.UltraWinGrid.UltraGridCellProxy
+    Friend WithEvents ugcpJobID1 As Infragistics.Win.UltraWinGrid.UltraGridCellProxy
+    Friend WithEvents lblJobKPIDurationPercentage As Infragistics.Win.Misc.UltraLabel
+    Friend WithEvents dgEditKPI As Infragistics.Win.UltraWinGrid.UltraGridRowEditTemplate
+    Friend WithEvents ClsDsiJobKPI1 As clsDsiJobKPI
+    Friend WithEvents ugcpJobKPIOrder As Infragistics.Win.UltraWinGrid.UltraGridCellProxy
+    Friend WithEvents lblJobKPIOrder As Infragistics.Win.Misc.UltraLabel
+    Friend WithEvents UltraLabel14 As Infragistics.Win.Misc.UltraLabel
+    Friend WithEvents UltraLabel12 As Infragistics.Win.Misc.UltraLabel
+    Friend WithEvents UltraLabel9 As Infragistics.Win.Misc.UltraLabel
+    Friend WithEvents cmbContact3 As Infragistics.Win.UltraWinGrid.UltraCombo
+    Friend WithEvents cmbContact2 As Infragistics.Win.UltraWinGrid.UltraCombo
+    Friend WithEvents cmbContact1 As Infragistics.Win.UltraWinGrid.UltraCombo
+    Friend WithEvents lblTotalHours As Infragistics.Win.Misc.UltraLabel
+    Friend WithEvents lblOrderNumber As Infragistics.Win.Misc.UltraLabel
+    Friend WithEvents lblQuotePrice As Infragistics.Win.Misc.UltraLabel
+
+    Friend WithEvents DsTasksBindingSource As System.Windows.Forms.BindingSource
+    Friend WithEvents DsTasks As Global.dsTasks
+
+    Friend WithEvents ugcpTaskPercentageComplete1 As Infragistics.Win.UltraWinGrid.UltraGridCellProxy
+    Friend WithEvents lblTaskPercentageComplete1 As Infragistics.Win.Misc.UltraLabel
+    Friend WithEvents UltraLabel15 As Infragistics.Win.Misc.UltraLabel
+    Friend WithEvents ugcpTaskComment As Infragistics.Win.UltraWinGrid.UltraGridCellProxy
+    Friend WithEvents UltraLabel18 As Infragistics.Win.Misc.UltraLabel
+    Friend WithEvents ugcpTaskIsInvoiced As Infragistics.Win.UltraWinGrid.UltraGridCellProxy
+    Friend WithEvents UltraLabel19 As Infragistics.Win.Misc.UltraLabel
+    Friend WithEvents btnDelete As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents UltraLabel21 As Infragistics.Win.Misc.UltraLabel
+    Friend WithEvents UltraLabel20 As Infragistics.Win.Misc.UltraLabel
+    Friend WithEvents ugcpTaskDurationHours As Infragistics.Win.UltraWinGrid.UltraGridCellProxy
+    Friend WithEvents ugcpTaskDurationMins As Infragistics.Win.UltraWinGrid.UltraGridCellProxy
+    Friend WithEvents txtJobDescription As Infragistics.Win.UltraWinEditors.UltraTextEditor
+    Friend WithEvents chkIsComplete As Infragistics.Win.UltraWinEditors.UltraCheckEditor
+    Friend WithEvents txtPercentComplete As Infragistics.Win.UltraWinEditors.UltraNumericEditor
+    Friend WithEvents cmbFinishDate As Infragistics.Win.UltraWinEditors.UltraDateTimeEditor
+    Friend WithEvents cmbStartDate As Infragistics.Win.UltraWinEditors.UltraDateTimeEditor
+    Friend WithEvents chkInactive As Infragistics.Win.UltraWinEditors.UltraCheckEditor
+    Friend WithEvents txtJobNumber As Infragistics.Win.UltraWinEditors.UltraTextEditor
+    Friend WithEvents txtCustomer As Infragistics.Win.UltraWinEditors.UltraTextEditor
+    Friend WithEvents txtLocation As Infragistics.Win.UltraWinEditors.UltraTextEditor
+    Friend WithEvents txtSite As Infragistics.Win.UltraWinEditors.UltraTextEditor
+    Friend WithEvents txtContact1 As Infragistics.Win.UltraWinEditors.UltraTextEditor
+    Friend WithEvents txtAdditionalNote As Infragistics.Win.UltraWinEditors.UltraTextEditor
+End Class

@@ -1,0 +1,204 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class frmReportTimeSheet
+    Inherits System.Windows.Forms.Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmReportTimeSheet))
+        Me.Panel = New Infragistics.Win.Misc.UltraGroupBox
+        Me.txtEmployeeName = New Infragistics.Win.UltraWinEditors.UltraTextEditor
+        Me.UltraLabel9 = New Infragistics.Win.Misc.UltraLabel
+        Me.txtJobDescription = New Infragistics.Win.UltraWinEditors.UltraTextEditor
+        Me.UltraLabel8 = New Infragistics.Win.Misc.UltraLabel
+        Me.dTo = New Infragistics.Win.UltraWinEditors.UltraDateTimeEditor
+        Me.txtJobNo = New Infragistics.Win.UltraWinEditors.UltraTextEditor
+        Me.dFrom = New Infragistics.Win.UltraWinEditors.UltraDateTimeEditor
+        Me.UltraLabel7 = New Infragistics.Win.Misc.UltraLabel
+        Me.UltraLabel2 = New Infragistics.Win.Misc.UltraLabel
+        Me.UltraLabel1 = New Infragistics.Win.Misc.UltraLabel
+        Me.btnRunReport = New Infragistics.Win.Misc.UltraButton
+        Me.UltraLabel4 = New Infragistics.Win.Misc.UltraLabel
+        CType(Me.Panel, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.Panel.SuspendLayout()
+        CType(Me.txtEmployeeName, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.txtJobDescription, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.dTo, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.txtJobNo, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.dFrom, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SuspendLayout()
+        '
+        'Panel
+        '
+        Me.Panel.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
+                    Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.Panel.Controls.Add(Me.txtEmployeeName)
+        Me.Panel.Controls.Add(Me.UltraLabel9)
+        Me.Panel.Controls.Add(Me.txtJobDescription)
+        Me.Panel.Controls.Add(Me.UltraLabel8)
+        Me.Panel.Controls.Add(Me.dTo)
+        Me.Panel.Controls.Add(Me.txtJobNo)
+        Me.Panel.Controls.Add(Me.dFrom)
+        Me.Panel.Controls.Add(Me.UltraLabel7)
+        Me.Panel.Controls.Add(Me.UltraLabel2)
+        Me.Panel.Controls.Add(Me.UltraLabel1)
+        Me.Panel.Controls.Add(Me.btnRunReport)
+        Me.Panel.Location = New System.Drawing.Point(13, 42)
+        Me.Panel.Name = "Panel"
+        Me.Panel.Size = New System.Drawing.Size(813, 143)
+        Me.Panel.TabIndex = 0
+        Me.Panel.Text = "Filter"
+        '
+        'txtEmployeeName
+        '
+        Me.txtEmployeeName.Location = New System.Drawing.Point(105, 88)
+        Me.txtEmployeeName.Name = "txtEmployeeName"
+        Me.txtEmployeeName.Size = New System.Drawing.Size(179, 21)
+        Me.txtEmployeeName.TabIndex = 26
+        '
+        'UltraLabel9
+        '
+        Me.UltraLabel9.AutoSize = True
+        Me.UltraLabel9.Location = New System.Drawing.Point(38, 92)
+        Me.UltraLabel9.Name = "UltraLabel9"
+        Me.UltraLabel9.Size = New System.Drawing.Size(61, 14)
+        Me.UltraLabel9.TabIndex = 25
+        Me.UltraLabel9.Text = "Employee :"
+        '
+        'txtJobDescription
+        '
+        Me.txtJobDescription.Location = New System.Drawing.Point(407, 61)
+        Me.txtJobDescription.Name = "txtJobDescription"
+        Me.txtJobDescription.Size = New System.Drawing.Size(179, 21)
+        Me.txtJobDescription.TabIndex = 24
+        '
+        'UltraLabel8
+        '
+        Me.UltraLabel8.AutoSize = True
+        Me.UltraLabel8.Location = New System.Drawing.Point(313, 64)
+        Me.UltraLabel8.Name = "UltraLabel8"
+        Me.UltraLabel8.Size = New System.Drawing.Size(88, 14)
+        Me.UltraLabel8.TabIndex = 23
+        Me.UltraLabel8.Text = "Job Description :"
+        '
+        'dTo
+        '
+        Me.dTo.Location = New System.Drawing.Point(407, 27)
+        Me.dTo.Name = "dTo"
+        Me.dTo.Size = New System.Drawing.Size(179, 21)
+        Me.dTo.TabIndex = 4
+        '
+        'txtJobNo
+        '
+        Me.txtJobNo.Location = New System.Drawing.Point(105, 61)
+        Me.txtJobNo.Name = "txtJobNo"
+        Me.txtJobNo.Size = New System.Drawing.Size(179, 21)
+        Me.txtJobNo.TabIndex = 22
+        '
+        'dFrom
+        '
+        Me.dFrom.Location = New System.Drawing.Point(105, 27)
+        Me.dFrom.Name = "dFrom"
+        Me.dFrom.Size = New System.Drawing.Size(179, 21)
+        Me.dFrom.TabIndex = 3
+        '
+        'UltraLabel7
+        '
+        Me.UltraLabel7.AutoSize = True
+        Me.UltraLabel7.Location = New System.Drawing.Point(50, 64)
+        Me.UltraLabel7.Name = "UltraLabel7"
+        Me.UltraLabel7.Size = New System.Drawing.Size(49, 14)
+        Me.UltraLabel7.TabIndex = 21
+        Me.UltraLabel7.Text = "Job No. :"
+        '
+        'UltraLabel2
+        '
+        Me.UltraLabel2.AutoSize = True
+        Me.UltraLabel2.Location = New System.Drawing.Point(377, 30)
+        Me.UltraLabel2.Name = "UltraLabel2"
+        Me.UltraLabel2.Size = New System.Drawing.Size(24, 14)
+        Me.UltraLabel2.TabIndex = 2
+        Me.UltraLabel2.Text = "To :"
+        '
+        'UltraLabel1
+        '
+        Me.UltraLabel1.AutoSize = True
+        Me.UltraLabel1.Location = New System.Drawing.Point(62, 30)
+        Me.UltraLabel1.Name = "UltraLabel1"
+        Me.UltraLabel1.Size = New System.Drawing.Size(37, 14)
+        Me.UltraLabel1.TabIndex = 1
+        Me.UltraLabel1.Text = "From :"
+        '
+        'btnRunReport
+        '
+        Me.btnRunReport.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.btnRunReport.Location = New System.Drawing.Point(705, 18)
+        Me.btnRunReport.Name = "btnRunReport"
+        Me.btnRunReport.Size = New System.Drawing.Size(100, 30)
+        Me.btnRunReport.TabIndex = 0
+        Me.btnRunReport.Text = "Run"
+        '
+        'UltraLabel4
+        '
+        Me.UltraLabel4.Font = New System.Drawing.Font("Microsoft Sans Serif", 17.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.UltraLabel4.Location = New System.Drawing.Point(12, 11)
+        Me.UltraLabel4.Name = "UltraLabel4"
+        Me.UltraLabel4.Size = New System.Drawing.Size(310, 32)
+        Me.UltraLabel4.TabIndex = 1
+        Me.UltraLabel4.Text = "Time Sheet"
+        '
+        'frmReportTimeSheet
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(830, 768)
+        Me.Controls.Add(Me.UltraLabel4)
+        Me.Controls.Add(Me.Panel)
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.None
+        Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
+        Me.Name = "frmReportTimeSheet"
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
+        Me.Text = "frmReportInventory"
+        Me.WindowState = System.Windows.Forms.FormWindowState.Maximized
+        CType(Me.Panel, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.Panel.ResumeLayout(False)
+        Me.Panel.PerformLayout()
+        CType(Me.txtEmployeeName, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.txtJobDescription, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.dTo, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.txtJobNo, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.dFrom, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ResumeLayout(False)
+
+    End Sub
+    Friend WithEvents Panel As Infragistics.Win.Misc.UltraGroupBox
+    Friend WithEvents btnRunReport As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents UltraLabel4 As Infragistics.Win.Misc.UltraLabel
+    Friend WithEvents dTo As Infragistics.Win.UltraWinEditors.UltraDateTimeEditor
+    Friend WithEvents dFrom As Infragistics.Win.UltraWinEditors.UltraDateTimeEditor
+    Friend WithEvents UltraLabel2 As Infragistics.Win.Misc.UltraLabel
+    Friend WithEvents UltraLabel1 As Infragistics.Win.Misc.UltraLabel
+    Friend WithEvents txtEmployeeName As Infragistics.Win.UltraWinEditors.UltraTextEditor
+    Friend WithEvents UltraLabel9 As Infragistics.Win.Misc.UltraLabel
+    Friend WithEvents txtJobDescription As Infragistics.Win.UltraWinEditors.UltraTextEditor
+    Friend WithEvents UltraLabel8 As Infragistics.Win.Misc.UltraLabel
+    Friend WithEvents txtJobNo As Infragistics.Win.UltraWinEditors.UltraTextEditor
+    Friend WithEvents UltraLabel7 As Infragistics.Win.Misc.UltraLabel
+End Class
