@@ -5,24 +5,6 @@ Imports System.Text.RegularExpressions
 
 Partial Friend NotInheritable Class clsDbiMYOBLogging
 
-    ''' <summary>
-    '''  Checks that an ORDER BY list holds only column names with an optional ASC or DESC.
-    ''' </summary>
-    Private Shared Function IsSafeOrderBy(ByVal strOrderBy As String) As Boolean
-        ' Nothing fails here. So does an empty or blank string, since each item needs at least one
-        ' word character. Callers therefore cannot ask for "no sorting" through the sorting
-        ' methods.
-        If strOrderBy Is Nothing Then Return False
-        ' Each item is a name, optionally bracketed and optionally qualified by one dot, with an
-        ' optional ASC or DESC. For example "[MYOBLoggingDate] DESC, MYOBLoggingCode" matches.
-        ' "MYOBLoggingDate; x" and "LEN(MYOBLoggingCode)" fail, because semicolons, quotes and
-        ' parentheses fit no item.
-        Dim strItem As String = "\[?\w+\]?(\.\[?\w+\]?)?(\s+(ASC|DESC))?\s*"
-        ' The anchors force the whole string to match, not just a part of it. IgnoreCase lets
-        ' "asc" and "desc" through as well. \w also accepts underscores, digits and non-English
-        ' letters.
-        Return Regex.IsMatch(strOrderBy, "^\s*" & strItem & "(,\s*" & strItem & ")*$", RegexOptions.IgnoreCase)
-    End Function
 
     ''' <summary>
     '''  Returns a DataSet filling the requested parameters like the Primary Key.  

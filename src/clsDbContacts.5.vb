@@ -76,7 +76,7 @@ Partial Friend NotInheritable Class clsDbContacts
     ''' Retrieves the record specified by the unique key.
     ''' </remarks>
     ''' ********************************************************************************************
-    Friend Overloads Shared Function GetRecord(ByVal scConnection As SqlConnection, _
+    Friend Shared Function GetRecord(ByVal scConnection As SqlConnection, _
             ByVal lngContactsID As Long) As clsDsContacts
 
         Try
@@ -116,7 +116,7 @@ Partial Friend NotInheritable Class clsDbContacts
     ''' SqlParameters specify the selection criteria.
     ''' </remarks>
     ''' ********************************************************************************************
-    Friend Overloads Shared Function GetRecord(ByVal scConnection As SqlConnection, _
+    Friend Shared Function GetRecord(ByVal scConnection As SqlConnection, _
             ByVal ParamArray aspParams() As SqlParameter) As clsDsContacts
 
         Try
@@ -174,7 +174,7 @@ Partial Friend NotInheritable Class clsDbContacts
     ''' SqlParameters specify the selection criteria.
     ''' </remarks>
     ''' ********************************************************************************************
-    Friend Overloads Shared Function GetRecordLike(ByVal scConnection As SqlConnection, _
+    Friend Shared Function GetRecordLike(ByVal scConnection As SqlConnection, _
             ByVal ParamArray aspParams() As SqlParameter) As clsDsContacts
 
         Try
@@ -230,7 +230,7 @@ Partial Friend NotInheritable Class clsDbContacts
     ''' Get the first record from the table.
     ''' </remarks>
     ''' ********************************************************************************************
-    Friend Overloads Shared Function GetDataRow(ByVal scConnection As SqlConnection, _
+    Friend Shared Function GetDataRow(ByVal scConnection As SqlConnection, _
             ByVal stTransaction As SqlTransaction) As clsDrContacts
 
         Dim dr As clsDrContacts = Nothing
@@ -274,7 +274,7 @@ Partial Friend NotInheritable Class clsDbContacts
     ''' no parameters it returns the first row of the whole table, with the same ordering caveat as
     ''' the overload above.
     ''' </summary>
-    Friend Overloads Shared Function GetDataRow(ByVal scConnection As SqlConnection, _
+    Friend Shared Function GetDataRow(ByVal scConnection As SqlConnection, _
                                                 ByVal stTransaction As SqlTransaction, _
                                                 ByVal ParamArray aspParams() As SqlParameter) As clsDrContacts
         Dim drData As clsDrContacts = Nothing
@@ -324,7 +324,7 @@ Partial Friend NotInheritable Class clsDbContacts
     ''' Works like GetDataRow with parameters, except that string values are matched with LIKE. It
     ''' returns the first match or Nothing.
     ''' </summary>
-    Friend Overloads Shared Function GetDataRowLike(ByVal scConnection As SqlConnection, _
+    Friend Shared Function GetDataRowLike(ByVal scConnection As SqlConnection, _
                                                     ByVal stTransaction As SqlTransaction, _
                                                     ByVal ParamArray aspParams() As SqlParameter) As clsDrContacts
 
@@ -378,7 +378,7 @@ Partial Friend NotInheritable Class clsDbContacts
     ''' <summary>
     ''' Returns the row for the given key, or Nothing when no contact has that key.
     ''' </summary>
-    Friend Overloads Shared Function GetDataRow(ByVal scConnection As SqlConnection, _
+    Friend Shared Function GetDataRow(ByVal scConnection As SqlConnection, _
             ByVal stTransaction As SqlTransaction, _
             ByVal lngContactsID As Long) As clsDrContacts
 
@@ -426,7 +426,7 @@ Partial Friend NotInheritable Class clsDbContacts
     ''' Get all the records from the table.
     ''' </remarks>
     ''' ********************************************************************************************
-    Friend Overloads Shared Function GetDataTable(ByVal scConnection As SqlConnection, _
+    Friend Shared Function GetDataTable(ByVal scConnection As SqlConnection, _
         ByVal stTransaction As SqlTransaction) As clsDtContacts
 
         Try
@@ -466,7 +466,7 @@ Partial Friend NotInheritable Class clsDbContacts
     ''' Get all the records from the table, sorted by strOrderBy.
     ''' </remarks>
     ''' ********************************************************************************************
-    Friend Overloads Shared Function GetDataTableSort(ByVal strOrderBy As String, _
+    Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, _
         ByVal scConnection As SqlConnection, _
         ByVal stTransaction As SqlTransaction) As clsDtContacts
         Try
@@ -507,7 +507,7 @@ Partial Friend NotInheritable Class clsDbContacts
     ''' Get record(s) specified by the Sql Parameters
     ''' </remarks>
     ''' ********************************************************************************************
-    Friend Overloads Shared Function GetDataTable(ByVal scConnection As SqlConnection, _
+    Friend Shared Function GetDataTable(ByVal scConnection As SqlConnection, _
         ByVal stTransaction As SqlTransaction, _
         ByVal ParamArray aspParams() As SqlParameter) As clsDtContacts
         Try
@@ -556,7 +556,7 @@ Partial Friend NotInheritable Class clsDbContacts
     ''' Get record(s) specified by the Sql Parameters, sort using strOrderBy
     ''' </remarks>
     ''' ********************************************************************************************
-    Friend Overloads Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, _
+    Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, _
         ByVal stTransaction As SqlTransaction, _
         ByVal ParamArray aspParams() As SqlParameter) As clsDtContacts
         Try
@@ -600,7 +600,7 @@ Partial Friend NotInheritable Class clsDbContacts
     ''' Returns every row matching all criteria, using LIKE for string values and = for the rest.
     ''' With no parameters every row is returned, unsorted.
     ''' </summary>
-    Friend Overloads Shared Function GetDataTableLike(ByVal scConnection As SqlConnection, _
+    Friend Shared Function GetDataTableLike(ByVal scConnection As SqlConnection, _
         ByVal stTransaction As SqlTransaction, _
         ByVal ParamArray aspParams() As SqlParameter) As clsDtContacts
 

@@ -691,59 +691,6 @@ Partial Friend NotInheritable Class clsDbiAssemblyKitItem
 
 #End Region
 
-	' Build the ORDER BY list from the columns of iAssemblyKitItem, each optionally followed by ASC or DESC
-	Private Shared Function BuildOrderBy(ByVal strOrderBy As String) As String
-
-		' These are the only column names that can reach the ORDER BY text, and the output always
-		' uses these spellings whatever case the caller wrote.
-		Dim astrColumns() As String = {"AssemblyKitItemID", "AssemblyKitID", "ItemID", "AssemblyKitItemQuantity"}
-		Dim astrTerms As New List(Of String)
-
-		' A Nothing strOrderBy throws here. An empty string, or a stray comma such as "ItemID,",
-		' leaves an empty term, which the next check rejects.
-		For Each strTerm As String In strOrderBy.Split(","c)
-
-			Dim astrParts() As String = strTerm.Trim().Split(New Char() {" "c, ControlChars.Tab}, StringSplitOptions.RemoveEmptyEntries)
-			' A term is one column optionally followed by one direction word. A term with more
-			' words, such as "ItemID DESC X", is rejected.
-			If astrParts.Length < 1 OrElse astrParts.Length > 2 Then Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
-
-			Dim strColumn As String = astrParts(0)
-			' Only the table name iAssemblyKitItem is accepted as a qualifier, bracketed or not
-			' and in any case. "dbo.iAssemblyKitItem.ItemID" fails because all the text before the
-			' last dot is compared as one name.
-			Dim intDot As Integer = strColumn.LastIndexOf("."c)
-			If intDot >= 0 Then
-				If Not String.Equals(strColumn.Substring(0, intDot).Trim("["c, "]"c), "iAssemblyKitItem", StringComparison.OrdinalIgnoreCase) Then Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
-				strColumn = strColumn.Substring(intDot + 1)
-			End If
-			' Trim strips every leading and trailing bracket, so [ItemID], ItemID and itemid all
-			' resolve to the same column.
-			strColumn = strColumn.Trim("["c, "]"c)
-
-			Dim intIndex As Integer = Array.FindIndex(astrColumns, Function(strName As String) String.Equals(strName, strColumn, StringComparison.OrdinalIgnoreCase))
-			If intIndex < 0 Then Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
-
-			Dim strDirection As String = ""
-			If astrParts.Length = 2 Then
-				If String.Equals(astrParts(1), "ASC", StringComparison.OrdinalIgnoreCase) OrElse String.Equals(astrParts(1), "DESC", StringComparison.OrdinalIgnoreCase) Then
-					' The direction is written in upper case. With no direction the server's
-					' default ascending order applies.
-					strDirection = " " & astrParts(1).ToUpperInvariant()
-				Else
-					Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
-				End If
-			End If
-
-			' Worked example: "itemid desc, [iAssemblyKitItem].[AssemblyKitID]" becomes "[ItemID]
-			' DESC, [AssemblyKitID]".
-			astrTerms.Add("[" & astrColumns(intIndex) & "]" & strDirection)
-
-		Next strTerm
-
-		Return Join(astrTerms.ToArray, ", ")
-
-	End Function
 
 #End Region
 	'********************************************************************************************************************************************

@@ -584,7 +584,7 @@ Partial Friend NotInheritable Class clsDbiAssemblyKitItem
 	''' <summary>
 	''' Returns the first row of the table, or Nothing when the table is empty.
 	''' </summary>
-	Friend Overloads Shared Function GetDataRow() As clsDriAssemblyKitItem
+	Friend Shared Function GetDataRow() As clsDriAssemblyKitItem
 		Dim drFirstRow As clsDriAssemblyKitItem = Nothing
 
 		Try
@@ -621,7 +621,7 @@ Partial Friend NotInheritable Class clsDbiAssemblyKitItem
 	''' <summary>
 	''' Returns the first row whose columns equal all the given parameter values, or Nothing.
 	''' </summary>
-	Friend Overloads Shared Function GetDataRow(ByVal ParamArray aspParams() As SqlParameter) As clsDriAssemblyKitItem
+	Friend Shared Function GetDataRow(ByVal ParamArray aspParams() As SqlParameter) As clsDriAssemblyKitItem
 		Dim drFirstRow As clsDriAssemblyKitItem = Nothing
 
 		Try

@@ -642,7 +642,7 @@ Friend NotInheritable Partial Class clsDbiAttachment
     ''' <summary>
     ''' Update a row in the table using a new connection.
     ''' </summary>
-    Friend Overloads Shared Sub Update _
+    Friend Shared Sub Update _
         ( _
             ByVal guidAttachmentID As Guid, _
             ByVal guidiTaskID As Guid?, _
@@ -700,7 +700,7 @@ Friend NotInheritable Partial Class clsDbiAttachment
     ''' <summary>
     ''' Update a row in the table using a new connection.
     ''' </summary>
-    Friend Overloads Shared Sub Update _
+    Friend Shared Sub Update _
         ( _
             ByVal drRow As clsDriAttachment _
         )
@@ -748,7 +748,7 @@ Friend NotInheritable Partial Class clsDbiAttachment
     ''' <summary>
     ''' Update a table row with a new connection.
     ''' </summary>
-    Friend Overloads Shared Sub Update _
+    Friend Shared Sub Update _
         ( _
             ByVal guidAttachmentID As Guid, _
             ByVal ParamArray aspParams() As SqlParameter _

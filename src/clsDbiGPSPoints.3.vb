@@ -7,7 +7,7 @@ Partial Friend NotInheritable Class clsDbiGPSPoints
     ''' Gets all of the records in the table specified ordered by strOrderBy.
     ''' </summary>
     ''' <returns>A clsDsiGPSPoints with the specified records</returns>
-    Friend Overloads Shared Function GetDataSetSort(ByVal strOrderBy As String) As clsDsiGPSPoints
+    Friend Shared Function GetDataSetSort(ByVal strOrderBy As String) As clsDsiGPSPoints
         ' No match is not an error; the returned data set simply holds an empty "iGPSPoints"
         ' table.
         Try
@@ -67,7 +67,7 @@ Partial Friend NotInheritable Class clsDbiGPSPoints
     ''' </summary>
     ''' <param name="aspParams">An array of SqlClient.SqlParameter that contain the SQL parameters.</param>
     ''' <returns>A clsDsiGPSPoints with the specified records</returns>
-    Friend Overloads Shared Function GetDataSet(ByVal ParamArray aspParams() As SqlParameter) As clsDsiGPSPoints
+    Friend Shared Function GetDataSet(ByVal ParamArray aspParams() As SqlParameter) As clsDsiGPSPoints
         Try
             Dim aCriteria As New List(Of String)
             Dim strSQL As String = "SELECT [GPSPointsID], [GPSPointsDate], [GPSPointsLatitude], [GPSPointsLongitude], [TaskID], [ItemID], [GPSPointsSerialNumber] FROM [iGPSPoints]"
@@ -130,7 +130,7 @@ Partial Friend NotInheritable Class clsDbiGPSPoints
     ''' </summary>
     ''' <param name="aspParams">An array of SqlClient.SqlParameter that contain the SQL parameters.</param>
     ''' <returns>A clsDsiGPSPoints with the specified records</returns>
-    Friend Overloads Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlParameter) As clsDsiGPSPoints
+    Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlParameter) As clsDsiGPSPoints
         Try
             Dim aCriteria As New List(Of String)
             Dim strSQL As String = "SELECT [GPSPointsID], [GPSPointsDate], [GPSPointsLatitude], [GPSPointsLongitude], [TaskID], [ItemID], [GPSPointsSerialNumber] FROM [iGPSPoints]"
@@ -194,7 +194,7 @@ Partial Friend NotInheritable Class clsDbiGPSPoints
     ''' <returns>A clsDsiGPSPoints with the specified records</returns>
     ''' <remarks>Only string parameters will be compared with LIKE. All others
     '''   will be compared using =.</remarks>
-    Friend Overloads Shared Function GetDataSetLike(ByVal ParamArray aspParams() As SqlParameter) As clsDsiGPSPoints
+    Friend Shared Function GetDataSetLike(ByVal ParamArray aspParams() As SqlParameter) As clsDsiGPSPoints
         Try
             Dim aCriteria As New List(Of String)
             Dim strSQL As String = "SELECT [GPSPointsID], [GPSPointsDate], [GPSPointsLatitude], [GPSPointsLongitude], [TaskID], [ItemID], [GPSPointsSerialNumber] FROM [iGPSPoints]"
@@ -259,7 +259,7 @@ Partial Friend NotInheritable Class clsDbiGPSPoints
     ''' <returns>A clsDsiGPSPoints with the specified records</returns>
     ''' <remarks>Only string parameters will be compared with LIKE. All others
     '''   will be compared using =.</remarks>
-    Friend Overloads Shared Function GetDataSetLikeSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlParameter) As clsDsiGPSPoints
+    Friend Shared Function GetDataSetLikeSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlParameter) As clsDsiGPSPoints
         Try
             Dim aCriteria As New List(Of String)
             Dim strSQL As String = "SELECT [GPSPointsID], [GPSPointsDate], [GPSPointsLatitude], [GPSPointsLongitude], [TaskID], [ItemID], [GPSPointsSerialNumber] FROM [iGPSPoints]"
@@ -321,7 +321,7 @@ Partial Friend NotInheritable Class clsDbiGPSPoints
     ''' </summary>
     ''' <param name="guidGPSPointsID">Unique identifier for a GPS reading.</param>
     ''' <returns>A clsDsiGPSPoints with the specified records.</returns>
-    Friend Overloads Shared Function GetDataSet(ByVal guidGPSPointsID As Guid) As clsDsiGPSPoints
+    Friend Shared Function GetDataSet(ByVal guidGPSPointsID As Guid) As clsDsiGPSPoints
         Try
             Dim strSQL As String = "SELECT [GPSPointsID], [GPSPointsDate], [GPSPointsLatitude], [GPSPointsLongitude], [TaskID], [ItemID], [GPSPointsSerialNumber] FROM [iGPSPoints] WHERE [GPSPointsID] = @GPSPointsID"
             Dim scConnection As SqlConnection = New SqlConnection(gConnectionString)
@@ -365,7 +365,7 @@ Partial Friend NotInheritable Class clsDbiGPSPoints
     ''' </summary>
     ''' <param name="guidGPSPointsID">Unique identifier for a GPS reading.</param>
     ''' <returns>A clsDsiGPSPoints with the specified records.</returns>
-    Friend Overloads Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal guidGPSPointsID As Guid) As clsDsiGPSPoints
+    Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal guidGPSPointsID As Guid) As clsDsiGPSPoints
         Try
             ' The check runs before any SQL is built, so an invalid order throws before a
             ' connection is opened.
@@ -416,7 +416,7 @@ Partial Friend NotInheritable Class clsDbiGPSPoints
     ''' </summary>
     ''' <param name="guidGPSPointsID">Unique identifier for a GPS reading.</param>
     ''' <returns>A clsDsiGPSPoints with the specified record.</returns>
-    Friend Overloads Shared Function GetRecord(ByVal guidGPSPointsID As Guid) As clsDsiGPSPoints
+    Friend Shared Function GetRecord(ByVal guidGPSPointsID As Guid) As clsDsiGPSPoints
         ' This runs the same query as GetDataSet(Guid). An unknown ID leaves the table empty
         ' instead of throwing.
         Try
@@ -460,7 +460,7 @@ Partial Friend NotInheritable Class clsDbiGPSPoints
     ''' </summary>
     ''' <param name="aspParams">An array of SqlClient.SqlParameter that contain the SQL parameters.</param>
     ''' <returns>A clsDsiGPSPoints with the specified record.</returns>
-    Friend Overloads Shared Function GetRecord(ByVal ParamArray aspParams() As SqlParameter) As clsDsiGPSPoints
+    Friend Shared Function GetRecord(ByVal ParamArray aspParams() As SqlParameter) As clsDsiGPSPoints
         Try
             Dim aCriteria As New List(Of String)
             Dim strSQL As String = "SELECT [GPSPointsID], [GPSPointsDate], [GPSPointsLatitude], [GPSPointsLongitude], [TaskID], [ItemID], [GPSPointsSerialNumber] FROM [iGPSPoints]"
@@ -514,7 +514,7 @@ Partial Friend NotInheritable Class clsDbiGPSPoints
     ''' </summary>
     ''' <param name="aspParams">An array of SqlClient.SqlParameter that contain the SQL parameters.</param>
     ''' <returns>A clsDsiGPSPoints with the specified record.</returns>
-    Friend Overloads Shared Function GetRecordLike(ByVal ParamArray aspParams() As SqlParameter) As clsDsiGPSPoints
+    Friend Shared Function GetRecordLike(ByVal ParamArray aspParams() As SqlParameter) As clsDsiGPSPoints
         Try
             Dim aCriteria As New List(Of String)
             Dim strSQL As String = "SELECT [GPSPointsID], [GPSPointsDate], [GPSPointsLatitude], [GPSPointsLongitude], [TaskID], [ItemID], [GPSPointsSerialNumber] FROM [iGPSPoints]"
@@ -575,7 +575,7 @@ Partial Friend NotInheritable Class clsDbiGPSPoints
     ''' </summary>
     ''' <param name="scConnection">Database connection to use.</param>
     ''' <returns>A clsDriGPSPoints with the requested data</returns>
-    Friend Overloads Shared Function GetDataRow(ByVal scConnection As SqlConnection) As clsDriGPSPoints
+    Friend Shared Function GetDataRow(ByVal scConnection As SqlConnection) As clsDriGPSPoints
         ' The result starts as Nothing, so the caller gets Nothing when no row is found.
         GetDataRow = Nothing
         Try
@@ -624,7 +624,7 @@ Partial Friend NotInheritable Class clsDbiGPSPoints
     ''' <param name="scConnection">Database connection to use.</param>
     ''' <param name="aspParams">An array of SqlClient.SqlParameter that contain the SQL parameters.</param>
     ''' <returns>A clsDriGPSPoints with the requested data</returns>
-    Friend Overloads Shared Function GetDataRow(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDriGPSPoints
+    Friend Shared Function GetDataRow(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDriGPSPoints
         GetDataRow = Nothing
         Try
             Dim aCriteria As New List(Of String)

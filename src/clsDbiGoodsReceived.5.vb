@@ -1,7 +1,7 @@
 Imports System.Data.SqlClient
 Imports System.Text.RegularExpressions
 
-Partial Friend Module clsDbiGoodsReceived
+Partial Friend NotInheritable Class clsDbiGoodsReceived
 
 #Region "Table Way"
 
@@ -12,7 +12,7 @@ Partial Friend Module clsDbiGoodsReceived
     ''' "[GoodsReceivedDateTime] DESC, ItemID" passes, while Nothing, an empty or all-blank string,
     ''' or anything with other punctuation throws.
     ''' </summary>
-    Private Function CheckOrderBy(ByVal strOrderBy As String) As String
+    Private Shared Function CheckOrderBy(ByVal strOrderBy As String) As String
         Const strTerm As String = "(\[?\w+\]?\.)?\[?\w+\]?(\s+(ASC|DESC))?"
         ' The pattern is anchored at both ends with ^ and $, so a valid term cannot be followed by
         ' extra text. IgnoreCase lets asc and desc match as well.
@@ -27,7 +27,7 @@ Partial Friend Module clsDbiGoodsReceived
     ''' <summary>
     ''' Reads the whole table with no filter, sorted by the checked column list.
     ''' </summary>
-    Friend Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection) As clsDsiGoodsReceived
+    Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection) As clsDsiGoodsReceived
         Try
             ' CheckOrderBy runs while the SQL is being built and before any command exists, so a
             ' bad sort string fails without touching the database.
@@ -53,7 +53,7 @@ Partial Friend Module clsDbiGoodsReceived
                 "from table ""iGoodsReceived"": " & ex.Message, ex)
         End Try
     End Function
-    Friend Function GetDataSet(ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDsiGoodsReceived
+    Friend Shared Function GetDataSet(ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDsiGoodsReceived
         Try
             Dim lstWhere As New List(Of String)
             For Each spParam As SqlClient.SqlParameter In aspParams
@@ -95,7 +95,7 @@ Partial Friend Module clsDbiGoodsReceived
                 "from table ""iGoodsReceived"": " & ex.Message, ex)
         End Try
     End Function
-    Friend Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDsiGoodsReceived
+    Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDsiGoodsReceived
         Try
             Dim lstWhere As New List(Of String)
             For Each spParam As SqlClient.SqlParameter In aspParams
@@ -134,7 +134,7 @@ Partial Friend Module clsDbiGoodsReceived
     ''' wildcards the test behaves much like equality. Every other value, including DBNull.Value and
     ''' Nothing, uses '=', and '=' against NULL matches no row.
     ''' </summary>
-    Friend Function GetDataSetLike(ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDsiGoodsReceived
+    Friend Shared Function GetDataSetLike(ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDsiGoodsReceived
         Try
             Dim lstWhere As New List(Of String)
             For Each spParam As SqlClient.SqlParameter In aspParams
@@ -176,7 +176,7 @@ Partial Friend Module clsDbiGoodsReceived
     ''' <summary>
     ''' Same as GetDataSetLike, with the result ordered by the checked sort string.
     ''' </summary>
-    Friend Function GetDataSetLikeSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDsiGoodsReceived
+    Friend Shared Function GetDataSetLikeSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDsiGoodsReceived
         Try
             Dim lstWhere As New List(Of String)
             For Each spParam As SqlClient.SqlParameter In aspParams
@@ -224,7 +224,7 @@ Partial Friend Module clsDbiGoodsReceived
     ''' A Long value is inferred as BigInt by AddWithValue, so the parameter is sent as a 64-bit
     ''' integer.
     ''' </summary>
-    Friend Function GetDataSet(ByVal scConnection As SqlClient.SqlConnection, ByVal lngGoodsReceivedID As Long) As clsDsiGoodsReceived
+    Friend Shared Function GetDataSet(ByVal scConnection As SqlClient.SqlConnection, ByVal lngGoodsReceivedID As Long) As clsDsiGoodsReceived
         Try
             Dim strSQL As String =
                 "SELECT [GoodsReceivedID], [PurchaseOrderID], [GoodsReceivedDateTime], [GoodsReceivedNote], [GoodsReceivedQty], [ItemID], [iEmployeeContactContactID] " &
@@ -254,7 +254,7 @@ Partial Friend Module clsDbiGoodsReceived
     ''' The sort string is still checked and still throws if it is invalid, even when the ID filter
     ''' leaves one row or none.
     ''' </summary>
-    Friend Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal lngGoodsReceivedID As Long) As clsDsiGoodsReceived
+    Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal lngGoodsReceivedID As Long) As clsDsiGoodsReceived
         Try
             Dim strSQL As String =
                 "SELECT [GoodsReceivedID], [PurchaseOrderID], [GoodsReceivedDateTime], [GoodsReceivedNote], [GoodsReceivedQty], [ItemID], [iEmployeeContactContactID] " &
@@ -286,7 +286,7 @@ Partial Friend Module clsDbiGoodsReceived
     ''' Runs the same query as the GetDataSet overload that takes an ID. Only the error message
     ''' differs.
     ''' </summary>
-    Friend Function GetRecord(ByVal scConnection As SqlClient.SqlConnection, ByVal lngGoodsReceivedID As Long) As clsDsiGoodsReceived
+    Friend Shared Function GetRecord(ByVal scConnection As SqlClient.SqlConnection, ByVal lngGoodsReceivedID As Long) As clsDsiGoodsReceived
         Try
             Dim strSQL As String =
                 "SELECT [GoodsReceivedID], [PurchaseOrderID], [GoodsReceivedDateTime], [GoodsReceivedNote], [GoodsReceivedQty], [ItemID], [iEmployeeContactContactID] " &
@@ -315,7 +315,7 @@ Partial Friend Module clsDbiGoodsReceived
     ''' <summary>
     ''' Builds the same equality filter as GetDataSet. With no parameters it returns every row.
     ''' </summary>
-    Friend Function GetRecord(ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDsiGoodsReceived
+    Friend Shared Function GetRecord(ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDsiGoodsReceived
         Try
             Dim lstWhere As New List(Of String)
             For Each spParam As SqlClient.SqlParameter In aspParams
@@ -351,7 +351,7 @@ Partial Friend Module clsDbiGoodsReceived
     ''' <summary>
     ''' Uses the same LIKE-for-strings rule as GetDataSetLike.
     ''' </summary>
-    Friend Function GetRecordLike(ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDsiGoodsReceived
+    Friend Shared Function GetRecordLike(ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDsiGoodsReceived
         Try
             Dim lstWhere As New List(Of String)
             For Each spParam As SqlClient.SqlParameter In aspParams
@@ -398,7 +398,7 @@ Partial Friend Module clsDbiGoodsReceived
     ''' Nothing when the table is empty. There is no ORDER BY, so which row comes first is not
     ''' defined.
     ''' </summary>
-    Friend Function GetDataRow(ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction) As clsDbiGoodsReceived.clsDriGoodsReceived
+    Friend Shared Function GetDataRow(ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction) As clsDbiGoodsReceived.clsDriGoodsReceived
         Dim objRow As clsDbiGoodsReceived.clsDriGoodsReceived = Nothing
         Try
             Dim strSQL As String =
@@ -432,7 +432,7 @@ Partial Friend Module clsDbiGoodsReceived
     ''' Applies the same equality filter as GetDataSet, inside the given transaction, and returns
     ''' the first match or Nothing. With no parameters the whole table is read.
     ''' </summary>
-    Friend Function GetDataRow(ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDbiGoodsReceived.clsDriGoodsReceived
+    Friend Shared Function GetDataRow(ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDbiGoodsReceived.clsDriGoodsReceived
         Dim objRow As clsDbiGoodsReceived.clsDriGoodsReceived = Nothing
         Try
             Dim lstWhere As New List(Of String)
@@ -471,4 +471,4 @@ Partial Friend Module clsDbiGoodsReceived
 
 #End Region
 
-End Module
+End Class

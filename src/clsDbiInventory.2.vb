@@ -158,7 +158,7 @@ Partial Friend NotInheritable Class clsDbiInventory
     '''<summary>
     '''Gets single record from table "iInventory" into an initialized Data Row object.
     '''</summary>
-    Friend Overloads Shared Function GetDataRow() As clsDriInventory
+    Friend Shared Function GetDataRow() As clsDriInventory
         Dim ldriDataRow As clsDriInventory = Nothing
 
         Try
@@ -194,7 +194,7 @@ Partial Friend NotInheritable Class clsDbiInventory
     '''<summary>
     '''Gets single record from table "iInventory" into an initialized Data Row object.
     '''</summary>
-    Friend Overloads Shared Function GetDataRow(ByVal ParamArray aspParams() As SqlParameter) As clsDriInventory
+    Friend Shared Function GetDataRow(ByVal ParamArray aspParams() As SqlParameter) As clsDriInventory
         Dim ldriDataRow As clsDriInventory = Nothing
 
         Try
@@ -248,7 +248,7 @@ Partial Friend NotInheritable Class clsDbiInventory
     '''<summary>
     '''Gets single record from table "iInventory" into an initialized Data Row object.
     '''</summary>
-    Friend Overloads Shared Function GetDataRowLike(ByVal ParamArray aspParams() As SqlParameter) As clsDriInventory
+    Friend Shared Function GetDataRowLike(ByVal ParamArray aspParams() As SqlParameter) As clsDriInventory
         Dim ldriDataRow As clsDriInventory = Nothing
 
         Try
@@ -302,7 +302,7 @@ Partial Friend NotInheritable Class clsDbiInventory
     '''<summary>
     '''Gets single record from table "iInventory" into an initialized Data Row object.
     '''</summary>
-    Friend Overloads Shared Function GetDataRow(ByVal lngInventoryID As Long) As clsDriInventory
+    Friend Shared Function GetDataRow(ByVal lngInventoryID As Long) As clsDriInventory
         Dim ldriDataRow As clsDriInventory = Nothing
 
         Try
@@ -341,7 +341,7 @@ Partial Friend NotInheritable Class clsDbiInventory
     '''<summary>
     '''Gets records from table "iInventory" into an initialized Data Table object.
     '''</summary>
-    Friend Overloads Shared Function GetDataTable() As clsDtiInventory
+    Friend Shared Function GetDataTable() As clsDtiInventory
         Dim ldtiReturnTable As clsDtiInventory
 
         Try
@@ -374,7 +374,7 @@ Partial Friend NotInheritable Class clsDbiInventory
     '''<summary>
     '''Gets records from table "iInventory" into an initialized Data Table object.  The resulting records are sorted based upon a given Order By clause.
     '''</summary>
-    Friend Overloads Shared Function GetDataTableSort(ByVal strOrderBy As String) As clsDtiInventory
+    Friend Shared Function GetDataTableSort(ByVal strOrderBy As String) As clsDtiInventory
         Dim ldtiReturnTable As clsDtiInventory
 
         Try
@@ -409,7 +409,7 @@ Partial Friend NotInheritable Class clsDbiInventory
     '''<summary>
     '''Gets records from table "iInventory" into an initialized Data Table object.
     '''</summary>
-    Friend Overloads Shared Function GetDataTable(ByVal ParamArray aspParams() As SqlParameter) As clsDtiInventory
+    Friend Shared Function GetDataTable(ByVal ParamArray aspParams() As SqlParameter) As clsDtiInventory
         Dim ldtiReturnTable As clsDtiInventory
 
         Try
@@ -454,7 +454,7 @@ Partial Friend NotInheritable Class clsDbiInventory
     '''<summary>
     '''Gets records from table "iInventory" into an initialized Data Table object.  The resulting records are sorted based upon a given Order By clause.
     '''</summary>
-    Friend Overloads Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlParameter) As clsDtiInventory
+    Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlParameter) As clsDtiInventory
         Dim ldtiReturnTable As clsDtiInventory
 
         Try
@@ -502,7 +502,7 @@ Partial Friend NotInheritable Class clsDbiInventory
     '''<summary>
     '''Gets records from table "iInventory" into an initialized Data Table object.
     '''</summary>
-    Friend Overloads Shared Function GetDataTableLike(ByVal ParamArray aspParams() As SqlParameter) As clsDtiInventory
+    Friend Shared Function GetDataTableLike(ByVal ParamArray aspParams() As SqlParameter) As clsDtiInventory
         Dim ldtiReturnTable As clsDtiInventory
 
         Try

@@ -10,7 +10,7 @@ Partial Friend NotInheritable Class clsDbiInventory
     ''' clsDsiInventory. Unlike the overloads that take a connection, this one opens its own
     ''' connection from ApplicationVariables.gConnectionString and disposes it before returning.
     ''' </summary>
-    Friend Overloads Shared Function GetRecord( _
+    Friend Shared Function GetRecord( _
             ByVal ParamArray aspParams() As SqlParameter) _
             As clsDsiInventory
 
@@ -97,7 +97,7 @@ Partial Friend NotInheritable Class clsDbiInventory
     ''' <summary>
     ''' Same as GetRecord, except that String parameters are matched with LIKE rather than "=".
     ''' </summary>
-    Friend Overloads Shared Function GetRecordLike( _
+    Friend Shared Function GetRecordLike( _
             ByVal ParamArray aspParams() As SqlParameter) _
             As clsDsiInventory
 
@@ -180,7 +180,7 @@ Partial Friend NotInheritable Class clsDbiInventory
     ''' Returns the first row of the whole table, or Nothing when the table is empty. No ORDER BY is
     ''' given, so the server decides which row comes first.
     ''' </summary>
-    Friend Overloads Shared Function GetDataRow( _
+    Friend Shared Function GetDataRow( _
             ByVal scConnection As SqlConnection) _
             As clsDbiInventory.clsDriInventory
 
@@ -235,7 +235,7 @@ Partial Friend NotInheritable Class clsDbiInventory
     ''' match. When several rows match, the one returned depends on server order, since no ORDER BY
     ''' is given.
     ''' </summary>
-    Friend Overloads Shared Function GetDataRow( _
+    Friend Shared Function GetDataRow( _
             ByVal scConnection As SqlConnection, _
             ByVal ParamArray aspParams() As SqlParameter) _
             As clsDbiInventory.clsDriInventory
@@ -309,7 +309,7 @@ Partial Friend NotInheritable Class clsDbiInventory
     ''' Like the parameter overload of GetDataRow, but String parameters are matched with LIKE. A
     ''' pattern such as "A%" often matches many rows, and only the first is returned.
     ''' </summary>
-    Friend Overloads Shared Function GetDataRowLike( _
+    Friend Shared Function GetDataRowLike( _
             ByVal scConnection As SqlConnection, _
             ByVal ParamArray aspParams() As SqlParameter) _
             As clsDbiInventory.clsDriInventory
@@ -389,7 +389,7 @@ Partial Friend NotInheritable Class clsDbiInventory
     ''' <summary>
     ''' Looks up a single row by InventoryID and returns Nothing when no row has that ID.
     ''' </summary>
-    Friend Overloads Shared Function GetDataRow( _
+    Friend Shared Function GetDataRow( _
             ByVal scConnection As SqlConnection, _
             ByVal lngInventoryID As Long) _
             As clsDbiInventory.clsDriInventory
@@ -441,7 +441,7 @@ Partial Friend NotInheritable Class clsDbiInventory
     ''' <summary>
     ''' Returns every row of iInventory, in whatever order the server produces.
     ''' </summary>
-    Friend Overloads Shared Function GetDataTable( _
+    Friend Shared Function GetDataTable( _
             ByVal scConnection As SqlConnection) _
             As clsDbiInventory.clsDtiInventory
 
@@ -483,7 +483,7 @@ Partial Friend NotInheritable Class clsDbiInventory
     ''' Returns every row sorted by strOrderBy, which is placed into the SQL text as it is. Only the
     ''' character check below stands between the caller's string and the query.
     ''' </summary>
-    Friend Overloads Shared Function GetDataTableSort(ByVal strOrderBy As String,
+    Friend Shared Function GetDataTableSort(ByVal strOrderBy As String,
             ByVal scConnection As SqlConnection) _
             As clsDbiInventory.clsDtiInventory
 
@@ -532,7 +532,7 @@ Partial Friend NotInheritable Class clsDbiInventory
     ''' Returns all rows whose columns equal every given parameter; with no parameters it returns
     ''' the whole table.
     ''' </summary>
-    Friend Overloads Shared Function GetDataTable( _
+    Friend Shared Function GetDataTable( _
             ByVal scConnection As SqlConnection, _
             ByVal ParamArray aspParams() As SqlParameter) _
             As clsDbiInventory.clsDtiInventory
@@ -596,7 +596,7 @@ Partial Friend NotInheritable Class clsDbiInventory
     ''' Filters by exact match as GetDataTable does, then sorts by strOrderBy. The order string has
     ''' the same character rule as the unfiltered sort.
     ''' </summary>
-    Friend Overloads Shared Function GetDataTableSort( _
+    Friend Shared Function GetDataTableSort( _
             ByVal strOrderBy As String, _
             ByVal scConnection As SqlConnection, _
             ByVal ParamArray aspParams() As SqlParameter) _
@@ -669,7 +669,7 @@ Partial Friend NotInheritable Class clsDbiInventory
     ''' Returns all rows matching every parameter, using LIKE for String values and "=" for all
     ''' others.
     ''' </summary>
-    Friend Overloads Shared Function GetDataTableLike( _
+    Friend Shared Function GetDataTableLike( _
             ByVal scConnection As SqlConnection, _
             ByVal ParamArray aspParams() As SqlParameter) _
             As clsDbiInventory.clsDtiInventory
@@ -740,7 +740,7 @@ Partial Friend NotInheritable Class clsDbiInventory
     ''' Combines the LIKE filtering of GetDataTableLike with the checked ORDER BY of
     ''' GetDataTableSort.
     ''' </summary>
-    Friend Overloads Shared Function GetDataTableLikeSort( _
+    Friend Shared Function GetDataTableLikeSort( _
             ByVal strOrderBy As String, _
             ByVal scConnection As SqlConnection, _
             ByVal ParamArray aspParams() As SqlParameter) _

@@ -17,7 +17,7 @@ Partial Friend NotInheritable Class clsDbiInventory
 	'''
 	''' Typeically one would not use this method for retrieving large tables.
 	''' </summary>
-	Friend Overloads Shared Function GetDataSet(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDsiInventory
+	Friend Shared Function GetDataSet(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDsiInventory
 		' Each parameter name doubles as a column name, so callers must name parameters after
 		' iInventory columns; with no parameters every row is returned. The same SqlParameter
 		' objects are attached to the command, and a parameter cannot sit in two collections at
@@ -77,7 +77,7 @@ Partial Friend NotInheritable Class clsDbiInventory
 	'''
 	''' Typeically one would not use this method for retrieving large tables.
 	''' </summary>
-	Friend Overloads Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDsiInventory
+	Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDsiInventory
 		' Same filtering as GetDataSet, followed by a validated ORDER BY. Errors are reported
 		' under the name GetDataSet.
 		Try
@@ -138,7 +138,7 @@ Partial Friend NotInheritable Class clsDbiInventory
 	'''
 	''' Typeically one would not use this method for retrieving large tables.
 	''' </summary>
-	Friend Overloads Shared Function GetDataSetLike(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDsiInventory
+	Friend Shared Function GetDataSetLike(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDsiInventory
 		' Like GetDataSet, but string values are compared with LIKE.
 		Try
 			' Set up the CommandText with any parameter(s) passed.
@@ -197,7 +197,7 @@ Partial Friend NotInheritable Class clsDbiInventory
 	'''
 	''' Typeically one would not use this method for retrieving large tables.
 	''' </summary>
-	Friend Overloads Shared Function GetDataSetLikeSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDsiInventory
+	Friend Shared Function GetDataSetLikeSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDsiInventory
 		' Combines the LIKE filtering of GetDataSetLike with the validated ORDER BY of
 		' GetDataSetSort.
 		Try
@@ -274,7 +274,7 @@ Partial Friend NotInheritable Class clsDbiInventory
 	''' The clsDsiInventory class is used to populate the DataSet that is returned
 	''' to the caller.
 	''' </summary>
-	Friend Overloads Shared Function GetDataSet( _
+	Friend Shared Function GetDataSet( _
 		ByVal scConnection As SqlConnection, _
 		ByVal stTransaction As SqlTransaction, _
 		ByVal lngInventoryID As Long) As clsDsiInventory
@@ -320,7 +320,7 @@ Partial Friend NotInheritable Class clsDbiInventory
 	''' The clsDsiInventory class is used to populate the DataSet that is returned
 	''' to the caller.
 	''' </summary>
-	Friend Overloads Shared Function GetRecord( _
+	Friend Shared Function GetRecord( _
 		ByVal scConnection As SqlConnection, _
 		ByVal stTransaction As SqlTransaction, _
 		ByVal lngInventoryID As Long) As clsDsiInventory
@@ -362,7 +362,7 @@ Partial Friend NotInheritable Class clsDbiInventory
 	''' The clsDsiInventory class is used to populate the DataSet that is returned
 	''' to the caller.
 	''' </summary>
-	Friend Overloads Shared Function GetRecord(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDsiInventory
+	Friend Shared Function GetRecord(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDsiInventory
 		' Same as the filtered GetDataSet; despite the name, it returns every matching row.
 		Try
 			' Set up the CommandText with any parameter(s) passed.
@@ -412,7 +412,7 @@ Partial Friend NotInheritable Class clsDbiInventory
 	''' The clsDsiInventory class is used to populate the DataSet that is returned
 	''' to the caller.
 	''' </summary>
-	Friend Overloads Shared Function GetRecordLike(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDsiInventory
+	Friend Shared Function GetRecordLike(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDsiInventory
 		' Same as GetDataSetLike; it returns every matching row.
 		Try
 			' Set up the CommandText with any parameter(s) passed.

@@ -595,42 +595,6 @@ Partial Friend NotInheritable Class clsDbiInventoryCheckIn
         "InventoryCheckInID", "InventoryItemTrackingID", "InventoryCheckInDate", "InventoryCheckInNote", _
         "InventoryCheckInQuantity", "InventoryCheckInUsername", "JobID", "InventoryCheckInFrom"}
 
-    ''' <summary>
-    ''' Checks that a sort expression names only columns of the table, each optionally followed by ASC or DESC.
-    ''' </summary>
-    Private Shared Function IsSafeOrderBy(ByVal strOrderBy As String) As Boolean
-        ' A null, empty or blank sort expression is rejected, so every sorted variant needs at
-        ' least one column to sort on.
-        If strOrderBy Is Nothing OrElse strOrderBy.Trim.Length = 0 Then Return False
-
-        ' Each comma-separated term is checked on its own, and one bad term rejects the whole
-        ' expression. For example "JobID DESC, [InventoryCheckInDate]" passes, while "JobID,"
-        ' fails because its second term is empty.
-        For Each lstrTerm As String In strOrderBy.Split(","c)
-            Dim lastrWords As String() = lstrTerm.Split(New Char() {" "c, ControlChars.Tab}, StringSplitOptions.RemoveEmptyEntries)
-            ' A term is a column name plus at most one direction word. Splitting is on spaces and
-            ' tabs only, so "JobID DESC NULLS" (three words) fails, and so does a term broken by a
-            ' line feed.
-            If lastrWords.Length = 0 OrElse lastrWords.Length > 2 Then Return False
-
-            Dim lstrColumn As String = lastrWords(0)
-            ' Square brackets are stripped only when both are present and enclose something. "[]"
-            ' or "[JobID" stays as written and then fails the column lookup.
-            If lstrColumn.StartsWith("[") AndAlso lstrColumn.EndsWith("]") AndAlso lstrColumn.Length > 2 Then
-                lstrColumn = lstrColumn.Substring(1, lstrColumn.Length - 2)
-            End If
-            ' Column names are matched case-insensitively against the fixed list. The text
-            ' appended after ORDER BY can therefore only be known column names with ASC or DESC.
-            If Not Array.Exists(mastrOrderByColumns, Function(lstrName As String) String.Equals(lstrName, lstrColumn, StringComparison.OrdinalIgnoreCase)) Then Return False
-
-            ' The direction word, when present, must be ASC or DESC in any letter case.
-            If lastrWords.Length = 2 AndAlso _
-                Not String.Equals(lastrWords(1), "ASC", StringComparison.OrdinalIgnoreCase) AndAlso _
-                Not String.Equals(lastrWords(1), "DESC", StringComparison.OrdinalIgnoreCase) Then Return False
-        Next
-
-        Return True
-    End Function
 #End Region
 
 End Class

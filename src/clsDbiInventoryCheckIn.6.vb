@@ -102,7 +102,7 @@ Partial Friend NotInheritable Class clsDbiInventoryCheckIn
     ''' </summary>
     ''' <param name="scConnection">The SqlConnection on which to run the query.</param>
     ''' <returns>A populated <see cref="clsDbiInventoryCheckIn.clsDriInventoryCheckIn">DataRow</see>.</returns>
-    Friend Overloads Shared Function GetDataRow( _
+    Friend Shared Function GetDataRow( _
       ByVal scConnection As SqlConnection, _
       ByVal stTransaction As SqlTransaction) As clsDriInventoryCheckIn
 
@@ -156,7 +156,7 @@ Partial Friend NotInheritable Class clsDbiInventoryCheckIn
     ''' <param name="aspParams">An array of SqlParameters to search records by.</param>
     ''' <returns>A populated <see cref="clsDbiInventoryCheckIn.clsDriInventoryCheckIn">DataRow</see>.</returns>
     ''' <remarks>All parameter names must correspond to column names and begin with <c>@</c>.</remarks>
-    Friend Overloads Shared Function GetDataRow( _
+    Friend Shared Function GetDataRow( _
       ByVal scConnection As SqlConnection, _
       ByVal stTransaction As SqlTransaction, _
       ByVal ParamArray aspParams() As SqlParameter) As clsDriInventoryCheckIn
@@ -233,7 +233,7 @@ Partial Friend NotInheritable Class clsDbiInventoryCheckIn
     ''' <param name="aspParams">An array of SqlParameters to search records by.</param>
     ''' <returns>A populated <see cref="clsDbiInventoryCheckIn.clsDriInventoryCheckIn">DataRow</see>.</returns>
     ''' <remarks>All parameter names must correspond to column names and begin with <c>@</c>.</remarks>
-    Friend Overloads Shared Function GetDataRowLike( _
+    Friend Shared Function GetDataRowLike( _
       ByVal scConnection As SqlConnection, _
       ByVal stTransaction As SqlTransaction, _
       ByVal ParamArray aspParams() As SqlParameter) As clsDriInventoryCheckIn
@@ -310,7 +310,7 @@ Partial Friend NotInheritable Class clsDbiInventoryCheckIn
     ''' </summary>
     ''' <param name="scConnection">The SqlConnection on which to run the query.</param>
     ''' <returns>A populated <see cref="clsDbiInventoryCheckIn.clsDriInventoryCheckIn">DataRow</see>.</returns>
-    Friend Overloads Shared Function GetDataRow( _
+    Friend Shared Function GetDataRow( _
       ByVal scConnection As SqlConnection, _
       ByVal stTransaction As SqlTransaction, _
       ByVal lngInventoryCheckInID As Long) As clsDriInventoryCheckIn
@@ -367,7 +367,7 @@ Partial Friend NotInheritable Class clsDbiInventoryCheckIn
     ''' </summary>
     ''' <param name="scConnection">The SqlConnection to execute the query on.</param>
     ''' <returns>A <see cref="clsDbiInventoryCheckIn.clsDtiInventoryCheckIn">DataTable</see> containing the requested records.</returns>
-    Friend Overloads Shared Function GetDataTable( _
+    Friend Shared Function GetDataTable( _
       ByVal scConnection As SqlConnection, _
       ByVal stTransaction As SqlTransaction) As clsDtiInventoryCheckIn
 
@@ -409,7 +409,7 @@ Partial Friend NotInheritable Class clsDbiInventoryCheckIn
     ''' <param name="scConnection">The SqlConnection to execute the query on.</param>
     ''' <param name="strOrderBy">An SQL <c>ORDER BY</c> clause to sort the result of the query by.</param>
     ''' <returns>A <see cref="clsDbiInventoryCheckIn.clsDtiInventoryCheckIn">DataTable</see> containing the requested records.</returns>
-    Friend Overloads Shared Function GetDataTableSort( _
+    Friend Shared Function GetDataTableSort( _
       ByVal strOrderBy As String, _
       ByVal scConnection As SqlConnection, _
       ByVal stTransaction As SqlTransaction) As clsDtiInventoryCheckIn
@@ -454,7 +454,7 @@ Partial Friend NotInheritable Class clsDbiInventoryCheckIn
     ''' <param name="aspParams">An array of <see cref="SqlParameter"/>s to search records by.</param>
     ''' <returns>A <see cref="clsDbiInventoryCheckIn.clsDtiInventoryCheckIn">DataTable</see> containing the matching records.</returns>
     ''' <remarks>All parameter names must correspond to column names and begin with <c>@</c>.</remarks>
-    Friend Overloads Shared Function GetDataTable( _
+    Friend Shared Function GetDataTable( _
       ByVal scConnection As SqlConnection, _
       ByVal stTransaction As SqlTransaction, _
       ByVal ParamArray aspParams() As SqlParameter) As clsDtiInventoryCheckIn
@@ -525,7 +525,7 @@ Partial Friend NotInheritable Class clsDbiInventoryCheckIn
     ''' <param name="aspParams">An array of <see cref="SqlParameter"/>s to search records by.</param>
     ''' <returns>A <see cref="clsDbiInventoryCheckIn.clsDtiInventoryCheckIn">DataTable</see> containing the matching records.</returns>
     ''' <remarks>All parameter names must correspond to column names and begin with <c>@</c>.</remarks>
-    Friend Overloads Shared Function GetDataTableSort( _
+    Friend Shared Function GetDataTableSort( _
       ByVal strOrderBy As String, _
       ByVal scConnection As SqlConnection, _
       ByVal stTransaction As SqlTransaction, _
@@ -595,7 +595,7 @@ Partial Friend NotInheritable Class clsDbiInventoryCheckIn
     ''' <param name="scConnection">The SqlConnection to run the query on.</param>
     ''' <param name="aspParams">An array of SqlParameters to search by.</param>
     ''' <returns>A <see cref="clsDbiInventoryCheckIn.clsDtiInventoryCheckIn">DataTable</see> containing matching records.</returns>
-    Friend Overloads Shared Function GetDataTableLike( _
+    Friend Shared Function GetDataTableLike( _
       ByVal scConnection As SqlConnection, _
       ByVal stTransaction As SqlTransaction, _
       ByVal ParamArray aspParams() As SqlParameter) As clsDtiInventoryCheckIn
@@ -666,7 +666,7 @@ Partial Friend NotInheritable Class clsDbiInventoryCheckIn
     ''' <param name="aspParams">An array of SqlParameters to search by.</param>
     ''' <param name="strOrderBy">An SQL <c>ORDER BY</c> clause used to sort the results.</param>
     ''' <returns>A <see cref="clsDbiInventoryCheckIn.clsDtiInventoryCheckIn">DataTable</see> containing matching records.</returns>
-    Friend Overloads Shared Function GetDataTableLikeSort( _
+    Friend Shared Function GetDataTableLikeSort( _
       ByVal strOrderBy As String, _
       ByVal scConnection As SqlConnection, _
       ByVal stTransaction As SqlTransaction, _

@@ -9,24 +9,6 @@ Partial Friend NotInheritable Class clsDbiInventoryCheckIn
 
     #Region "Methods for Retrieving Data from iInventoryCheckIn"
 
-    ''' <summary>
-    ''' The sort text is spliced into the SQL rather than passed as a parameter, so this check is
-    ''' the only thing that limits what can follow ORDER BY.
-    ''' </summary>
-    Private Shared Function CheckOrderBy(ByVal strOrderBy As String) As String
-
-        For Each strItem As String In Split(strOrderBy, ",")
-            ' Each comma-separated item must be a column name, optionally prefixed by one
-            ' qualifier and optionally followed by ASC or DESC, in any letter case. For example,
-            ' "[InventoryCheckInDate] DESC, t.JobID" passes. "JobID DESC NULLS" throws. An empty
-            ' item, such as one left by a trailing comma, also fails the pattern and throws.
-            If Not Regex.IsMatch(strItem, "^\s*(\[?\w+\]?\.)?\[?\w+\]?(\s+(ASC|DESC))?\s*$", RegexOptions.IgnoreCase) Then Throw New ApplicationException("Invalid sort order: " & strOrderBy)
-        Next
-        ' The string is returned unchanged once every item passes. Spacing and bracket style reach
-        ' the query exactly as given.
-        Return strOrderBy
-
-    End Function
 
     ''' <summary>
     ''' Fills a typed DataTable with the record whose id matches. The table is empty when no row has

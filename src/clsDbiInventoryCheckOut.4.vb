@@ -742,59 +742,6 @@ Partial Friend NotInheritable Class clsDbiInventoryCheckOut
         "InventoryCheckOutReturnDate", _
         "InventoryCheckOutIsRemain"}
 
-    ''' <summary>
-    ''' Turns a comma-separated sort string into an ORDER BY list built only from names in
-    ''' mastrOrderByColumns and the words ASC or DESC. A Nothing argument fails on Split, so callers
-    ''' must pass a string.
-    ''' </summary>
-    Private Shared Function GetOrderByClause(ByVal strOrderBy As String) As String
-        ' Builds the ORDER BY list from table column names with optional ASC/DESC.
-        Dim strTerms As New List(Of String)()
-        For Each strTerm As String In strOrderBy.Split(","c)
-            ' Each term may be a column alone or a column followed by a direction. Any other
-            ' whitespace-separated word count throws. An empty term throws too, so an empty sort
-            ' string or a trailing comma such as "InventoryCheckOutDate," is rejected rather than
-            ' producing an empty ORDER BY.
-            Dim astrParts As String() = strTerm.Trim().Split(New Char() {" "c, ControlChars.Tab, ControlChars.Cr, ControlChars.Lf}, StringSplitOptions.RemoveEmptyEntries)
-            If astrParts.Length < 1 OrElse astrParts.Length > 2 Then
-                Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
-            End If
-            Dim strColumn As String = astrParts(0)
-            ' Only a fully bracketed name loses its brackets. "[]" and a half-bracketed name like
-            ' "[InventoryCheckOutID" are kept as typed, find no match and throw.
-            If strColumn.StartsWith("[") AndAlso strColumn.EndsWith("]") AndAlso strColumn.Length > 2 Then
-                strColumn = strColumn.Substring(1, strColumn.Length - 2)
-            End If
-            Dim strMatch As String = Nothing
-            For Each strName As String In mastrOrderByColumns
-                ' The match ignores case, but the name from the list is what goes into the SQL
-                ' text, never the caller's spelling. For example, "inventorycheckoutdate desc,
-                ' [InventoryCheckOutID]" becomes "[InventoryCheckOutDate] DESC,
-                ' [InventoryCheckOutID]".
-                If String.Equals(strName, strColumn, StringComparison.OrdinalIgnoreCase) Then
-                    strMatch = strName
-                    Exit For
-                End If
-            Next
-            If strMatch Is Nothing Then
-                Throw New ApplicationException("Invalid sort column: " & strColumn)
-            End If
-            Dim strDirection As String = String.Empty
-            If astrParts.Length = 2 Then
-                ' A term without a direction adds no keyword and leaves the default order to SQL
-                ' Server. Any word other than ASC or DESC, in any case, throws.
-                If String.Equals(astrParts(1), "ASC", StringComparison.OrdinalIgnoreCase) Then
-                    strDirection = " ASC"
-                ElseIf String.Equals(astrParts(1), "DESC", StringComparison.OrdinalIgnoreCase) Then
-                    strDirection = " DESC"
-                Else
-                    Throw New ApplicationException("Invalid sort direction: " & astrParts(1))
-                End If
-            End If
-            strTerms.Add("[" & strMatch & "]" & strDirection)
-        Next
-        Return String.Join(", ", strTerms.ToArray())
-    End Function ' GetOrderByClause
 
 #End Region
 

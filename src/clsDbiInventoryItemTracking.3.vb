@@ -12,7 +12,7 @@ Partial Friend NotInheritable Class clsDbiInventoryItemTracking
     ''' Returns a Data Table associated with the specified WHERE Clause Parameters
     ''' </summary>
     ''' <param name="aspParams">List of parameters.</param>
-    Friend Overloads Shared Function GetDataTableLike(ByVal ParamArray aspParams() As SqlParameter) As clsDtiInventoryItemTracking
+    Friend Shared Function GetDataTableLike(ByVal ParamArray aspParams() As SqlParameter) As clsDtiInventoryItemTracking
         ' Pattern-matching read into a typed table: string parameters filter with LIKE, all others
         ' with "=".
         Try
@@ -79,7 +79,7 @@ Partial Friend NotInheritable Class clsDbiInventoryItemTracking
     ''' Returns a Data Table associated with the specified WHERE Clause Parameters and ORDER BY Clause
     ''' </summary>
     ''' <param name="aspParams">List of parameters.</param>
-    Friend Overloads Shared Function GetDataTableLikeSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlParameter) As clsDtiInventoryItemTracking
+    Friend Shared Function GetDataTableLikeSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlParameter) As clsDtiInventoryItemTracking
         ' Same filter as GetDataTableLike, followed by an ORDER BY supplied by the caller.
         Try
             ' Define where clause
@@ -126,7 +126,7 @@ Partial Friend NotInheritable Class clsDbiInventoryItemTracking
     ''' Returns a Data Table associated with the specified key values.
     ''' </summary>
     ''' <param name="lngInventoryItemTrackingID">Field to filter upon.</param>
-    Friend Overloads Shared Function GetDataTable(ByVal lngInventoryItemTrackingID As Long) As clsDtiInventoryItemTracking
+    Friend Shared Function GetDataTable(ByVal lngInventoryItemTrackingID As Long) As clsDtiInventoryItemTracking
         ' Reads the rows whose InventoryItemTrackingID equals the given key.
         Try
             ' Define sql query
@@ -159,7 +159,7 @@ Partial Friend NotInheritable Class clsDbiInventoryItemTracking
     ''' </summary>
     ''' <param name="strOrderBy">ORDER BY Statement.</param>
     ''' <param name="lngInventoryItemTrackingID">Field to filter upon.</param>
-    Friend Overloads Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal lngInventoryItemTrackingID As Long) As clsDtiInventoryItemTracking
+    Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal lngInventoryItemTrackingID As Long) As clsDtiInventoryItemTracking
         ' Same key filter as GetDataTable, with the caller's ORDER BY appended after the WHERE
         ' clause. strOrderBy follows the same rules as in GetDataTableLikeSort.
         Try
@@ -190,7 +190,7 @@ Partial Friend NotInheritable Class clsDbiInventoryItemTracking
     ''' <summary>
     ''' Returns a Data Set containing the table [iInventoryItemTracking].
     ''' </summary>
-    Friend Overloads Shared Function GetDataSet() As clsDsiInventoryItemTracking
+    Friend Shared Function GetDataSet() As clsDsiInventoryItemTracking
         ' Reads every row of the table, unfiltered, into a typed data set.
         Try
             ' Define sql query
@@ -222,7 +222,7 @@ Partial Friend NotInheritable Class clsDbiInventoryItemTracking
     ''' Returns a Data Set containing the table [iInventoryItemTracking].
     ''' </summary>
     ''' <param name="strOrderBy">ORDER BY Statement.</param>
-    Friend Overloads Shared Function GetDataSetSort(ByVal strOrderBy As String) As clsDsiInventoryItemTracking
+    Friend Shared Function GetDataSetSort(ByVal strOrderBy As String) As clsDsiInventoryItemTracking
         ' Whole table, sorted by strOrderBy, which must be a complete ORDER BY list.
         Try
             ' Define sql query
@@ -252,7 +252,7 @@ Partial Friend NotInheritable Class clsDbiInventoryItemTracking
     ''' Returns a Data Set containing the table [iInventoryItemTracking].
     ''' </summary>
     ''' <param name="aspParams">List of parameters.</param>
-    Friend Overloads Shared Function GetDataSet(ParamArray aspParams() As SqlParameter) As clsDsiInventoryItemTracking
+    Friend Shared Function GetDataSet(ParamArray aspParams() As SqlParameter) As clsDsiInventoryItemTracking
         ' Exact-match overload: unlike the Like variants, every parameter is compared with "=",
         ' strings included.
         Try
@@ -297,7 +297,7 @@ Partial Friend NotInheritable Class clsDbiInventoryItemTracking
     ''' </summary>
     ''' <param name="strOrderBy">ORDER BY Statement.</param>
     ''' <param name="aspParams">List of parameters.</param>
-    Friend Overloads Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlParameter) As clsDsiInventoryItemTracking
+    Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlParameter) As clsDsiInventoryItemTracking
         ' Exact-match filter as in GetDataSet(aspParams), followed by the caller's ORDER BY.
         Try
             ' Define where clause
@@ -338,7 +338,7 @@ Partial Friend NotInheritable Class clsDbiInventoryItemTracking
     ''' Returns a Data Set containing the table [iInventoryItemTracking].
     ''' </summary>
     ''' <param name="aspParams">List of parameters.</param>
-    Friend Overloads Shared Function GetDataSetLike(ByVal ParamArray aspParams() As SqlParameter) As clsDsiInventoryItemTracking
+    Friend Shared Function GetDataSetLike(ByVal ParamArray aspParams() As SqlParameter) As clsDsiInventoryItemTracking
         ' Data set counterpart of GetDataTableLike, with the same LIKE-for-strings rule and the
         ' same "@" requirement.
         Try
@@ -383,7 +383,7 @@ Partial Friend NotInheritable Class clsDbiInventoryItemTracking
     ''' </summary>
     ''' <param name="strOrderBy">ORDER BY Statement.</param>
     ''' <param name="aspParams">List of parameters.</param>
-    Friend Overloads Shared Function GetDataSetLikeSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlParameter) As clsDsiInventoryItemTracking
+    Friend Shared Function GetDataSetLikeSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlParameter) As clsDsiInventoryItemTracking
         ' Data set counterpart of GetDataTableLikeSort. String parameters use LIKE, and strOrderBy
         ' must be a complete sort list.
         Try
@@ -428,7 +428,7 @@ Partial Friend NotInheritable Class clsDbiInventoryItemTracking
     ''' Returns a Data Set containing the table [iInventoryItemTracking].
     ''' </summary>
     ''' <param name="lngInventoryItemTrackingID">Field to filter upon.</param>
-    Friend Overloads Shared Function GetDataSet(ByVal lngInventoryItemTrackingID As Long) As clsDsiInventoryItemTracking
+    Friend Shared Function GetDataSet(ByVal lngInventoryItemTrackingID As Long) As clsDsiInventoryItemTracking
         ' Data set counterpart of GetDataTable(lngInventoryItemTrackingID). A key with no row
         ' leaves the table empty.
         Try
@@ -461,7 +461,7 @@ Partial Friend NotInheritable Class clsDbiInventoryItemTracking
     ''' </summary>
     ''' <param name="strOrderBy">ORDER BY Statement.</param>
     ''' <param name="lngInventoryItemTrackingID">Field to filter upon.</param>
-    Friend Overloads Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal lngInventoryItemTrackingID As Long) As clsDsiInventoryItemTracking
+    Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal lngInventoryItemTrackingID As Long) As clsDsiInventoryItemTracking
         ' Data set counterpart of GetDataTableSort, with strOrderBy placed after the key filter.
         Try
             ' Define sql query

@@ -2,7 +2,7 @@ Option Strict On
 
 Imports System.Data.SqlClient
 
-Partial Friend Module clsDbiInventoryItemTracking
+Partial Friend NotInheritable Class clsDbiInventoryItemTracking
 
 #Region "GetRecord"
 
@@ -10,7 +10,7 @@ Partial Friend Module clsDbiInventoryItemTracking
     ''' Get a single record by its key.
     ''' </summary>
     ''' <param name="lngInventoryItemTrackingID">Key of the record.</param>
-    Friend Function GetRecord(ByVal lngInventoryItemTrackingID As Long) As clsDsiInventoryItemTracking
+    Friend Shared Function GetRecord(ByVal lngInventoryItemTrackingID As Long) As clsDsiInventoryItemTracking
         ' Opens and closes its own connection from ApplicationVariables.gConnectionString. It
         ' returns a new data set even when no row matches, with an empty table.
         Dim strSql As String
@@ -56,7 +56,7 @@ Partial Friend Module clsDbiInventoryItemTracking
     ''' Get records.
     ''' </summary>
     ''' <param name="aspParams">One or more SqlParameter objects that usually specify a WHERE clause.</param>
-    Friend Function GetRecord(ByVal ParamArray aspParams As SqlParameter()) As clsDsiInventoryItemTracking
+    Friend Shared Function GetRecord(ByVal ParamArray aspParams As SqlParameter()) As clsDsiInventoryItemTracking
         ' Each parameter's name, less the @, is used as the column name, so callers must name
         ' parameters after columns: "@LotID" gives "[LotID] = @LotID". Conditions are joined with
         ' AND. With no parameters there is no WHERE and every row is returned.
@@ -117,7 +117,7 @@ Partial Friend Module clsDbiInventoryItemTracking
     ''' Get records using LIKE for string comparisons.
     ''' </summary>
     ''' <param name="aspParams">One or more SqlParameter objects that usually specify a WHERE clause.</param>
-    Friend Function GetRecordLike(ByVal ParamArray aspParams As SqlParameter()) As clsDsiInventoryItemTracking
+    Friend Shared Function GetRecordLike(ByVal ParamArray aspParams As SqlParameter()) As clsDsiInventoryItemTracking
         ' Same WHERE rules as GetRecord with parameters: names are column names, joined with AND,
         ' and no parameters means no filter. The difference is that String values are matched with
         ' LIKE.
@@ -182,7 +182,7 @@ Partial Friend Module clsDbiInventoryItemTracking
     ''' Get the first record.
     ''' </summary>
     ''' <param name="scConnection">Database connection.</param>
-    Friend Function GetDataRow(ByVal scConnection As SqlConnection) As clsDbiInventoryItemTracking.clsDriInventoryItemTracking
+    Friend Shared Function GetDataRow(ByVal scConnection As SqlConnection) As clsDbiInventoryItemTracking.clsDriInventoryItemTracking
         ' The caller owns scConnection, and this method never closes it. Fill opens a closed
         ' connection and closes it again afterwards, and it leaves an open one open.
         Dim strSql As String
@@ -220,7 +220,7 @@ Partial Friend Module clsDbiInventoryItemTracking
     ''' </summary>
     ''' <param name="scConnection">Database connection.</param>
     ''' <param name="aspParams">One or more SqlParameter objects that usually specify a WHERE clause.</param>
-    Friend Function GetDataRow(ByVal scConnection As SqlConnection, _
+    Friend Shared Function GetDataRow(ByVal scConnection As SqlConnection, _
        ByVal ParamArray aspParams As SqlParameter()) As clsDbiInventoryItemTracking.clsDriInventoryItemTracking
         ' Same WHERE rules as GetRecord with parameters, run on the caller's connection. Returns
         ' Nothing when nothing matches, otherwise the first row returned.
@@ -274,7 +274,7 @@ Partial Friend Module clsDbiInventoryItemTracking
     ''' </summary>
     ''' <param name="scConnection">Database connection.</param>
     ''' <param name="aspParams">One or more SqlParameter objects that usually specify a WHERE clause.</param>
-    Friend Function GetDataRowLike(ByVal scConnection As SqlConnection, _
+    Friend Shared Function GetDataRowLike(ByVal scConnection As SqlConnection, _
        ByVal ParamArray aspParams As SqlParameter()) As clsDbiInventoryItemTracking.clsDriInventoryItemTracking
         ' Same as GetDataRow with parameters, except that String values are matched with LIKE.
         Dim slFields As List(Of String) ' Used to contruct a WHERE clause.
@@ -331,7 +331,7 @@ Partial Friend Module clsDbiInventoryItemTracking
     ''' </summary>
     ''' <param name="scConnection">Database connection.</param>
     ''' <param name="lngInventoryItemTrackingID">Key of the record.</param>
-    Friend Function GetDataRow(ByVal scConnection As SqlConnection, _
+    Friend Shared Function GetDataRow(ByVal scConnection As SqlConnection, _
        ByVal lngInventoryItemTrackingID As Long) As clsDbiInventoryItemTracking.clsDriInventoryItemTracking
         ' Key lookup on the caller's connection. Returns Nothing when the key is not found.
         Dim strSql As String
@@ -372,7 +372,7 @@ Partial Friend Module clsDbiInventoryItemTracking
     ''' </summary>
     ''' <param name="scConnection">Database connection.</param>
     ''' <param name="aspParams">One or more SqlParameter objects that usually specify a WHERE clause.</param>
-    Friend Function GetDataTable(ByVal scConnection As SqlConnection, _
+    Friend Shared Function GetDataTable(ByVal scConnection As SqlConnection, _
        ByVal ParamArray aspParams As SqlParameter()) As clsDbiInventoryItemTracking.clsDtiInventoryItemTracking
         ' The caller's connection is left in the state it was passed in. Returns an empty table,
         ' not Nothing, when no row matches.
@@ -422,7 +422,7 @@ Partial Friend Module clsDbiInventoryItemTracking
     ''' </summary>
     ''' <param name="strOrderBy">Specifies the order by fields.</param>
     ''' <param name="scConnection">Database connection.</param>
-    Friend Function GetDataTableSort(ByVal strOrderBy As String, _
+    Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, _
       ByVal scConnection As SqlConnection) As clsDbiInventoryItemTracking.clsDtiInventoryItemTracking
         ' Returns every row in the requested order.
         Dim strSql As String
@@ -456,7 +456,7 @@ Partial Friend Module clsDbiInventoryItemTracking
     ''' Get a table of records.
     ''' </summary>
     ''' <param name="scConnection">Database connection.</param>
-    Friend Function GetDataTable(ByVal scConnection As SqlConnection) As clsDbiInventoryItemTracking.clsDtiInventoryItemTracking
+    Friend Shared Function GetDataTable(ByVal scConnection As SqlConnection) As clsDbiInventoryItemTracking.clsDtiInventoryItemTracking
         ' Returns every row. The order is whatever the server gives, because no ORDER BY is used.
         Dim strSql As String
         Try
@@ -488,7 +488,7 @@ Partial Friend Module clsDbiInventoryItemTracking
     ''' <param name="strOrderBy">Specifies the order by fields.</param>
     ''' <param name="scConnection">Database connection.</param>
     ''' <param name="aspParams">One or more SqlParameter objects that usually specify a WHERE clause.</param>
-    Friend Function GetDataTableSort(ByVal strOrderBy As String, _
+    Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, _
         ByVal scConnection As SqlConnection, _
        ByVal ParamArray aspParams As SqlParameter()) As clsDbiInventoryItemTracking.clsDtiInventoryItemTracking
         ' Filters by the parameters as GetDataTable does, then sorts by strOrderBy.
@@ -544,7 +544,7 @@ Partial Friend Module clsDbiInventoryItemTracking
     ''' </summary>
     ''' <param name="scConnection">Database connection.</param>
     ''' <param name="aspParams">One or more SqlParameter objects that usually specify a WHERE clause.</param>
-    Friend Function GetDataTableLike(ByVal scConnection As SqlConnection, _
+    Friend Shared Function GetDataTableLike(ByVal scConnection As SqlConnection, _
        ByVal ParamArray aspParams As SqlParameter()) As clsDbiInventoryItemTracking.clsDtiInventoryItemTracking
         ' Filters as GetDataTable does, except that String values are matched with LIKE. Returns
         ' an empty table when nothing matches.
@@ -597,7 +597,7 @@ Partial Friend Module clsDbiInventoryItemTracking
     ''' Accepts only a list of this table's columns, each optionally followed by ASC or DESC.
     ''' </summary>
     ''' <param name="strOrderBy">Specifies the order by fields.</param>
-    Private Sub CheckOrderBy(ByVal strOrderBy As String)
+    Private Shared Sub CheckOrderBy(ByVal strOrderBy As String)
         ' ORDER BY cannot take a parameter, so strOrderBy is spliced into the SQL text as given.
         ' This list keeps it to these column names and must stay in step with the SELECT column
         ' list.
@@ -623,4 +623,4 @@ Partial Friend Module clsDbiInventoryItemTracking
 
 #End Region
 
-End Module ' clsDbiInventoryItemTracking
+End Class ' clsDbiInventoryItemTracking

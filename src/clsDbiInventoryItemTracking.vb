@@ -426,7 +426,7 @@ Partial Friend NotInheritable Class clsDbiInventoryItemTracking
 	''' <summary>
 	''' Update an existing record in the "iInventoryItemTracking" table.
 	''' </summary>
-	Friend Overloads Shared Sub Update(ByVal lngInventoryItemTrackingID As Long, ByVal lngInventoryID As Long, ByVal strSerialNumber As String, ByVal lngPalletID As Long?, ByVal lngLotID As Long?, ByVal intQuantity As Integer, ByVal strDateCode As String, ByVal intCheckOutQuantity As Integer)
+	Friend Shared Sub Update(ByVal lngInventoryItemTrackingID As Long, ByVal lngInventoryID As Long, ByVal strSerialNumber As String, ByVal lngPalletID As Long?, ByVal lngLotID As Long?, ByVal intQuantity As Integer, ByVal strDateCode As String, ByVal intCheckOutQuantity As Integer)
 
 		' Construct the SQL statement to execute as a string.
         Const cstrSqlUpdate As String = "UPDATE [iInventoryItemTracking] SET [InventoryID] = @InventoryID, [SerialNumber] = @SerialNumber, [PalletID] = @PalletID, [LotID] = @LotID, [Quantity] = @Quantity, [DateCode] = @DateCode, [CheckOutQuantity] = @CheckOutQuantity WHERE [InventoryItemTrackingID] = @InventoryItemTrackingID"
@@ -498,7 +498,7 @@ Partial Friend NotInheritable Class clsDbiInventoryItemTracking
 	''' <summary>
 	''' Update an existing record in the "iInventoryItemTracking" table.
 	''' </summary>
-	Friend Overloads Shared Sub Update(ByVal lngInventoryItemTrackingID As Long, ByVal ParamArray aspParams As SqlParameter())
+	Friend Shared Sub Update(ByVal lngInventoryItemTrackingID As Long, ByVal ParamArray aspParams As SqlParameter())
 
 		Dim lstParts As New List(Of String)
 		Dim strSQL As String
@@ -567,7 +567,7 @@ Partial Friend NotInheritable Class clsDbiInventoryItemTracking
 	''' <summary>
 	''' Update an existing record in the "iInventoryItemTracking" table.
 	''' </summary>
-	Friend Overloads Shared Sub Update(ByVal scConnection As SqlConnection, _
+	Friend Shared Sub Update(ByVal scConnection As SqlConnection, _
 	 ByVal lngInventoryItemTrackingID As Long, ByVal lngInventoryID As Long, ByVal strSerialNumber As String, ByVal lngPalletID As Long?, ByVal lngLotID As Long?, ByVal intQuantity As Integer, ByVal strDateCode As String, ByVal intCheckOutQuantity As Integer)
 
 		' Construct the SQL statement to execute as a string.

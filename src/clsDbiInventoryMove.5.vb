@@ -761,68 +761,6 @@ Partial Friend NotInheritable Class clsDbiInventoryMove
         "InventoryMoveID", "InventoryMoveDate", "InventoryMoveUserName", "InventoryMoveInventoryID", "InventoryMoveQty" _
         , "inventoryMoveSiteName", "InventoryMoveLocationName"}
 
-    ''' <summary>
-    ''' Builds an Order By clause from a comma-separated list of columns of table 
-    ''' "iInventoryMove", each optionally followed by ASC or DESC.
-    ''' </summary>
-    Private Shared Function BuildOrderBy(strOrderBy As String) As String
-        ' Every column name written to the SQL comes from mastrOrderByColumns rather than from the
-        ' caller's text, and the only directions written are ASC or DESC. Anything else throws, so
-        ' the result is always a list of bracketed known columns. For example,
-        ' "iInventoryMove.inventorymovedate desc, [InventoryMoveQty]" becomes "[InventoryMoveDate]
-        ' DESC, [InventoryMoveQty]".
-        Dim alstParts As New List(Of String)
-
-        ' A null or blank clause splits into one empty item, which has no tokens and throws. Every
-        ' Sort method therefore needs at least one column, and a trailing or doubled comma throws
-        ' for the same reason.
-        For Each strItem As String In If(strOrderBy, String.Empty).Split(","c)
-            Dim astrTokens() As String = strItem.Split(New Char() {" "c, ControlChars.Tab, ControlChars.Cr, ControlChars.Lf} _
-                , StringSplitOptions.RemoveEmptyEntries)
-
-            ' One token is a bare column, and two tokens are a column and a direction. A third
-            ' token, such as a COLLATE clause or a stray word, is rejected rather than passed
-            ' through.
-            If astrTokens.Length < 1 OrElse astrTokens.Length > 2 Then Throw New ApplicationException( _
-                "Invalid Order By clause: " & strOrderBy)
-
-            Dim strColumn As String = astrTokens(0)
-            ' LastIndexOf splits off only the final qualifier, and the remaining prefix must be
-            ' exactly the table name, with or without brackets.
-            ' "[iInventoryMove].[InventoryMoveQty]" is accepted.
-            ' "dbo.iInventoryMove.InventoryMoveQty" leaves "dbo.iInventoryMove" as the prefix and
-            ' throws.
-            Dim intDot As Integer = strColumn.LastIndexOf("."c)
-            If intDot >= 0 Then
-                If Not String.Equals(strColumn.Substring(0, intDot).Trim("["c, "]"c), "iInventoryMove", StringComparison.OrdinalIgnoreCase) Then _
-                    Throw New ApplicationException("Invalid Order By clause: " & strOrderBy)
-                strColumn = strColumn.Substring(intDot + 1)
-            End If
-            ' Brackets are stripped only at the ends of the name. A name with brackets inside
-            ' matches no listed column and throws below.
-            strColumn = strColumn.Trim("["c, "]"c)
-
-            ' Matching ignores case, but the output uses the spelling stored in the list. For
-            ' example, "INVENTORYMOVEQTY" is written as "[InventoryMoveQty]".
-            Dim strMatch As String = Array.Find(mastrOrderByColumns _
-                , Function(strName As String) String.Equals(strName, strColumn, StringComparison.OrdinalIgnoreCase))
-            If strMatch Is Nothing Then Throw New ApplicationException( _
-                "Invalid Order By column: " & strColumn)
-
-            Dim strPart As String = "[" & strMatch & "]"
-            If astrTokens.Length = 2 Then
-                ' The direction is accepted in any case and written in upper case.
-                Dim strDirection As String = astrTokens(1).ToUpperInvariant()
-                If strDirection <> "ASC" AndAlso strDirection <> "DESC" Then Throw New ApplicationException( _
-                    "Invalid Order By direction: " & astrTokens(1))
-                strPart &= " " & strDirection
-            End If
-
-            alstParts.Add(strPart)
-        Next
-
-        Return Join(alstParts.ToArray, ", ")
-    End Function
 
 #End Region
 

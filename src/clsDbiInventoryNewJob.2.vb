@@ -397,7 +397,7 @@ Partial Friend NotInheritable Class clsDbiInventoryNewJob
     ''' according to the specified ORDER BY clause.</summary>
     ''' <param name="strOrderBy">A System.String specifying the ORDER BY clause to be used in retrieving the data.</param>
     ''' <returns>A clsDtiInventoryNewJob object representing all rows in the "iInventoryNewJob" table.</returns>
-    Friend Overloads Shared Function GetDataTableSort(ByVal strOrderBy As String) As clsDtiInventoryNewJob
+    Friend Shared Function GetDataTableSort(ByVal strOrderBy As String) As clsDtiInventoryNewJob
 
         Dim dtiTable As clsDtiInventoryNewJob
 
@@ -495,7 +495,7 @@ Partial Friend NotInheritable Class clsDbiInventoryNewJob
     ''' <param name="aspParams">An array of SqlClient.SqlParameter objects containing the criteria to be used in the WHERE clause.</param>
     ''' <param name="strOrderBy">A System.String specifying the ORDER BY clause to be used in retrieving the data.</param>
     ''' <returns>A clsDtiInventoryNewJob object representing rows in the "iInventoryNewJob" table that match the specified criteria.</returns>
-    Friend Overloads Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDtiInventoryNewJob
+    Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDtiInventoryNewJob
 
         Dim dtiTable As clsDtiInventoryNewJob
 
@@ -555,7 +555,7 @@ Partial Friend NotInheritable Class clsDbiInventoryNewJob
     ''' the specified LIKE criteria.</summary>
     ''' <param name="aspParams">An array of SqlClient.SqlParameter objects containing the criteria to be used in the WHERE clause.</param>
     ''' <returns>A clsDtiInventoryNewJob object representing rows in the "iInventoryNewJob" table that match the specified criteria.</returns>
-    Friend Overloads Shared Function GetDataTableLike(ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDtiInventoryNewJob
+    Friend Shared Function GetDataTableLike(ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDtiInventoryNewJob
 
         Dim dtiTable As clsDtiInventoryNewJob
 

@@ -204,7 +204,7 @@ Partial Friend NotInheritable Class clsDbiInventoryNewJob
 #Region " Update methods "
 
     ''' <summary>Updates a record in the "iInventoryNewJob" table.</summary>
-    Friend Overloads Shared Sub Update(ByVal lngInventoryNewJobID As Long, ByVal dtInventoryNewJobDate As System.DateTime, ByVal strInventoryNewJobUserName As String, ByVal strInventoryNewJobNo As String, ByVal strInventoryNewJobSite As String, ByVal strInventoryNewJobLocation As String, ByVal dtInventoryNewJobStartDate As System.DateTime, ByVal dtInventoryNewJobFinishDate As System.DateTime)
+    Friend Shared Sub Update(ByVal lngInventoryNewJobID As Long, ByVal dtInventoryNewJobDate As System.DateTime, ByVal strInventoryNewJobUserName As String, ByVal strInventoryNewJobNo As String, ByVal strInventoryNewJobSite As String, ByVal strInventoryNewJobLocation As String, ByVal dtInventoryNewJobStartDate As System.DateTime, ByVal dtInventoryNewJobFinishDate As System.DateTime)
         Try
             ' Every column is overwritten. A key that matches no row updates nothing and raises no
             ' error, because the row count from ExecuteNonQuery is ignored.
@@ -233,7 +233,7 @@ Partial Friend NotInheritable Class clsDbiInventoryNewJob
     End Sub
 
     ''' <summary>Updates a record in the "iInventoryNewJob" table.</summary><remarks>Only the fields specified in the parameters are updated in the table.</remarks>
-    Friend Overloads Shared Sub Update(ByVal lngInventoryNewJobID As Long, ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter)
+    Friend Shared Sub Update(ByVal lngInventoryNewJobID As Long, ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter)
         ' Only the columns named by the passed parameters are set. The row is chosen by the key
         ' alone.
         Dim cfldsUpdateFields As New System.Collections.Generic.List(Of String)
@@ -274,7 +274,7 @@ Partial Friend NotInheritable Class clsDbiInventoryNewJob
     End Sub
 
     ''' <summary>Updates a record in the "iInventoryNewJob" table.</summary>
-    Friend Overloads Shared Sub Update(ByVal scConnection As System.Data.SqlClient.SqlConnection, ByVal lngInventoryNewJobID As Long, ByVal dtInventoryNewJobDate As System.DateTime, ByVal strInventoryNewJobUserName As String, ByVal strInventoryNewJobNo As String, ByVal strInventoryNewJobSite As String, ByVal strInventoryNewJobLocation As String, ByVal dtInventoryNewJobStartDate As System.DateTime, ByVal dtInventoryNewJobFinishDate As System.DateTime)
+    Friend Shared Sub Update(ByVal scConnection As System.Data.SqlClient.SqlConnection, ByVal lngInventoryNewJobID As Long, ByVal dtInventoryNewJobDate As System.DateTime, ByVal strInventoryNewJobUserName As String, ByVal strInventoryNewJobNo As String, ByVal strInventoryNewJobSite As String, ByVal strInventoryNewJobLocation As String, ByVal dtInventoryNewJobStartDate As System.DateTime, ByVal dtInventoryNewJobFinishDate As System.DateTime)
         Try
             ' Every column is overwritten on the caller's open connection. No transaction is
             ' attached, and a key that matches no row changes nothing.
@@ -298,7 +298,7 @@ Partial Friend NotInheritable Class clsDbiInventoryNewJob
     End Sub
 
     ''' <summary>Updates a record in the "iInventoryNewJob" table.</summary><remarks>Only the fields specified in the parameters are updated in the table.</remarks>
-    Friend Overloads Shared Sub Update(ByVal scConnection As System.Data.SqlClient.SqlConnection, ByVal lngInventoryNewJobID As Long, ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter)
+    Friend Shared Sub Update(ByVal scConnection As System.Data.SqlClient.SqlConnection, ByVal lngInventoryNewJobID As Long, ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter)
         ' This builds the same partial SET list as the overload above, but runs it on the caller's
         ' open connection without a transaction.
         Dim cfldsUpdateFields As New System.Collections.Generic.List(Of String)

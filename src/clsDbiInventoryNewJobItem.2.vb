@@ -546,26 +546,6 @@ Partial Friend NotInheritable Class clsDbiInventoryNewJobItem
 
     End Function
 
-    '###############################################################################
-    '#
-    '# Method:       ValidateOrderBy
-    '#
-    '# Description:  Accepts only a list of column names, each optionally
-    '#               followed by ASC or DESC.
-    '#
-    '###############################################################################
-    Private Shared Sub ValidateOrderBy(ByVal strOrderBy As String)
-
-        ' strOrderBy is pasted into the SQL text, so only comma-separated column names, bracketed
-        ' or not, each with an optional ASC or DESC, get through. For example, "[NewJobNo] DESC,
-        ' NewJobItemNo" passes, while Nothing, an empty string or text with a semicolon or
-        ' parenthesis throws. Names are not checked against the table, so an unknown column fails
-        ' at the server instead.
-        If strOrderBy Is Nothing OrElse Not Regex.IsMatch(strOrderBy, "^\s*\[?\w+\]?(\s+(ASC|DESC))?(\s*,\s*\[?\w+\]?(\s+(ASC|DESC))?)*\s*$", RegexOptions.IgnoreCase) Then
-            Throw New ApplicationException("Invalid sort order: " & strOrderBy)
-        End If
-
-    End Sub
 
 #End Region
 

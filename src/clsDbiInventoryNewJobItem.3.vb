@@ -881,27 +881,6 @@ Partial Friend NotInheritable Class clsDbiInventoryNewJobItem
 
     End Function
 
-    ''' <summary>
-    ''' Throws ApplicationException on the first part that does not match. Callers run this inside
-    ''' their Try before the connection is opened, so a rejected sort never reaches the server and
-    ''' arrives at the caller wrapped with the method's name.
-    ''' </summary>
-    Private Shared Sub CheckOrderBy(ByVal strOrderBy As String)
-        ' allow only column names, each with an optional sort direction
-        Dim strPart As String
-        ' An empty string splits into one empty part, and a trailing or doubled comma such as
-        ' "NewJobNo," also leaves an empty part. Both fail the pattern and throw.
-        For Each strPart In Split(strOrderBy, ",")
-            ' Each comma-separated part must be an optional table prefix and a column name, either
-            ' one optionally in square brackets, followed by an optional ASC or DESC in any letter
-            ' case. "NewJobNo, [NewJobItemNo] DESC" passes, while "NewJobNo + 1" or
-            ' "LEN(NewJobNo)" fails. The whole order-by string is then pasted into the SQL text as
-            ' written, so any change to this pattern changes what can reach the ORDER BY clause.
-            If Not Regex.IsMatch(strPart.Trim, "^(\[?\w+\]?\.)?\[?\w+\]?(\s+(ASC|DESC))?$", RegexOptions.IgnoreCase) Then
-                Throw New ApplicationException("Invalid sort order: " & strOrderBy)
-            End If
-        Next
-    End Sub
 
 
 #End Region

@@ -803,29 +803,6 @@ Partial Class clsDbiInventoryNewPO
 
     End Function
 
-    ''' <summary>
-    ''' Makes sure a sort string is only a list of column names, each optionally
-    ''' followed by ASC or DESC, so that nothing else can be added to the query.
-    ''' </summary>
-    Private Shared Function CheckOrderBy(ByVal strOrderBy As String) As String
-        ' A null or empty string is returned as it is, without the pattern check.
-        If String.IsNullOrEmpty(strOrderBy) Then Return strOrderBy
-
-        ' This is one sort item. It is a name of letters, digits or underscores, optionally in
-        ' brackets and optionally qualified by one more such name, followed by an optional ASC or
-        ' DESC. For example, "[InventoryNewPONo] DESC" and "iInventoryNewPO.InventoryNewPODate"
-        ' both fit.
-        Dim strColumn As String = "\[?\w+\]?(\.\[?\w+\]?)?(\s+(ASC|DESC))?"
-        ' The anchors force the whole string to be items separated by commas, with optional
-        ' whitespace. A semicolon, a quote, a comment, a function call, or a bracketed name with
-        ' spaces makes it fail and throw. Case is ignored, so "asc" and "Desc" also pass.
-        If Not Regex.IsMatch(strOrderBy, "^\s*" + strColumn + "(\s*,\s*" + strColumn + ")*\s*$", RegexOptions.IgnoreCase) Then _
-            Throw New ApplicationException("Invalid sort order: " + strOrderBy)
-
-        ' The string is returned unchanged, not normalised, so it reaches the SQL exactly as
-        ' passed.
-        Return strOrderBy
-    End Function
 #End Region
 #End Region
 End Class

@@ -13,7 +13,7 @@ Partial Friend NotInheritable Class clsDbiInventoryNewPO
     ''' Returns only the row whose InventoryNewPOID matches, sorted by strOrderBy, in a bare
     ''' DataTable rather than a DataSet. An unknown ID gives an empty table, not an error.
     ''' </summary>
-    Friend Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal lngInventoryNewPOID As Long) As clsDtiInventoryNewPO
+    Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal lngInventoryNewPOID As Long) As clsDtiInventoryNewPO
         Try
             Dim strSQL As String = "SELECT " & _
                                        "[InventoryNewPOID], " & _
@@ -58,7 +58,7 @@ Partial Friend NotInheritable Class clsDbiInventoryNewPO
     ''' <summary>
     ''' Returns every row of iInventoryNewPO with no ORDER BY, so row order is up to the server.
     ''' </summary>
-    Friend Shared Overloads Function GetDataSet(ByVal scConnection As SqlConnection) As clsDsiInventoryNewPO
+    Friend Shared Function GetDataSet(ByVal scConnection As SqlConnection) As clsDsiInventoryNewPO
         Try
             Dim strSQL As String = "SELECT " & _
                                        "[InventoryNewPOID], " & _
@@ -91,7 +91,7 @@ Partial Friend NotInheritable Class clsDbiInventoryNewPO
     ''' <summary>
     ''' Returns every row, sorted by the checked strOrderBy.
     ''' </summary>
-    Friend Shared Overloads Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection) As clsDsiInventoryNewPO
+    Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection) As clsDsiInventoryNewPO
         Try
             Dim strSQL As String = "SELECT " & _
                                        "[InventoryNewPOID], " & _
@@ -118,7 +118,7 @@ Partial Friend NotInheritable Class clsDbiInventoryNewPO
         End Try
     End Function
 
-    Friend Shared Overloads Function GetDataSet(ByVal scConnection As SqlConnection, _
+    Friend Shared Function GetDataSet(ByVal scConnection As SqlConnection, _
                                                 ByVal ParamArray aspParams() As SqlParameter _
                                                ) As clsDsiInventoryNewPO
         Try
@@ -174,7 +174,7 @@ Partial Friend NotInheritable Class clsDbiInventoryNewPO
     ''' Same filter as the parameter overload of GetDataSet, with the checked ORDER BY appended
     ''' last.
     ''' </summary>
-    Friend Shared Overloads Function GetDataSetSort(ByVal strOrderBy As String, _
+    Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, _
                                                     ByVal scConnection As SqlConnection, _
                                                     ByVal ParamArray aspParams() As SqlParameter _
                                                    ) As clsDsiInventoryNewPO
@@ -225,7 +225,7 @@ Partial Friend NotInheritable Class clsDbiInventoryNewPO
     ''' Same as the parameter overload of GetDataSet, except that string parameters are matched with
     ''' LIKE.
     ''' </summary>
-    Friend Shared Overloads Function GetDataSetLike(ByVal scConnection As SqlConnection, _
+    Friend Shared Function GetDataSetLike(ByVal scConnection As SqlConnection, _
                                                     ByVal ParamArray aspParams() As SqlParameter _
                                                    ) As clsDsiInventoryNewPO
         Try
@@ -278,7 +278,7 @@ Partial Friend NotInheritable Class clsDbiInventoryNewPO
     ''' <summary>
     ''' Same as GetDataSetLike, with the checked ORDER BY appended last.
     ''' </summary>
-    Friend Shared Overloads Function GetDataSetLikeSort(ByVal strOrderBy As String, _
+    Friend Shared Function GetDataSetLikeSort(ByVal strOrderBy As String, _
                                                         ByVal scConnection As SqlConnection, _
                                                         ByVal ParamArray aspParams() As SqlParameter _
                                                        ) As clsDsiInventoryNewPO
@@ -331,7 +331,7 @@ Partial Friend NotInheritable Class clsDbiInventoryNewPO
     ''' <summary>
     ''' Returns the row with this ID, or an empty table when there is none.
     ''' </summary>
-    Friend Shared Overloads Function GetDataSet(ByVal scConnection As SqlConnection, _
+    Friend Shared Function GetDataSet(ByVal scConnection As SqlConnection, _
                                                 ByVal lngInventoryNewPOID As Long _
                                                ) As clsDsiInventoryNewPO
         Try
@@ -365,7 +365,7 @@ Partial Friend NotInheritable Class clsDbiInventoryNewPO
     ''' Filters by ID and then sorts. At most the rows with that ID are returned, so the sort only
     ''' matters if the ID is not unique.
     ''' </summary>
-    Friend Shared Overloads Function GetDataSetSort(ByVal strOrderBy As String, _
+    Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, _
                                                     ByVal scConnection As SqlConnection, _
                                                     ByVal lngInventoryNewPOID As Long _
                                                    ) As clsDsiInventoryNewPO
@@ -404,7 +404,7 @@ Partial Friend NotInheritable Class clsDbiInventoryNewPO
     ''' Runs the same query as GetDataSet by ID. It returns a DataSet, not a row, so callers must
     ''' check the row count themselves.
     ''' </summary>
-    Friend Shared Overloads Function GetRecord(ByVal scConnection As SqlConnection, _
+    Friend Shared Function GetRecord(ByVal scConnection As SqlConnection, _
                                                ByVal lngInventoryNewPOID As Long _
                                               ) As clsDsiInventoryNewPO
         Try
@@ -437,7 +437,7 @@ Partial Friend NotInheritable Class clsDbiInventoryNewPO
     ''' Same as the parameter overload of GetDataSet. Nothing limits the result to one row, so every
     ''' matching row comes back.
     ''' </summary>
-    Friend Shared Overloads Function GetRecord(ByVal scConnection As SqlConnection, _
+    Friend Shared Function GetRecord(ByVal scConnection As SqlConnection, _
                                                ByVal ParamArray aspParams() As SqlParameter _
                                               ) As clsDsiInventoryNewPO
         Try
@@ -481,7 +481,7 @@ Partial Friend NotInheritable Class clsDbiInventoryNewPO
     ''' <summary>
     ''' Same as GetDataSetLike. Every matching row comes back, not just one.
     ''' </summary>
-    Friend Shared Overloads Function GetRecordLike(ByVal scConnection As SqlConnection, _
+    Friend Shared Function GetRecordLike(ByVal scConnection As SqlConnection, _
                                                    ByVal ParamArray aspParams() As SqlParameter _
                                                   ) As clsDsiInventoryNewPO
         Try
@@ -584,70 +584,6 @@ Partial Friend NotInheritable Class clsDbiInventoryNewPO
 
 #End Region
 
-    ''' <summary>
-    ''' These are the only columns CheckOrderBy accepts for sorting. Keep this list in step with the
-    ''' SELECT lists when columns are added or removed.
-    ''' </summary>
-    Private Shared ReadOnly astrSortColumns As String() = { _
-        "InventoryNewPOID", _
-        "InventoryNewPODate", _
-        "InventoryNewPOUserName", _
-        "InventoryNewPONo", _
-        "InventoryNewPODatePlaced", _
-        "InventoryNewPODateRequired", _
-        "InventoryNewPOShipTo"}
 
-    ''' <summary>
-    ''' Accepts a comma-separated list of items, each "column [ASC|DESC]". The column may be in
-    ''' brackets and may carry an iInventoryNewPO. or [iInventoryNewPO]. prefix, and all matching
-    ''' ignores case. For example, "[iInventoryNewPO].[InventoryNewPONo] desc, InventoryNewPODate"
-    ''' passes, while "InventoryNewPONo, " and "Qty ASC" throw ArgumentException.
-    ''' </summary>
-    Private Shared Function CheckOrderBy(ByVal strOrderBy As String) As String
-        ' Null, empty or blank text throws here, so every *Sort method needs a sort expression.
-        ' The callers' Catch blocks wrap this ArgumentException in an ApplicationException.
-        If String.IsNullOrWhiteSpace(strOrderBy) Then Throw New ArgumentException("Invalid sort expression.")
-
-        For Each strItem As String In strOrderBy.Split(","c)
-            ' Tabs and line breaks count as spaces and empty entries are dropped, so "
-            ' InventoryNewPONo   DESC " gives exactly two parts.
-            Dim astrParts() As String = strItem.Split(New Char() {" "c, ControlChars.Tab, ControlChars.Cr, ControlChars.Lf}, StringSplitOptions.RemoveEmptyEntries)
-            ' An empty item, as from "a,,b" or a trailing comma, gives no parts. A third word
-            ' gives too many. Both are rejected.
-            If astrParts.Length < 1 OrElse astrParts.Length > 2 Then Throw New ArgumentException("Invalid sort expression: " & strOrderBy)
-            ' The second word may only be ASC or DESC, in any letter case.
-            If astrParts.Length = 2 AndAlso _
-               Not String.Equals(astrParts(1), "ASC", StringComparison.OrdinalIgnoreCase) AndAlso _
-               Not String.Equals(astrParts(1), "DESC", StringComparison.OrdinalIgnoreCase) Then
-                Throw New ArgumentException("Invalid sort expression: " & strOrderBy)
-            End If
-
-            Dim strColumn As String = astrParts(0)
-            ' The bracketed prefix is tried first, and at most one prefix is removed. So
-            ' "dbo.iInventoryNewPO.InventoryNewPONo" keeps its text and fails the column check
-            ' below.
-            If strColumn.StartsWith("[iInventoryNewPO].", StringComparison.OrdinalIgnoreCase) Then
-                strColumn = strColumn.Substring("[iInventoryNewPO].".Length)
-            ElseIf strColumn.StartsWith("iInventoryNewPO.", StringComparison.OrdinalIgnoreCase) Then
-                strColumn = strColumn.Substring("iInventoryNewPO.".Length)
-            End If
-            ' Brackets are stripped only when both are present. "[InventoryNewPONo" keeps its
-            ' bracket and fails the check below.
-            If strColumn.Length >= 2 AndAlso strColumn.StartsWith("[") AndAlso strColumn.EndsWith("]") Then
-                strColumn = strColumn.Substring(1, strColumn.Length - 2)
-            End If
-
-            Dim strName As String = strColumn
-            ' The bare name must equal one entry of astrSortColumns, ignoring case.
-            If Not Array.Exists(astrSortColumns, Function(s As String) String.Equals(s, strName, StringComparison.OrdinalIgnoreCase)) Then
-                Throw New ArgumentException("Invalid sort expression: " & strOrderBy)
-            End If
-        Next
-
-        ' The caller's text is returned unchanged and pasted straight into the SQL. Every item has
-        ' been checked in the loop above, so any new form of sort item must be accepted there
-        ' before it can reach a query.
-        Return strOrderBy
-    End Function
 
 End Class

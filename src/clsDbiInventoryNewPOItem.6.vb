@@ -14,7 +14,7 @@ Partial Friend NotInheritable Class clsDbiInventoryNewPOItem
 	''' <param name="aspParams">The <c>SqlParameter</c>s to compare with or omit both this parameter and the comparison clause in the SQL statement to remove the selection criteria.</param>
 	''' <returns>The data row or <c>Nothing</c> if no row was found.</returns>
 	''' <remarks>If multiple rows satisfy the given criteria, only the first row is returned. No order can be defined.</remarks>
-	Friend Overloads Shared Function GetDataRowLike(scConnection As System.Data.SqlClient.SqlConnection, stTransaction As System.Data.SqlClient.SqlTransaction, ParamArray aspParams() As System.Data.SqlClient.SqlParameter) As clsDriInventoryNewPOItem
+	Friend Shared Function GetDataRowLike(scConnection As System.Data.SqlClient.SqlConnection, stTransaction As System.Data.SqlClient.SqlTransaction, ParamArray aspParams() As System.Data.SqlClient.SqlParameter) As clsDriInventoryNewPOItem
 		
 		Dim drReturn As clsDriInventoryNewPOItem = Nothing
 
@@ -76,7 +76,7 @@ Partial Friend NotInheritable Class clsDbiInventoryNewPOItem
 	''' <param name="stTransaction">The <c>SqlTransaction</c>. If no transaction, pass in <c>Nothing</c>.</param>
 	''' <returns>The data row or <c>Nothing</c> if there is no row with the given identity field value.</returns>
 	''' <remarks>There is no defined order to the returned tables rows if more than one row is returned.</remarks>
-	Friend Overloads Shared Function GetDataRow(scConnection as System.Data.SqlClient.SqlConnection, stTransaction as System.Data.SqlClient.SqlTransaction, intInventoryNewPOItemID as Int32) As clsDriInventoryNewPOItem
+	Friend Shared Function GetDataRow(scConnection as System.Data.SqlClient.SqlConnection, stTransaction as System.Data.SqlClient.SqlTransaction, intInventoryNewPOItemID as Int32) As clsDriInventoryNewPOItem
 	
 		Dim drReturn as clsDriInventoryNewPOItem = Nothing
 
@@ -122,7 +122,7 @@ Partial Friend NotInheritable Class clsDbiInventoryNewPOItem
 	''' <param name="scConnection">The <c>SqlConnection</c>.</param>
 	''' <param name="stTransaction">The <c>SqlTransaction</c>. If no transaction, pass in <c>Nothing</c>.</param>
 	''' <remarks>There is no defined order to the returned tables rows if more than one row is returned.</remarks>
-    Friend Overloads Shared Function GetDataTable(scConnection As System.Data.SqlClient.SqlConnection, stTransaction As System.Data.SqlClient.SqlTransaction) As clsDtiInventoryNewPOItem
+    Friend Shared Function GetDataTable(scConnection As System.Data.SqlClient.SqlConnection, stTransaction As System.Data.SqlClient.SqlTransaction) As clsDtiInventoryNewPOItem
 
 		Try
 
@@ -154,7 +154,7 @@ Partial Friend NotInheritable Class clsDbiInventoryNewPOItem
 	''' <param name="strOrderBy">The SQL order by clause.</param>
 	''' <param name="scConnection">The <c>SqlConnection</c>.</param>
 	''' <param name="stTransaction">The <c>SqlTransaction</c>. If no transaction, pass in <c>Nothing</c>.</param>
-	Friend Overloads Shared Function GetDataTableSort(strOrderBy as string, scConnection As System.Data.SqlClient.SqlConnection, stTransaction As System.Data.SqlClient.SqlTransaction) As clsDtiInventoryNewPOItem
+	Friend Shared Function GetDataTableSort(strOrderBy as string, scConnection As System.Data.SqlClient.SqlConnection, stTransaction As System.Data.SqlClient.SqlTransaction) As clsDtiInventoryNewPOItem
 
 		Try
 
@@ -186,7 +186,7 @@ Partial Friend NotInheritable Class clsDbiInventoryNewPOItem
 	''' <param name="stTransaction">The <c>SqlTransaction</c>. If no transaction, pass in <c>Nothing</c>.</param>
 	''' <param name="aspParams">The <c>SqlParameters</c> to compare with or omit both this parameter and the comparison clause in the SQL statement to remove the selection criteria.</param>
 	''' <remarks>There is no defined order to the returned tables rows if more than one row is returned.</remarks>
-    Friend Overloads Shared Function GetDataTable(scConnection As System.Data.SqlClient.SqlConnection, stTransaction As System.Data.SqlClient.SqlTransaction, ParamArray aspParams() As System.Data.SqlClient.SqlParameter) As clsDtiInventoryNewPOItem
+    Friend Shared Function GetDataTable(scConnection As System.Data.SqlClient.SqlConnection, stTransaction As System.Data.SqlClient.SqlTransaction, ParamArray aspParams() As System.Data.SqlClient.SqlParameter) As clsDtiInventoryNewPOItem
 
 		Try
 			Dim lstrWhere As New List(Of String)()
@@ -234,7 +234,7 @@ Partial Friend NotInheritable Class clsDbiInventoryNewPOItem
 	''' <param name="scConnection">The <c>SqlConnection</c>.</param>
 	''' <param name="stTransaction">The <c>SqlTransaction</c>. If no transaction, pass in <c>Nothing</c>.</param>
 	''' <param name="aspParams">The <c>SqlParameters</c> to compare with or omit both this parameter and the comparison clause in the SQL statement to remove the selection criteria.</param>
-	Friend Overloads Shared Function GetDataTableSort(strOrderBy as String, scConnection As System.Data.SqlClient.SqlConnection, stTransaction As System.Data.SqlClient.SqlTransaction, ParamArray aspParams() As System.Data.SqlClient.SqlParameter) As clsDtiInventoryNewPOItem
+	Friend Shared Function GetDataTableSort(strOrderBy as String, scConnection As System.Data.SqlClient.SqlConnection, stTransaction As System.Data.SqlClient.SqlTransaction, ParamArray aspParams() As System.Data.SqlClient.SqlParameter) As clsDtiInventoryNewPOItem
 
 		Try
 			Dim lstrWhere As New List(Of String)()
@@ -284,7 +284,7 @@ Partial Friend NotInheritable Class clsDbiInventoryNewPOItem
 	''' <param name="stTransaction">The <c>SqlTransaction</c>. If no transaction, pass in <c>Nothing</c>.</param>
 	''' <param name="aspParams">The <c>SqlParameter</c>s to compare with or omit this to remove the selection criteria.</param>
 	''' <remarks>There is no defined order to the returned tables rows if more than one row is returned.</remarks>
-	Friend Overloads Shared Function GetDataTableLike(scConnection As System.Data.SqlClient.SqlConnection, stTransaction As System.Data.SqlClient.SqlTransaction, ParamArray aspParams() As System.Data.SqlClient.SqlParameter) As clsDtiInventoryNewPOItem
+	Friend Shared Function GetDataTableLike(scConnection As System.Data.SqlClient.SqlConnection, stTransaction As System.Data.SqlClient.SqlTransaction, ParamArray aspParams() As System.Data.SqlClient.SqlParameter) As clsDtiInventoryNewPOItem
 
 		Try
 			Dim lstrWhere As New List(Of String)()
@@ -336,7 +336,7 @@ Partial Friend NotInheritable Class clsDbiInventoryNewPOItem
 	''' <param name="scConnection">The <c>SqlConnection</c>.</param>
 	''' <param name="stTransaction">The <c>SqlTransaction</c>. If no transaction, pass in <c>Nothing</c>.</param>
 	''' <param name="aspParams">The <c>SqlParameter</c>s to compare with or omit this to remove the selection criteria.</param>
-	Friend Overloads Shared Function GetDataTableLikeSort(strOrderBy as String, scConnection As System.Data.SqlClient.SqlConnection, stTransaction As System.Data.SqlClient.SqlTransaction, ParamArray aspParams() As System.Data.SqlClient.SqlParameter) As clsDtiInventoryNewPOItem
+	Friend Shared Function GetDataTableLikeSort(strOrderBy as String, scConnection As System.Data.SqlClient.SqlConnection, stTransaction As System.Data.SqlClient.SqlTransaction, ParamArray aspParams() As System.Data.SqlClient.SqlParameter) As clsDtiInventoryNewPOItem
 
 		Try
 			Dim lstrWhere As New List(Of String)()
@@ -389,7 +389,7 @@ Partial Friend NotInheritable Class clsDbiInventoryNewPOItem
 	''' <param name="scConnection">The <c>SqlConnection</c>.</param>
 	''' <param name="stTransaction">The <c>SqlTransaction</c>. If no transaction, pass in <c>Nothing</c>.</param>
 	''' <remarks>There is no defined order to the returned table's rows.</remarks>
-	Friend Overloads Shared Function GetDataTable(scConnection as System.Data.SqlClient.SqlConnection, stTransaction as System.Data.SqlClient.SqlTransaction, intInventoryNewPOItemID as Int32) As clsDtiInventoryNewPOItem
+	Friend Shared Function GetDataTable(scConnection as System.Data.SqlClient.SqlConnection, stTransaction as System.Data.SqlClient.SqlTransaction, intInventoryNewPOItemID as Int32) As clsDtiInventoryNewPOItem
 
 		Try
 
@@ -421,7 +421,7 @@ Partial Friend NotInheritable Class clsDbiInventoryNewPOItem
 	''' </summary>
 	''' <param name="scConnection">The <c>SqlConnection</c>.</param>
 	''' <param name="stTransaction">The <c>SqlTransaction</c>. If no transaction, pass in <c>Nothing</c>.</param>
-	Friend Overloads Shared Function GetDataTableSort(strOrderBy as String, scConnection as System.Data.SqlClient.SqlConnection, stTransaction as System.Data.SqlClient.SqlTransaction, intInventoryNewPOItemID as Int32) As clsDtiInventoryNewPOItem
+	Friend Shared Function GetDataTableSort(strOrderBy as String, scConnection as System.Data.SqlClient.SqlConnection, stTransaction as System.Data.SqlClient.SqlTransaction, intInventoryNewPOItemID as Int32) As clsDtiInventoryNewPOItem
 
 		Try
 
@@ -456,7 +456,7 @@ Partial Friend NotInheritable Class clsDbiInventoryNewPOItem
 	''' <param name="scConnection">The <c>SqlConnection</c>.</param>
 	''' <param name="stTransaction">The <c>SqlTransaction</c>. If no transaction, pass in <c>Nothing</c>.</param>
 	''' <remarks>The tables rows are in no particular order.</remarks>
-    Friend Overloads Shared Function GetDataSet(scConnection As System.Data.SqlClient.SqlConnection, stTransaction As System.Data.SqlClient.SqlTransaction) As clsDsiInventoryNewPOItem
+    Friend Shared Function GetDataSet(scConnection As System.Data.SqlClient.SqlConnection, stTransaction As System.Data.SqlClient.SqlTransaction) As clsDsiInventoryNewPOItem
 
 		Try
 
@@ -488,7 +488,7 @@ Partial Friend NotInheritable Class clsDbiInventoryNewPOItem
 	''' <param name="strOrderBy">The SQL order by clause.</param>
 	''' <param name="scConnection">The <c>SqlConnection</c>.</param>
 	''' <param name="stTransaction">The <c>SqlTransaction</c>. If no transaction, pass in <c>Nothing</c>.</param>
-	Friend Overloads Shared Function GetDataSetSort(strOrderBy as String, scConnection As System.Data.SqlClient.SqlConnection, stTransaction As System.Data.SqlClient.SqlTransaction) As clsDsiInventoryNewPOItem
+	Friend Shared Function GetDataSetSort(strOrderBy as String, scConnection As System.Data.SqlClient.SqlConnection, stTransaction As System.Data.SqlClient.SqlTransaction) As clsDsiInventoryNewPOItem
 
 		Try
 
@@ -521,7 +521,7 @@ Partial Friend NotInheritable Class clsDbiInventoryNewPOItem
 	''' <param name="stTransaction">The <c>SqlTransaction</c>. If no transaction, pass in <c>Nothing</c>.</param>
 	''' <param name="aspParams">The <c>SqlParameters</c> to compare with or omit both this parameter and the comparison clause in the SQL statement to remove the selection criteria.</param>
 	''' <remarks>There is no defined order to the returned table's rows.</remarks>
-    Friend Overloads Shared Function GetDataSet(scConnection As System.Data.SqlClient.SqlConnection, stTransaction As System.Data.SqlClient.SqlTransaction, ParamArray aspParams() As System.Data.SqlClient.SqlParameter) As clsDsiInventoryNewPOItem
+    Friend Shared Function GetDataSet(scConnection As System.Data.SqlClient.SqlConnection, stTransaction As System.Data.SqlClient.SqlTransaction, ParamArray aspParams() As System.Data.SqlClient.SqlParameter) As clsDsiInventoryNewPOItem
 
 		Try
 			Dim lstrWhere As New List(Of String)()

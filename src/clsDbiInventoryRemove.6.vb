@@ -8,7 +8,7 @@ Partial Friend NotInheritable Class clsDbiInventoryRemove
     ''' Loads the rows with the given id into a new data set, ordered by strOrderBy. That expression
     ''' is pasted into the SQL text only after it passes the pattern check.
     ''' </summary>
-    Friend Overloads Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal lngInventoryRemoveID As Long) As clsDsiInventoryRemove
+    Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal lngInventoryRemoveID As Long) As clsDsiInventoryRemove
         Dim strSQL As String
         Dim dsiInventoryRemove As clsDsiInventoryRemove
         Try
@@ -45,7 +45,7 @@ Partial Friend NotInheritable Class clsDbiInventoryRemove
     ''' Loads the rows with the given id into a new data set. The data set's table is empty when no
     ''' row has that id.
     ''' </summary>
-    Friend Overloads Shared Function GetRecord(ByVal scConnection As SqlConnection, ByVal lngInventoryRemoveID As Long) As clsDsiInventoryRemove
+    Friend Shared Function GetRecord(ByVal scConnection As SqlConnection, ByVal lngInventoryRemoveID As Long) As clsDsiInventoryRemove
         Dim strSQL As String
         Dim dsiInventoryRemove As clsDsiInventoryRemove
         Try
@@ -64,7 +64,7 @@ Partial Friend NotInheritable Class clsDbiInventoryRemove
         End Try
         Return dsiInventoryRemove
     End Function
-    Friend Overloads Shared Function GetRecord(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDsiInventoryRemove
+    Friend Shared Function GetRecord(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDsiInventoryRemove
         Dim lstCriteria As List(Of String)
         Dim strSQL As String
         Dim dsiInventoryRemove As clsDsiInventoryRemove
@@ -103,7 +103,7 @@ Partial Friend NotInheritable Class clsDbiInventoryRemove
     ''' <summary>
     ''' Same as the equality overload, except that string values are matched with LIKE.
     ''' </summary>
-    Friend Overloads Shared Function GetRecordLike(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDsiInventoryRemove
+    Friend Shared Function GetRecordLike(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDsiInventoryRemove
         Dim lstCriteria As List(Of String)
         Dim strSQL As String
         Dim dsiInventoryRemove As clsDsiInventoryRemove
@@ -142,7 +142,7 @@ Partial Friend NotInheritable Class clsDbiInventoryRemove
     ''' <summary>
     ''' Reads inside the given transaction and returns a single row of the whole table, or Nothing.
     ''' </summary>
-    Friend Overloads Shared Function GetDataRow(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As clsDriInventoryRemove
+    Friend Shared Function GetDataRow(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As clsDriInventoryRemove
         Dim strSQL As String
         Dim dtiInventoryRemove As clsDtiInventoryRemove
         Dim driInventoryRemove As clsDriInventoryRemove = Nothing
@@ -176,7 +176,7 @@ Partial Friend NotInheritable Class clsDbiInventoryRemove
     ''' <summary>
     ''' Returns one row whose columns equal every given parameter value, or Nothing when none match.
     ''' </summary>
-    Friend Overloads Shared Function GetDataRow(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDriInventoryRemove
+    Friend Shared Function GetDataRow(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDriInventoryRemove
         Dim lstCriteria As List(Of String)
         Dim strSQL As String
         Dim dtiInventoryRemove As clsDtiInventoryRemove
@@ -217,7 +217,7 @@ Partial Friend NotInheritable Class clsDbiInventoryRemove
     ''' Returns one row matching the criteria, with string values compared by LIKE, or Nothing when
     ''' none match.
     ''' </summary>
-    Friend Overloads Shared Function GetDataRowLike(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDriInventoryRemove
+    Friend Shared Function GetDataRowLike(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDriInventoryRemove
         Dim lstCriteria As List(Of String)
         Dim strSQL As String
         Dim dtiInventoryRemove As clsDtiInventoryRemove
@@ -259,7 +259,7 @@ Partial Friend NotInheritable Class clsDbiInventoryRemove
     ''' Returns a row with the given id read inside the transaction, or Nothing when no row has that
     ''' id.
     ''' </summary>
-    Friend Overloads Shared Function GetDataRow(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal lngInventoryRemoveID As Long) As clsDriInventoryRemove
+    Friend Shared Function GetDataRow(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal lngInventoryRemoveID As Long) As clsDriInventoryRemove
         Dim strSQL As String
         Dim dtiInventoryRemove As clsDtiInventoryRemove
         Dim driInventoryRemove As clsDriInventoryRemove = Nothing
@@ -288,7 +288,7 @@ Partial Friend NotInheritable Class clsDbiInventoryRemove
     ''' Returns every row of the table, read inside the given transaction. The table is empty, never
     ''' Nothing, when there are no rows.
     ''' </summary>
-    Friend Overloads Shared Function GetDataTable(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As clsDtiInventoryRemove
+    Friend Shared Function GetDataTable(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As clsDtiInventoryRemove
         Dim strSQL As String
         Dim dtiInventoryRemove As clsDtiInventoryRemove
         Try
@@ -310,7 +310,7 @@ Partial Friend NotInheritable Class clsDbiInventoryRemove
     ''' Returns every row ordered by strOrderBy. The expression must pass the same pattern check as
     ''' the other sort methods.
     ''' </summary>
-    Friend Overloads Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As clsDtiInventoryRemove
+    Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As clsDtiInventoryRemove
         Dim strSQL As String
         Dim dtiInventoryRemove As clsDtiInventoryRemove
         Try
@@ -333,7 +333,7 @@ Partial Friend NotInheritable Class clsDbiInventoryRemove
     ''' Returns all rows whose columns equal every given parameter value. With no parameters this is
     ''' the whole table.
     ''' </summary>
-    Friend Overloads Shared Function GetDataTable(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDtiInventoryRemove
+    Friend Shared Function GetDataTable(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDtiInventoryRemove
         Dim lstCriteria As List(Of String)
         Dim strSQL As String
         Dim dtiInventoryRemove As clsDtiInventoryRemove
@@ -364,7 +364,7 @@ Partial Friend NotInheritable Class clsDbiInventoryRemove
     ''' <summary>
     ''' Filters by equality on every parameter, then orders by strOrderBy.
     ''' </summary>
-    Friend Overloads Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDtiInventoryRemove
+    Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDtiInventoryRemove
         Dim lstCriteria As List(Of String)
         Dim strSQL As String
         Dim dtiInventoryRemove As clsDtiInventoryRemove

@@ -11,7 +11,7 @@ Partial Friend NotInheritable Class clsDbiInventoryRemove
     ''' without its '@' must be a column of iInventoryRemove. All criteria are joined with AND. With
     ''' no parameters, every row is returned.
     ''' </summary>
-    Friend Shared Overloads Function GetDataTableLike(ByVal scConnection As SqlConnection, _
+    Friend Shared Function GetDataTableLike(ByVal scConnection As SqlConnection, _
                                                       ByVal stTransaction As SqlTransaction, _
             ByVal ParamArray aspParams As SqlParameter()) _
             As clsDbiInventoryRemove.clsDtiInventoryRemove
@@ -80,7 +80,7 @@ Partial Friend NotInheritable Class clsDbiInventoryRemove
     ''' Same filtering as GetDataTableLike, with rows ordered by strOrderBy. The sort text is placed
     ''' directly into the SQL, so it must pass CheckOrderBy first.
     ''' </summary>
-    Friend Shared Overloads Function GetDataTableLikeSort(ByVal strOrderBy As String, _
+    Friend Shared Function GetDataTableLikeSort(ByVal strOrderBy As String, _
                                                   ByVal scConnection As SqlConnection, _
                                                   ByVal stTransaction As SqlTransaction, _
             ByVal ParamArray aspParams As SqlParameter()) _
@@ -132,7 +132,7 @@ Partial Friend NotInheritable Class clsDbiInventoryRemove
     ''' Loads the single row with this ID. When no row matches, an empty table is returned and no
     ''' error is raised.
     ''' </summary>
-    Friend Overloads Shared Function GetDataTable(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, _
+    Friend Shared Function GetDataTable(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, _
         ByVal lngInventoryRemoveID As Long) _
         As clsDbiInventoryRemove.clsDtiInventoryRemove
 
@@ -165,7 +165,7 @@ Partial Friend NotInheritable Class clsDbiInventoryRemove
     ''' Same as GetDataTable by ID, ordered by strOrderBy. Because at most one row can match, the
     ''' order has no visible effect, but an invalid expression still raises an error.
     ''' </summary>
-    Friend Overloads Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, _
+    Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, _
         ByVal lngInventoryRemoveID As Long) _
         As clsDbiInventoryRemove.clsDtiInventoryRemove
 
@@ -199,7 +199,7 @@ Partial Friend NotInheritable Class clsDbiInventoryRemove
     ''' <summary>
     ''' Loads every row of iInventoryRemove into a typed DataSet, with no filter.
     ''' </summary>
-    Friend Overloads Shared Function GetDataSet(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As clsDsiInventoryRemove
+    Friend Shared Function GetDataSet(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As clsDsiInventoryRemove
 
         Dim strSQL As String
 
@@ -232,7 +232,7 @@ Partial Friend NotInheritable Class clsDbiInventoryRemove
     ''' Loads every row ordered by strOrderBy. The expression is checked before it is added to the
     ''' SQL.
     ''' </summary>
-    Friend Overloads Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As clsDsiInventoryRemove
+    Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As clsDsiInventoryRemove
 
         Dim strSQL As String
 
@@ -263,7 +263,7 @@ Partial Friend NotInheritable Class clsDbiInventoryRemove
     ''' Unlike GetDataSetLike, every parameter is compared with "=", including strings. Wildcard
     ''' characters in a string value are therefore matched literally, not as patterns.
     ''' </summary>
-    Friend Overloads Shared Function GetDataSet(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, _
+    Friend Shared Function GetDataSet(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, _
             ByVal ParamArray aspParams As SqlParameter()) _
             As clsDsiInventoryRemove
         Try
@@ -303,7 +303,7 @@ Partial Friend NotInheritable Class clsDbiInventoryRemove
     ''' <summary>
     ''' Exact-match filtering as in GetDataSet, followed by ORDER BY strOrderBy.
     ''' </summary>
-    Friend Overloads Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, _
+    Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, _
             ByVal ParamArray aspParams As SqlParameter()) _
             As clsDsiInventoryRemove
         Try
@@ -345,7 +345,7 @@ Partial Friend NotInheritable Class clsDbiInventoryRemove
     ''' DataSet form of GetDataTableLike: LIKE for string values and "=" for all others, joined with
     ''' AND.
     ''' </summary>
-    Friend Overloads Shared Function GetDataSetLike(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, _
+    Friend Shared Function GetDataSetLike(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, _
             ByVal ParamArray aspParams As SqlParameter()) _
             As clsDsiInventoryRemove
         Try
@@ -389,7 +389,7 @@ Partial Friend NotInheritable Class clsDbiInventoryRemove
     ''' DataSet form of GetDataTableLikeSort. Pattern filtering comes first, then the checked ORDER
     ''' BY.
     ''' </summary>
-    Friend Overloads Shared Function GetDataSetLikeSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, _
+    Friend Shared Function GetDataSetLikeSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, _
             ByVal ParamArray aspParams As SqlParameter()) _
             As clsDsiInventoryRemove
         Try
@@ -435,7 +435,7 @@ Partial Friend NotInheritable Class clsDbiInventoryRemove
     ''' Loads the row with this ID into a typed DataSet. A missing ID yields an empty
     ''' iInventoryRemove table, not an error.
     ''' </summary>
-    Friend Overloads Shared Function GetDataSet(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, _
+    Friend Shared Function GetDataSet(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, _
             ByVal lngInventoryRemoveID As Long) As clsDsiInventoryRemove
 
         Dim strSQL As String
@@ -499,21 +499,5 @@ Partial Friend NotInheritable Class clsDbiInventoryRemove
 
     End Function
 
-    ' Allows only column names, brackets, commas, dots, spaces and sort keywords in a sort expression.
-    Private Shared Sub CheckOrderBy(ByVal strOrderBy As String)
-        ' A Nothing expression passes without error, and an empty string also passes because the
-        ' loop has no characters to test.
-        If strOrderBy Is Nothing Then Return
-        For Each chrChar As Char In strOrderBy
-            ' Letters, digits, space, underscore, brackets, commas and dots are accepted, so
-            ' "[InventoryRemoveDate] DESC, InventoryRemoveID" passes and
-            ' "InventoryRemoveQuantity-1" fails on '-'. Column names are not compared against the
-            ' table, so an unknown column is reported by SQL Server instead. Char.IsLetterOrDigit
-            ' also accepts non-ASCII letters.
-            If Not (Char.IsLetterOrDigit(chrChar) OrElse " _[],.".IndexOf(chrChar) >= 0) Then
-                Throw New ApplicationException("Invalid character in sort expression: " & strOrderBy)
-            End If
-        Next
-    End Sub
 
 End Class

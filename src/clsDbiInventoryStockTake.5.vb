@@ -18,7 +18,7 @@ Partial Friend NotInheritable Class clsDbiInventoryStockTake
     '* Returns:   	Data Table
     '*
     '* Description: Gets all columns and all rows for the required order.
-    Friend Overloads Shared Function GetDataTableSort(ByVal strOrderBy As String, _
+    Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, _
     ByVal scConnection As SqlConnection, _
     ByVal lngInventoryStockTakeID As Long) _
   As clsDtiInventoryStockTake
@@ -86,7 +86,7 @@ Partial Friend NotInheritable Class clsDbiInventoryStockTake
     '* Returns:   	Data Set
     '*
     '* Description: Gets all columns and all rows in the default order.
-    Friend Overloads Shared Function GetDataSet(ByVal scConnection As SqlConnection) As clsDsiInventoryStockTake
+    Friend Shared Function GetDataSet(ByVal scConnection As SqlConnection) As clsDsiInventoryStockTake
 
         Try
             '* 1 - Load the SQL statement
@@ -138,7 +138,7 @@ Partial Friend NotInheritable Class clsDbiInventoryStockTake
     '* Returns:   	Data Set
     '*
     '* Description: Gets all columns and all rows for the required order.
-    Friend Overloads Shared Function GetDataSetSort(ByVal strOrderBy As String, _
+    Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, _
     ByVal scConnection As SqlConnection) _
   As clsDsiInventoryStockTake
 
@@ -193,7 +193,7 @@ Partial Friend NotInheritable Class clsDbiInventoryStockTake
     '* Returns:		Data Set
     '*
     '* Description: Gets all columns for the rows matching the condition(s) in the default order.
-    Friend Overloads Shared Function GetDataSet(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDsiInventoryStockTake
+    Friend Shared Function GetDataSet(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDsiInventoryStockTake
 
         Try
             '* 1 - Load the SQL statement
@@ -270,7 +270,7 @@ Partial Friend NotInheritable Class clsDbiInventoryStockTake
     '* Returns:   	Data Set
     '*
     '* Description: Gets all columns for the rows matching the condition(s) in the required order.
-    Friend Overloads Shared Function GetDataSetSort _
+    Friend Shared Function GetDataSetSort _
   (ByVal strOrderBy As String, _
     ByVal scConnection As SqlConnection, _
     ByVal ParamArray aspParams() As SqlParameter) _
@@ -345,7 +345,7 @@ Partial Friend NotInheritable Class clsDbiInventoryStockTake
     '* Returns:   	Data Set
     '*
     '* Description: Gets all columns for the rows matching the condition(s) in the default order.
-    Friend Overloads Shared Function GetDataSetLike _
+    Friend Shared Function GetDataSetLike _
   (ByVal scConnection As SqlConnection, _
     ByVal ParamArray aspParams() As SqlParameter) _
   As clsDsiInventoryStockTake
@@ -425,7 +425,7 @@ Partial Friend NotInheritable Class clsDbiInventoryStockTake
     '* Returns:   	Data Set
     '*
     '* Description: Gets all columns for the rows matching the condition(s) in the required order.
-    Friend Overloads Shared Function GetDataSetLikeSort _
+    Friend Shared Function GetDataSetLikeSort _
   (ByVal strOrderBy As String, _
     ByVal scConnection As SqlConnection, _
     ByVal ParamArray aspParams() As SqlParameter) _
@@ -501,7 +501,7 @@ Partial Friend NotInheritable Class clsDbiInventoryStockTake
     '* Returns:   	Data Set
     '*
     '* Description: Gets all columns for the row matching the condition(s).
-    Friend Overloads Shared Function GetDataSet _
+    Friend Shared Function GetDataSet _
   (ByVal scConnection As SqlConnection, _
     ByVal lngInventoryStockTakeID As Long) _
   As clsDsiInventoryStockTake
@@ -561,7 +561,7 @@ Partial Friend NotInheritable Class clsDbiInventoryStockTake
     '* Returns:   	Data Set
     '*
     '* Description: Gets all columns for the row matching the condition(s).
-    Friend Overloads Shared Function GetDataSetSort(ByVal strOrderBy As String, _
+    Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, _
     ByVal scConnection As SqlConnection, _
     ByVal lngInventoryStockTakeID As Long) _
   As clsDsiInventoryStockTake
@@ -622,7 +622,7 @@ Partial Friend NotInheritable Class clsDbiInventoryStockTake
     '* Returns:   	Data Set
     '*
     '* Description: Gets a single row determined by unique field(s).
-    Friend Overloads Shared Function GetRecord _
+    Friend Shared Function GetRecord _
   (ByVal scConnection As SqlConnection, _
     ByVal lngInventoryStockTakeID As Long) _
   As clsDsiInventoryStockTake
@@ -682,7 +682,7 @@ Partial Friend NotInheritable Class clsDbiInventoryStockTake
     '* Returns:   	Data Set
     '*
     '* Description: Gets all columns for the row matching the condition(s).
-    Friend Overloads Shared Function GetRecord _
+    Friend Shared Function GetRecord _
   (ByVal scConnection As SqlConnection, _
     ByVal ParamArray aspParams() As SqlParameter) _
   As clsDsiInventoryStockTake
@@ -755,7 +755,7 @@ Partial Friend NotInheritable Class clsDbiInventoryStockTake
     '* Returns:   	Data Set
     '*
     '* Description: Gets a single row determined by unique field(s).
-    Friend Overloads Shared Function GetRecordLike _
+    Friend Shared Function GetRecordLike _
   (ByVal scConnection As SqlConnection, _
     ByVal ParamArray aspParams() As SqlParameter) _
   As clsDsiInventoryStockTake
@@ -832,7 +832,7 @@ Partial Friend NotInheritable Class clsDbiInventoryStockTake
     '* Returns:   	Data Row
     '*
     '* Description: Utility to get a blank table in which to create a new record.
-    Friend Overloads Shared Function GetDataRow( _
+    Friend Shared Function GetDataRow( _
   ByVal scConnection As SqlConnection, _
   ByVal stTransaction As SqlTransaction) _
   As clsDriInventoryStockTake

@@ -488,17 +488,6 @@ Partial Friend NotInheritable Class clsDbiInventoryStockTake
 
     End Function
 
-    ''' <summary>
-    ''' Checks that a sort expression holds only column names, commas and sort directions
-    ''' </summary>
-    Private Shared Function IsSafeOrderBy(ByVal strOrderBy As String) As Boolean
-        ' The pattern allows only word characters, whitespace, square brackets, commas and dots,
-        ' so "[InventoryStockTakeDate] DESC, [InventoryStockTakeID]" passes while any quote,
-        ' semicolon, dash or parenthesis fails. Nothing is turned into an empty string, and an
-        ' empty string passes too, which leaves ORDER BY with nothing after it and the server
-        ' rejects the query.
-        Return Regex.IsMatch(If(strOrderBy, String.Empty), "^[\w\s\[\],\.]*$")
-    End Function
 
 #End Region
 

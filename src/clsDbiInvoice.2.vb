@@ -11,7 +11,7 @@ Partial Friend NotInheritable Class clsDbiInvoice
     ''' </summary>
     ''' <returns>Returns a single record from "iInvoice" in a <see cref="clsDriInvoice"/> object.</returns>
     ''' <remarks>Refer to clsDtiInvoice.InvoiceID for the primary key.</remarks>
-    Friend Overloads Shared Function GetDataRow(ByVal guidInvoiceID As System.Guid) As clsDriInvoice
+    Friend Shared Function GetDataRow(ByVal guidInvoiceID As System.Guid) As clsDriInvoice
         ' The result stays Nothing when no row has this InvoiceID. When several rows match, only
         ' the first returned row is used.
         Dim drResults As clsDriInvoice = Nothing
@@ -65,7 +65,7 @@ Partial Friend NotInheritable Class clsDbiInvoice
     ''' </summary>
     ''' <returns>Returns all records from "iInvoice" in a <see cref="clsDtiInvoice"/> object.</returns>
     ''' <remarks>Refer to clsDtiInvoice.InvoiceID for the primary key.</remarks>
-    Friend Overloads Shared Function GetDataTable() As clsDtiInvoice
+    Friend Shared Function GetDataTable() As clsDtiInvoice
         ' Returns every row of iInvoice with no limit, or an empty table when there are none.
         Dim dtResults As clsDtiInvoice
         Dim strCommand As String
@@ -106,7 +106,7 @@ Partial Friend NotInheritable Class clsDbiInvoice
     ''' </summary>
     ''' <returns>Returns all records from "iInvoice" in a <see cref="clsDtiInvoice"/> object.</returns>
     ''' <remarks>Refer to clsDtiInvoice.InvoiceID for the primary key.</remarks>
-    Friend Overloads Shared Function GetDataTableSort(ByVal strOrderBy As String) As clsDtiInvoice
+    Friend Shared Function GetDataTableSort(ByVal strOrderBy As String) As clsDtiInvoice
         Dim dtResults As clsDtiInvoice
         Dim strCommand As String
 
@@ -154,7 +154,7 @@ Partial Friend NotInheritable Class clsDbiInvoice
     ''' <remarks>Do not include "WHERE" in your parameters.
     ''' Multiple parameters will be considered "AND", not "OR".
     ''' Refer to clsDtiInvoice.InvoiceID for the primary key.</remarks>
-    Friend Overloads Shared Function GetDataTable(ByVal ParamArray aspParams() As SqlParameter) As clsDtiInvoice
+    Friend Shared Function GetDataTable(ByVal ParamArray aspParams() As SqlParameter) As clsDtiInvoice
         ' This builds an equality filter from the parameters. The WHERE rules are the same as in
         ' the other parameter overloads.
         Dim dtResults As clsDtiInvoice
@@ -230,7 +230,7 @@ Partial Friend NotInheritable Class clsDbiInvoice
     ''' <remarks>Do not include "WHERE" in your parameters.
     ''' Multiple parameters will be considered "AND", not "OR".
     ''' Refer to clsDtiInvoice.InvoiceID for the primary key.</remarks>
-    Friend Overloads Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlParameter) As clsDtiInvoice
+    Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlParameter) As clsDtiInvoice
         ' This combines the equality filter with a sort. The sort string is checked only after all
         ' parameter names pass.
         Dim dtResults As clsDtiInvoice
@@ -298,7 +298,7 @@ Partial Friend NotInheritable Class clsDbiInvoice
     ''' will be considered to match using LIKE, which tends to perform slower.
     ''' Multiple parameters will be considered "AND", not "OR".
     ''' Refer to clsDtiInvoice.InvoiceID for the primary key.</remarks>
-    Friend Overloads Shared Function GetDataTableLike(ByVal ParamArray aspParams() As SqlParameter) As clsDtiInvoice
+    Friend Shared Function GetDataTableLike(ByVal ParamArray aspParams() As SqlParameter) As clsDtiInvoice
         Dim dtResults As clsDtiInvoice
         Dim alCriteria As List(Of String)
         Dim strCommand As String
@@ -372,7 +372,7 @@ Partial Friend NotInheritable Class clsDbiInvoice
     ''' will be considered to match using LIKE, which tends to perform slower.
     ''' Multiple parameters will be considered "AND", not "OR".
     ''' Refer to clsDtiInvoice.InvoiceID for the primary key.</remarks>
-    Friend Overloads Shared Function GetDataTableLikeSort(ByVal strOrderBy As String, _
+    Friend Shared Function GetDataTableLikeSort(ByVal strOrderBy As String, _
                                                           ByVal ParamArray aspParams() As SqlParameter) As clsDtiInvoice
         ' This combines the LIKE filter with a sort. Criteria are built first, then the checked
         ' ORDER BY is appended.
@@ -442,7 +442,7 @@ Partial Friend NotInheritable Class clsDbiInvoice
     ''' This method always returns a DataTable or throws an exception.
     ''' </summary>
     ''' <param name="guidInvoiceID">Required: A Guid that represents the Primary Key value to look up.</param>
-    Friend Overloads Shared Function GetDataTable(ByVal guidInvoiceID As System.Guid) As clsDtiInvoice
+    Friend Shared Function GetDataTable(ByVal guidInvoiceID As System.Guid) As clsDtiInvoice
         ' Unlike GetDataRow, this overload returns an empty table rather than Nothing when no row
         ' matches.
         Dim dtResults As clsDtiInvoice
@@ -490,7 +490,7 @@ Partial Friend NotInheritable Class clsDbiInvoice
     ''' </summary>
     ''' <param name="strOrderBy">Required: Column name(s) by which to sort results.</param>
     ''' <param name="guidInvoiceID">Required: A Guid that represents the Primary Key value to look up.</param>
-    Friend Overloads Shared Function GetDataTableSort(ByVal strOrderBy As String, _
+    Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, _
                                                       ByVal guidInvoiceID As System.Guid) As clsDtiInvoice
         Dim dtResults As clsDtiInvoice
         Dim strCommand As String
@@ -536,7 +536,7 @@ Partial Friend NotInheritable Class clsDbiInvoice
     ''' </summary>
     ''' <returns>Returns all records from "iInvoice" in a <see cref="clsDsiInvoice"/> object.</returns>
     ''' <remarks>Refer to clsDtiInvoice.InvoiceID for the primary key.</remarks>
-    Friend Overloads Shared Function GetDataSet() As clsDsiInvoice
+    Friend Shared Function GetDataSet() As clsDsiInvoice
         ' Returns every row of iInvoice inside a typed dataset rather than a bare table.
         Dim dsResults As clsDsiInvoice
         Dim strCommand As String
@@ -577,7 +577,7 @@ Partial Friend NotInheritable Class clsDbiInvoice
     ''' </summary>
     ''' <returns>Returns all records from "iInvoice" in a <see cref="clsDsiInvoice"/> object.</returns>
     ''' <remarks>Refer to clsDtiInvoice.InvoiceID for the primary key.</remarks>
-    Friend Overloads Shared Function GetDataSetSort(ByVal strOrderBy As String) As clsDsiInvoice
+    Friend Shared Function GetDataSetSort(ByVal strOrderBy As String) As clsDsiInvoice
         Dim dsResults As clsDsiInvoice
         Dim strCommand As String
 
@@ -623,7 +623,7 @@ Partial Friend NotInheritable Class clsDbiInvoice
     ''' <remarks>Do not include "WHERE" in your parameters.
     ''' Multiple parameters will be considered "AND", not "OR".
     ''' Refer to clsDtiInvoice.InvoiceID for the primary key.</remarks>
-    Friend Overloads Shared Function GetDataSet(ByVal ParamArray aspParams() As SqlParameter) As clsDsiInvoice
+    Friend Shared Function GetDataSet(ByVal ParamArray aspParams() As SqlParameter) As clsDsiInvoice
         Dim dsResults As clsDsiInvoice
         Dim alCriteria As List(Of String)
         Dim strCommand As String

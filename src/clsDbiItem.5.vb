@@ -9,7 +9,7 @@ Partial Friend NotInheritable Class clsDbiItem
     ''' caller's connection and transaction, which the caller opens, commits and closes. If no row
     ''' has that ID, nothing changes and no error is raised.
     ''' </summary>
-    Friend Overloads Shared Sub Update(ByVal scConnection As SqlClient.SqlConnection, _
+    Friend Shared Sub Update(ByVal scConnection As SqlClient.SqlConnection, _
                                        ByVal stTransaction As SqlClient.SqlTransaction, _
                                        ByVal lngItemID As Long, _
                                        ByVal strItemNo As String, _
@@ -193,7 +193,7 @@ Partial Friend NotInheritable Class clsDbiItem
 
     End Sub
 
-    Friend Overloads Shared Sub Update(ByVal scConnection As SqlClient.SqlConnection, _
+    Friend Shared Sub Update(ByVal scConnection As SqlClient.SqlConnection, _
                                        ByVal stTransaction As SqlClient.SqlTransaction, _
                                        ByVal lngItemID As Long, _
                                        ByVal ParamArray aspParams() As SqlClient.SqlParameter)
@@ -251,7 +251,7 @@ Partial Friend NotInheritable Class clsDbiItem
     ''' Returns the first row of the whole iItem table, or Nothing when the table is empty. With no
     ''' ORDER BY, the server decides which row comes first.
     ''' </summary>
-    Friend Overloads Shared Function GetDataRow() As clsDriItem
+    Friend Shared Function GetDataRow() As clsDriItem
 
         Dim objDataRow As clsDriItem = Nothing
         Const _
@@ -315,7 +315,7 @@ Partial Friend NotInheritable Class clsDbiItem
     ''' match. With no parameters there is no WHERE clause, and the first row of the table is
     ''' returned. A connection is opened here and closed before returning.
     ''' </summary>
-    Friend Overloads Shared Function GetDataRow(ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDriItem
+    Friend Shared Function GetDataRow(ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDriItem
 
         Dim objDataRow As clsDriItem = Nothing
         Dim listSql As New List(Of String)
@@ -397,7 +397,7 @@ Partial Friend NotInheritable Class clsDbiItem
     ''' with LIKE. Any wildcards must be part of the value itself. Only the first match is returned,
     ''' and with no ORDER BY several matches come back in no fixed order.
     ''' </summary>
-    Friend Overloads Shared Function GetDataRowLike(ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDriItem
+    Friend Shared Function GetDataRowLike(ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDriItem
 
         Dim objDataRow As clsDriItem = Nothing
         Dim listSql As New List(Of String)
@@ -477,7 +477,7 @@ Partial Friend NotInheritable Class clsDbiItem
 
     End Function
 
-    Friend Overloads Shared Function GetDataRow(ByVal lngItemID As Long) As clsDriItem
+    Friend Shared Function GetDataRow(ByVal lngItemID As Long) As clsDriItem
 
         Dim objDataRow As clsDriItem = Nothing
         Const _

@@ -6,7 +6,7 @@ Partial Friend NotInheritable Class clsDbiItemCertify
     '
     ' METHOD:	GetDataSetSort
     '
-    Friend Overloads Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal guidItemCertifyID As Guid) As clsDsiItemCertify
+    Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal guidItemCertifyID As Guid) As clsDsiItemCertify
         '
         Try
             '
@@ -215,7 +215,7 @@ Partial Friend NotInheritable Class clsDbiItemCertify
     '
     ' METHOD:	GetDataRow
     '
-    Friend Overloads Shared Function GetDataRow(ByVal scConnection As SqlConnection) As clsDriItemCertify
+    Friend Shared Function GetDataRow(ByVal scConnection As SqlConnection) As clsDriItemCertify
         '
         Dim driItemCertify As clsDriItemCertify = Nothing
         '
@@ -259,7 +259,7 @@ Partial Friend NotInheritable Class clsDbiItemCertify
     '
     ' METHOD:	GetDataRow
     '
-    Friend Overloads Shared Function GetDataRow(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDriItemCertify
+    Friend Shared Function GetDataRow(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDriItemCertify
         '
         Dim driItemCertify As clsDriItemCertify = Nothing
         '
@@ -310,7 +310,7 @@ Partial Friend NotInheritable Class clsDbiItemCertify
     '
     ' METHOD:	GetDataRowLike
     '
-    Friend Overloads Shared Function GetDataRowLike(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDriItemCertify
+    Friend Shared Function GetDataRowLike(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDriItemCertify
         '
         Dim driItemCertify As clsDriItemCertify = Nothing
         '
@@ -364,7 +364,7 @@ Partial Friend NotInheritable Class clsDbiItemCertify
     ''' This looks up a row by ID on the caller's connection and returns Nothing when the ID is not
     ''' found.
     ''' </summary>
-    Friend Overloads Shared Function GetDataRow(ByVal scConnection As SqlConnection, ByVal guidItemCertifyID As Guid) As clsDriItemCertify
+    Friend Shared Function GetDataRow(ByVal scConnection As SqlConnection, ByVal guidItemCertifyID As Guid) As clsDriItemCertify
         '
         Dim driItemCertify As clsDriItemCertify = Nothing
         '
@@ -405,7 +405,7 @@ Partial Friend NotInheritable Class clsDbiItemCertify
     '
     ' METHOD:	GetDataTable
     '
-    Friend Overloads Shared Function GetDataTable(ByVal scConnection As SqlConnection) As clsDtiItemCertify
+    Friend Shared Function GetDataTable(ByVal scConnection As SqlConnection) As clsDtiItemCertify
         '
         Try
             '
@@ -438,7 +438,7 @@ Partial Friend NotInheritable Class clsDbiItemCertify
     '
     ' METHOD:	GetDataTableSort
     '
-    Friend Overloads Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection) As clsDtiItemCertify
+    Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection) As clsDtiItemCertify
         '
         Try
             '
@@ -470,7 +470,7 @@ Partial Friend NotInheritable Class clsDbiItemCertify
     '
     ' METHOD:	GetDataTable
     '
-    Friend Overloads Shared Function GetDataTable(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDtiItemCertify
+    Friend Shared Function GetDataTable(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDtiItemCertify
         '
         Try
             '
@@ -514,7 +514,7 @@ Partial Friend NotInheritable Class clsDbiItemCertify
     '
     ' METHOD:	GetDataTableSort
     '
-    Friend Overloads Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDtiItemCertify
+    Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDtiItemCertify
         '
         Try
             '
@@ -559,7 +559,7 @@ Partial Friend NotInheritable Class clsDbiItemCertify
     '
     ' METHOD:	GetDataTableLike
     '
-    Friend Overloads Shared Function GetDataTableLike(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDtiItemCertify
+    Friend Shared Function GetDataTableLike(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDtiItemCertify
         '
         Try
             '

@@ -12,7 +12,7 @@ Partial Friend NotInheritable Class clsDbiItemCertify
     ''' </summary>
     ''' <param name="aspParams"></param>
     ''' <returns>clsDtiItemCertify</returns>
-    Friend Overloads Shared Function GetDataTableLikeSort(ByVal strOrderBy As String, _
+    Friend Shared Function GetDataTableLikeSort(ByVal strOrderBy As String, _
                                                           ByVal scConnection As SqlClient.SqlConnection, _
                                                           ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDtiItemCertify
         ' Reads the rows whose columns match the given parameters, strings by pattern and other
@@ -99,7 +99,7 @@ Partial Friend NotInheritable Class clsDbiItemCertify
     ''' </summary>
     ''' <param name="scConnection"></param>
     ''' <returns>clsDtiItemCertify</returns>
-    Friend Overloads Shared Function GetDataTable(ByVal scConnection As SqlClient.SqlConnection, _
+    Friend Shared Function GetDataTable(ByVal scConnection As SqlClient.SqlConnection, _
         ByVal guidItemCertifyID As Guid) As clsDtiItemCertify
         ' Looks up one ItemCertifyID. An ID with no row yields an empty table rather than Nothing
         ' or an error.
@@ -141,7 +141,7 @@ Partial Friend NotInheritable Class clsDbiItemCertify
     ''' </summary>
     ''' <param name="scConnection"></param>
     ''' <returns>clsDtiItemCertify</returns>
-    Friend Overloads Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, _
+    Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, _
         ByVal guidItemCertifyID As Guid) As clsDtiItemCertify
         ' The ORDER BY text is checked while the query string is built. A bad strOrderBy therefore
         ' throws before any command exists, even though the filter is on a single ID.
@@ -190,7 +190,7 @@ Partial Friend NotInheritable Class clsDbiItemCertify
     ''' <summary>
     ''' Retrieve data from the table [iItemCertify]
     ''' </summary>
-    Friend Overloads Shared Function GetDataSet(ByVal scConnection As SqlClient.SqlConnection) As clsDsiItemCertify
+    Friend Shared Function GetDataSet(ByVal scConnection As SqlClient.SqlConnection) As clsDsiItemCertify
         ' No filter: every row of [iItemCertify] is read into memory in one Fill.
         Try
             '1. BUILD THE QUERY
@@ -227,7 +227,7 @@ Partial Friend NotInheritable Class clsDbiItemCertify
     ''' <summary>
     ''' Retrieve data from the table [iItemCertify]
     ''' </summary>
-    Friend Overloads Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection) As clsDsiItemCertify
+    Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection) As clsDsiItemCertify
         ' Same full read as GetDataSet, sorted by the checked strOrderBy.
         Try
             '1. BUILD THE QUERY
@@ -267,7 +267,7 @@ Partial Friend NotInheritable Class clsDbiItemCertify
     ''' <summary>
     ''' Retrieve data from the table [iItemCertify]
     ''' </summary>
-    Friend Overloads Shared Function GetDataSet(ByVal scConnection As SqlClient.SqlConnection, _
+    Friend Shared Function GetDataSet(ByVal scConnection As SqlClient.SqlConnection, _
                                                 ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDsiItemCertify
         ' Exact-match filters: every value, strings too, is compared with "=". Wildcard characters
         ' in a string are therefore matched as plain characters.
@@ -320,7 +320,7 @@ Partial Friend NotInheritable Class clsDbiItemCertify
     ''' <summary>
     ''' Retrieve data from the table [iItemCertify]
     ''' </summary>
-    Friend Overloads Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, _
+    Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, _
                                                     ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDsiItemCertify
         ' Same exact-match filtering as GetDataSet, with the checked ORDER BY appended after the
         ' WHERE clause, the order SQL requires.
@@ -382,7 +382,7 @@ Partial Friend NotInheritable Class clsDbiItemCertify
     ''' <summary>
     ''' Retrieve data from the table [iItemCertify]
     ''' </summary>
-    Friend Overloads Shared Function GetDataSetLike(ByVal scConnection As SqlClient.SqlConnection, _
+    Friend Shared Function GetDataSetLike(ByVal scConnection As SqlClient.SqlConnection, _
                                                     ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDsiItemCertify
         ' Pattern filtering as in GetDataTableLikeSort, but with no ORDER BY, so row order is
         ' whatever the server returns.
@@ -440,7 +440,7 @@ Partial Friend NotInheritable Class clsDbiItemCertify
     ''' <summary>
     ''' Retrieve data from the table [iItemCertify]
     ''' </summary>
-    Friend Overloads Shared Function GetDataSetLikeSort(ByVal strOrderBy As String, _
+    Friend Shared Function GetDataSetLikeSort(ByVal strOrderBy As String, _
                                                         ByVal scConnection As SqlClient.SqlConnection, _
                                                         ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDsiItemCertify
         ' Pattern filtering as in GetDataSetLike, with the checked ORDER BY appended after the
@@ -508,7 +508,7 @@ Partial Friend NotInheritable Class clsDbiItemCertify
     ''' <summary>
     ''' Retrieve data from the table [iItemCertify]
     ''' </summary>
-    Friend Overloads Shared Function GetDataSet(ByVal scConnection As SqlClient.SqlConnection, _
+    Friend Shared Function GetDataSet(ByVal scConnection As SqlClient.SqlConnection, _
         ByVal guidItemCertifyID As Guid) As clsDsiItemCertify
         ' Single-ID lookup into a dataset; no matching row leaves the "iItemCertify" table empty.
         Try
@@ -546,7 +546,7 @@ Partial Friend NotInheritable Class clsDbiItemCertify
     ''' <summary>
     ''' Retrieve data from the table [iItemCertify]
     ''' </summary>
-    Friend Overloads Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, _
+    Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, _
         ByVal guidItemCertifyID As Guid) As clsDsiItemCertify
         ' The sort is checked before the command is built, so a bad strOrderBy throws even when
         ' the ID would match nothing.

@@ -420,7 +420,7 @@ Partial Friend NotInheritable Class clsDbiItemCertify
 	'				using the supplied values.
 	' Generated:	9/30/2014 12:19:28 PM
 	' *********************************************************************************
-	Friend Overloads Shared Sub Update(ByVal guidItemCertifyID As Guid, ByVal dtItemCertifyDate As Date?, ByVal strItemCertifyNote As String, ByVal decContactID As Decimal?, ByVal strItemNo As String, ByVal strItemCertifySerial As String, ByVal strItemCertifyStatus As String)
+	Friend Shared Sub Update(ByVal guidItemCertifyID As Guid, ByVal dtItemCertifyDate As Date?, ByVal strItemCertifyNote As String, ByVal decContactID As Decimal?, ByVal strItemNo As String, ByVal strItemCertifySerial As String, ByVal strItemCertifyStatus As String)
 		' Full-row update on a connection opened and closed within this call.
 		Dim strSQL As String
 
@@ -490,7 +490,7 @@ Partial Friend NotInheritable Class clsDbiItemCertify
 	'				missed.
 	' Generated:	9/30/2014 12:19:28 PM
 	' *********************************************************************************
-	Friend Overloads Shared Sub Update(ByVal guidItemCertifyID As Guid, ByVal ParamArray aspParams() As SqlClient.SqlParameter)
+	Friend Shared Sub Update(ByVal guidItemCertifyID As Guid, ByVal ParamArray aspParams() As SqlClient.SqlParameter)
 		' The SET list comes from the parameter names. Values, types and sizes come from the
 		' parameter objects the caller built.
 		Dim strSQL As String

@@ -14,7 +14,7 @@ Partial Friend NotInheritable Class clsDbiItemCheckOut
 	''' <returns>Returns a typed data set containing all returned records.</returns>
 	''' <exception cref="System.Data.SqlClient.SqlException">If there is an error with the SQL statement.</exception>
 	''' <exception cref="System.ApplicationException">If there is any other error.</exception>
-	Friend Shared Shadows Function GetRecord(ByVal scConnection As SqlConnection, _
+	Friend Shared Function GetRecord(ByVal scConnection As SqlConnection, _
 		ByVal ParamArray aspParams() As SqlParameter) As clsDsiItemCheckOut
 
 		' Create a typed dataset
@@ -112,7 +112,7 @@ Partial Friend NotInheritable Class clsDbiItemCheckOut
 	''' <returns>Returns a typed data set containing all returned records.</returns>
 	''' <exception cref="System.Data.SqlClient.SqlException">If there is an error with the SQL statement.</exception>
 	''' <exception cref="System.ApplicationException">If there is any other error.</exception>
-	Friend Shared Shadows Function GetRecordLike(ByVal scConnection As SqlConnection, _
+	Friend Shared Function GetRecordLike(ByVal scConnection As SqlConnection, _
 	  ByVal ParamArray aspParams() As SqlParameter) As clsDsiItemCheckOut
 
 		' Create a typed dataset
@@ -202,7 +202,7 @@ Partial Friend NotInheritable Class clsDbiItemCheckOut
 	''' <returns>Returns a typed DataRow or Nothing if no records found.</returns>
 	''' <exception cref="System.Data.SqlClient.SqlException">If there is an error with the SQL statement.</exception>
 	''' <exception cref="System.ApplicationException">If there is any other error.</exception>
-	Friend Overloads Shared Function GetDataRow(ByVal scConnection As SqlConnection, _
+	Friend Shared Function GetDataRow(ByVal scConnection As SqlConnection, _
 		ByVal stTransaction As SqlTransaction) As clsDbiItemCheckOut.clsDriItemCheckOut
 
 		' Initialize a typed DataRow
@@ -275,7 +275,7 @@ Partial Friend NotInheritable Class clsDbiItemCheckOut
 	''' <returns>Returns a typed DataRow or Nothing if no records found.</returns>
 	''' <exception cref="System.Data.SqlClient.SqlException">If there is an error with the SQL statement.</exception>
 	''' <exception cref="System.ApplicationException">If there is any other error.</exception>
-	Friend Overloads Shared Function GetDataRow(ByVal scConnection As SqlConnection, _
+	Friend Shared Function GetDataRow(ByVal scConnection As SqlConnection, _
 	  ByVal stTransaction As SqlTransaction, _
 	  ByVal ParamArray aspParams() As SqlParameter) As clsDbiItemCheckOut.clsDriItemCheckOut
 
@@ -363,7 +363,7 @@ Partial Friend NotInheritable Class clsDbiItemCheckOut
 	''' <returns>Returns a typed DataRow or Nothing if no records found.</returns>
 	''' <exception cref="System.Data.SqlClient.SqlException">If there is an error with the SQL statement.</exception>
 	''' <exception cref="System.ApplicationException">If there is any other error.</exception>
-	Friend Overloads Shared Function GetDataRowLike(ByVal scConnection As SqlConnection, _
+	Friend Shared Function GetDataRowLike(ByVal scConnection As SqlConnection, _
 	  ByVal stTransaction As SqlTransaction, _
 	  ByVal ParamArray aspParams() As SqlParameter) As clsDbiItemCheckOut.clsDriItemCheckOut
 
@@ -456,7 +456,7 @@ Partial Friend NotInheritable Class clsDbiItemCheckOut
 	''' <returns>Returns a typed DataRow or Nothing if no records found.</returns>
 	''' <exception cref="System.Data.SqlClient.SqlException">If there is an error with the SQL statement.</exception>
 	''' <exception cref="System.ApplicationException">If there is any other error.</exception>
-	Friend Overloads Shared Function GetDataRow(ByVal scConnection As SqlConnection, _
+	Friend Shared Function GetDataRow(ByVal scConnection As SqlConnection, _
 	  ByVal stTransaction As SqlTransaction, _
 	  ByVal lngItemCheckOutID As Long) As clsDbiItemCheckOut.clsDriItemCheckOut
 
@@ -531,7 +531,7 @@ Partial Friend NotInheritable Class clsDbiItemCheckOut
 	''' <returns>Returns a typed DataTable (will be empty if no records are found).</returns>
 	''' <exception cref="System.Data.SqlClient.SqlException">If there is an error with the SQL statement.</exception>
 	''' <exception cref="System.ApplicationException">If there is any other error.</exception>
-	Friend Overloads Shared Function GetDataTable(ByVal scConnection As SqlConnection, _
+	Friend Shared Function GetDataTable(ByVal scConnection As SqlConnection, _
 		ByVal stTransaction As SqlTransaction) As clsDbiItemCheckOut.clsDtiItemCheckOut
 
 		' Create a typed DataTable
@@ -593,7 +593,7 @@ Partial Friend NotInheritable Class clsDbiItemCheckOut
 	''' <returns>Returns a typed DataTable (will be empty if no records are found).</returns>
 	''' <exception cref="System.Data.SqlClient.SqlException">If there is an error with the SQL statement.</exception>
 	''' <exception cref="System.ApplicationException">If there is any other error.</exception>
-	Friend Overloads Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, _
+	Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, _
 		ByVal stTransaction As SqlTransaction) As clsDbiItemCheckOut.clsDtiItemCheckOut
 
 		' Create a typed DataTable
@@ -664,7 +664,7 @@ Partial Friend NotInheritable Class clsDbiItemCheckOut
 	''' <returns>Returns a typed DataTable (will be empty if no records are found).</returns>
 	''' <exception cref="System.Data.SqlClient.SqlException">If there is an error with the SQL statement.</exception>
 	''' <exception cref="System.ApplicationException">If there is any other error.</exception>
-	Friend Overloads Shared Function GetDataTable(ByVal scConnection As SqlConnection, _
+	Friend Shared Function GetDataTable(ByVal scConnection As SqlConnection, _
 	  ByVal stTransaction As SqlTransaction, _
 	  ByVal ParamArray aspParams() As SqlParameter) As clsDbiItemCheckOut.clsDtiItemCheckOut
 
@@ -744,7 +744,7 @@ Partial Friend NotInheritable Class clsDbiItemCheckOut
 	''' <returns>Returns a typed DataTable (will be empty if no records are found).</returns>
 	''' <exception cref="System.Data.SqlClient.SqlException">If there is an error with the SQL statement.</exception>
 	''' <exception cref="System.ApplicationException">If there is any other error.</exception>
-	Friend Overloads Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, _
+	Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, _
 	  ByVal stTransaction As SqlTransaction, _
 	  ByVal ParamArray aspParams() As SqlParameter) As clsDbiItemCheckOut.clsDtiItemCheckOut
 
@@ -835,7 +835,7 @@ Partial Friend NotInheritable Class clsDbiItemCheckOut
 	''' <returns>Returns a typed DataTable (will be empty if no records are found).</returns>
 	''' <exception cref="System.Data.SqlClient.SqlException">If there is an error with the SQL statement.</exception>
 	''' <exception cref="System.ApplicationException">If there is any other error.</exception>
-	Friend Overloads Shared Function GetDataTableLike(ByVal scConnection As SqlConnection, _
+	Friend Shared Function GetDataTableLike(ByVal scConnection As SqlConnection, _
 	  ByVal stTransaction As SqlTransaction, _
 	  ByVal ParamArray aspParams() As SqlParameter) As clsDbiItemCheckOut.clsDtiItemCheckOut
 

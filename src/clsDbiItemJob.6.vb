@@ -1188,67 +1188,6 @@ Partial Friend NotInheritable Class clsDbiItemJob
 
     End Function
 
-    '####################################################################################################
-    ' Verify that a sort expression only names columns of table: iItemJob
-    '####################################################################################################
-    Private Shared Function CheckOrderBy(ByVal strOrderBy As String) As String
-
-        ' The sort text is joined into the command text instead of being passed as a parameter. It
-        ' is accepted only when every term names one of these columns, so this list must match the
-        ' SELECT column lists above.
-        Dim astrColumns() As String = {"ItemJobID", "InventoryRemoveID", "JobID", "InventoryRemoveQuantity", _
-                                       "InventoryRemoveJobNo", "SerialNumber", "ItemID", "InventoryID"}
-        Dim strTerm As String
-        Dim astrWords() As String
-        Dim astrNames() As String
-        Dim strColumn As String
-        Dim blnValid As Boolean
-
-        ' Nothing or an empty string is refused, because "ORDER BY " with nothing after it is not
-        ' valid SQL.
-        If String.IsNullOrEmpty(strOrderBy) Then
-            Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
-        End If
-
-        ' Terms are split on commas. A trailing or doubled comma gives an empty term with no
-        ' words, and that term fails below. Example: "JobID," is refused.
-        For Each strTerm In strOrderBy.Split(","c)
-            ' Only space, tab, CR and LF separate words. Any other character stays inside a word,
-            ' so that word matches no column and the term is refused.
-            astrWords = strTerm.Split(New Char() {" "c, ControlChars.Tab, ControlChars.Cr, ControlChars.Lf}, _
-                                      StringSplitOptions.RemoveEmptyEntries)
-            ' A term is either one word, or a column followed by ASC or DESC in any case. Example:
-            ' "SerialNumber desc" passes, and "JobID DESC extra" fails because it has three words.
-            blnValid = (astrWords.Length = 1) OrElse _
-                       (astrWords.Length = 2 AndAlso _
-                        (String.Equals(astrWords(1), "ASC", StringComparison.OrdinalIgnoreCase) OrElse _
-                         String.Equals(astrWords(1), "DESC", StringComparison.OrdinalIgnoreCase)))
-            If blnValid Then
-                ' A column may carry one table prefix, and it must be iItemJob, with or without
-                ' brackets. Any other prefix fails, and so does a three-part name such as
-                ' dbo.iItemJob.JobID.
-                astrNames = astrWords(0).Split("."c)
-                blnValid = (astrNames.Length = 1) OrElse _
-                           (astrNames.Length = 2 AndAlso _
-                            String.Equals(StripBrackets(astrNames(0)), "iItemJob", StringComparison.OrdinalIgnoreCase))
-                If blnValid Then
-                    ' Brackets are removed before the comparison, which ignores case, so [JobID],
-                    ' JobID and jobid all pass.
-                    strColumn = StripBrackets(astrNames(astrNames.Length - 1))
-                    blnValid = Array.Exists(astrColumns, _
-                                            Function(strName As String) String.Equals(strName, strColumn, StringComparison.OrdinalIgnoreCase))
-                End If
-            End If
-            If Not blnValid Then
-                Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
-            End If
-        Next
-
-        ' The caller's text is returned as given, not rebuilt from the checked parts, so the
-        ' server receives exactly the text that was checked.
-        Return (strOrderBy)
-
-    End Function
 
     Private Shared Function StripBrackets(ByVal strName As String) As String
 

@@ -444,7 +444,7 @@ Partial Friend NotInheritable Class clsDbiItemJob
     ''' <summary>
     ''' Updates a record in the iItemJob table
     ''' </summary>
-    Friend Overloads Shared Sub Update(ByVal guidItemJobID As System.Guid, ByVal decInventoryRemoveID As System.Nullable(Of Decimal), ByVal decJobID As System.Nullable(Of Decimal), ByVal intInventoryRemoveQuantity As System.Nullable(Of Integer), ByVal strInventoryRemoveJobNo As String, ByVal strSerialNumber As String, ByVal decItemID As System.Nullable(Of Decimal), ByVal decInventoryID As System.Nullable(Of Decimal))
+    Friend Shared Sub Update(ByVal guidItemJobID As System.Guid, ByVal decInventoryRemoveID As System.Nullable(Of Decimal), ByVal decJobID As System.Nullable(Of Decimal), ByVal intInventoryRemoveQuantity As System.Nullable(Of Integer), ByVal strInventoryRemoveJobNo As String, ByVal strSerialNumber As String, ByVal decItemID As System.Nullable(Of Decimal), ByVal decInventoryID As System.Nullable(Of Decimal))
         Const PROCEDURE_NAME As String = "clsDbiItemJob.Update"
 
         Try

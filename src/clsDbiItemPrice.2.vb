@@ -6,7 +6,7 @@ Partial Friend NotInheritable Class clsDbiItemPrice
     ''' Updates a record in the database.
     ''' </summary>
     ''' <param name="scConnection">An open SqlConnection.</param>
-    Friend Overloads Shared Sub Update(ByVal scConnection As SqlClient.SqlConnection, _
+    Friend Shared Sub Update(ByVal scConnection As SqlClient.SqlConnection, _
             ByVal lngItemPriceID As Long, _
             ByVal lngItemID As Long, _
             ByVal dtItemPriceEffectiveDate As DateTime, _
@@ -71,7 +71,7 @@ Partial Friend NotInheritable Class clsDbiItemPrice
     ''' Updates a record in the database (using the list of NAME or NAME,VALUE parameters).
     ''' </summary>
     ''' <param name="scConnection">An open SqlConnection.</param>
-    Friend Overloads Shared Sub Update(ByVal scConnection As SqlClient.SqlConnection, _
+    Friend Shared Sub Update(ByVal scConnection As SqlClient.SqlConnection, _
             ByVal lngItemPriceID As Long, _
             ByVal ParamArray aspParams() As SqlClient.SqlParameter)
 
@@ -121,7 +121,7 @@ Partial Friend NotInheritable Class clsDbiItemPrice
     ''' </summary>
     ''' <param name="scConnection">An open SqlConnection.</param>
     ''' <param name="stTransaction">An active SqlTransaction</param>
-    Friend Overloads Shared Sub Update(ByVal scConnection As SqlClient.SqlConnection, _
+    Friend Shared Sub Update(ByVal scConnection As SqlClient.SqlConnection, _
             ByVal stTransaction As SqlClient.SqlTransaction, _
             ByVal lngItemPriceID As Long, _
             ByVal lngItemID As Long, _
@@ -177,7 +177,7 @@ Partial Friend NotInheritable Class clsDbiItemPrice
     ''' </summary>
     ''' <param name="scConnection">An open SqlConnection.</param>
     ''' <param name="stTransaction">An active SqlTransaction</param>
-    Friend Overloads Shared Sub Update(ByVal scConnection As SqlClient.SqlConnection, _
+    Friend Shared Sub Update(ByVal scConnection As SqlClient.SqlConnection, _
             ByVal stTransaction As SqlClient.SqlTransaction, _
             ByVal lngItemPriceID As Long, _
             ByVal ParamArray aspParams() As SqlClient.SqlParameter)
@@ -267,7 +267,7 @@ Partial Friend NotInheritable Class clsDbiItemPrice
     ''' Uses default sort order.
     ''' </summary>
     ''' <returns>Returns a clsDriItemPrice object containing the record data, or Nothing if no record is found.</returns>
-    Overloads Friend Shared Function GetDataRow(ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDriItemPrice
+    Friend Shared Function GetDataRow(ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDriItemPrice
         '-- Assume failure.
         Dim driItemPrice As clsDriItemPrice = Nothing
 
@@ -391,7 +391,7 @@ Partial Friend NotInheritable Class clsDbiItemPrice
     ''' Loads a record from the database into a clsDriItemPrice object.
     ''' </summary>
     ''' <returns>Returns a clsDriItemPrice object containing the record data, or Nothing if no record is found.</returns>
-    Overloads Friend Shared Function GetDataRow(ByVal lngItemPriceID As Long) As clsDriItemPrice
+    Friend Shared Function GetDataRow(ByVal lngItemPriceID As Long) As clsDriItemPrice
         '-- Assume failure.
         Dim driItemPrice As clsDriItemPrice = Nothing
 
@@ -513,7 +513,7 @@ Partial Friend NotInheritable Class clsDbiItemPrice
     ''' Loads records from the database into a clsDtiItemPrice object.
     ''' </summary>
     ''' <returns>Returns a clsDtiItemPrice object containing the record data.</returns>
-    Overloads Friend Shared Function GetDataTable(ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDtiItemPrice
+    Friend Shared Function GetDataTable(ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDtiItemPrice
         '-- Initialize objects.
         Dim dtiItemPrice As clsDtiItemPrice
 

@@ -98,7 +98,7 @@ Imports CyrofenInventoryBusinessFramework
     ''' <param name="scConnection">The SqlConnection for the 
     ''' DataAdapter.</param>
     ''' <returns>A populated typed dataset.</returns>
-    Friend Overloads Shared Function GetRecord( _
+    Friend Shared Function GetRecord( _
       ByVal scConnection As SqlConnection, _
       ByVal lngItemPriceID As Int64) As clsDsiItemPrice
 
@@ -170,7 +170,7 @@ Imports CyrofenInventoryBusinessFramework
     ''' criteria).</param>
     ''' <returns>A populated typed dataset.</returns>
     ''' <remarks>This method is NULL-safe for aspParams parameters.</remarks>
-    Friend Overloads Shared Function GetRecord(ByVal scConnection As SqlConnection, _
+    Friend Shared Function GetRecord(ByVal scConnection As SqlConnection, _
                                      ByVal ParamArray aspParams() As SqlParameter) _
                                      As clsDsiItemPrice
 
@@ -275,7 +275,7 @@ Imports CyrofenInventoryBusinessFramework
     ''' criteria).</param>
     ''' <returns>A populated typed dataset.</returns>
     ''' <remarks>This method is NULL-safe for aspParams parameters.</remarks>
-    Friend Overloads Shared Function GetRecordLike(ByVal scConnection As SqlConnection, _
+    Friend Shared Function GetRecordLike(ByVal scConnection As SqlConnection, _
                                        ByVal ParamArray aspParams() As SqlParameter) _
                                        As clsDsiItemPrice
 
@@ -389,7 +389,7 @@ Imports CyrofenInventoryBusinessFramework
     ''' DataAdapter.</param>
     ''' <returns>A populated typed datarow.</returns>
     ''' <remarks>If no records exist, then Nothing is returned.</remarks>
-    Friend Overloads Shared Function GetDataRow(ByVal scConnection As SqlConnection, _
+    Friend Shared Function GetDataRow(ByVal scConnection As SqlConnection, _
       ByVal stTransaction As SqlTransaction) As clsDbiItemPrice.clsDriItemPrice
 
       ' DECLARE local variables
@@ -472,7 +472,7 @@ Imports CyrofenInventoryBusinessFramework
     ''' <returns>A populated typed datarow.</returns>
     ''' <remarks>This method is NULL-safe for aspParams parameters. If 
     ''' no records exist, then Nothing is returned.</remarks>
-    Friend Overloads Shared Function GetDataRow(ByVal scConnection As SqlConnection, _
+    Friend Shared Function GetDataRow(ByVal scConnection As SqlConnection, _
       ByVal stTransaction As SqlTransaction, _
       ByVal ParamArray aspParams() As SqlParameter) _
       As clsDbiItemPrice.clsDriItemPrice
@@ -584,7 +584,7 @@ Imports CyrofenInventoryBusinessFramework
     ''' <returns>A populated typed datarow.</returns>
     ''' <remarks>This method is NULL-safe for aspParams parameters. If 
     ''' no records exist, then Nothing is returned.</remarks>
-    Friend Overloads Shared Function GetDataRowLike(ByVal scConnection As SqlConnection, _
+    Friend Shared Function GetDataRowLike(ByVal scConnection As SqlConnection, _
       ByVal stTransaction As SqlTransaction, _
       ByVal ParamArray aspParams() As SqlParameter) _
       As clsDbiItemPrice.clsDriItemPrice
@@ -705,7 +705,7 @@ Imports CyrofenInventoryBusinessFramework
     ''' DataAdapter.</param>
     ''' <returns>The first row of the populated typed datatable.</returns>
     ''' <remarks>If no records exist, then Nothing is returned.</remarks>
-    Friend Overloads Shared Function GetDataRow( _
+    Friend Shared Function GetDataRow( _
       ByVal scConnection As SqlConnection, _
       ByVal stTransaction As SqlTransaction, _
       ByVal lngItemPriceID As Int64) As clsDbiItemPrice.clsDriItemPrice
@@ -790,7 +790,7 @@ Imports CyrofenInventoryBusinessFramework
     ''' <returns>A populated typed datatable.</returns>
     ''' <remarks>If no records exist, then an empty datatable is 
     ''' returned.</remarks>
-    Friend Overloads Shared Function GetDataTable( _
+    Friend Shared Function GetDataTable( _
     ByVal scConnection As SqlConnection, _
       ByVal stTransaction As SqlTransaction) _
       As clsDbiItemPrice.clsDtiItemPrice
@@ -859,7 +859,7 @@ Imports CyrofenInventoryBusinessFramework
     ''' <returns>A populated typed datatable.</returns>
     ''' <remarks>If no records exist, then an empty datatable is 
     ''' returned.</remarks>
-    Friend Overloads Shared Function GetDataTableSort( _
+    Friend Shared Function GetDataTableSort( _
       ByVal strOrderBy As String, _
       ByVal scConnection As SqlConnection, _
       ByVal stTransaction As SqlTransaction) _
@@ -935,7 +935,7 @@ Imports CyrofenInventoryBusinessFramework
     ''' <returns>A populated typed datatable.</returns>
     ''' <remarks>This method is NULL-safe for aspParams parameters. If 
     ''' no records exist, then an empty datatable is returned.</remarks>
-    Friend Overloads Shared Function GetDataTable( _
+    Friend Shared Function GetDataTable( _
       ByVal scConnection As SqlConnection, _
       ByVal stTransaction As SqlTransaction, _
       ByVal ParamArray aspParams() As SqlParameter) _
@@ -1038,7 +1038,7 @@ Imports CyrofenInventoryBusinessFramework
     ''' <returns>A populated typed datatable.</returns>
     ''' <remarks>This method is NULL-safe for aspParams parameters. If 
     ''' no records exist, then an empty datatable is returned.</remarks>
-    Friend Overloads Shared Function GetDataTableSort( _
+    Friend Shared Function GetDataTableSort( _
       ByVal strOrderBy As String, _
       ByVal scConnection As SqlConnection, _
       ByVal stTransaction As SqlTransaction, _

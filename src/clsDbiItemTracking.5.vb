@@ -5,7 +5,7 @@ Partial Friend NotInheritable Class clsDbiItemTracking
 #Region "Select"
 
 #Region "LIKE"
-	Friend Overloads Shared Function GetDataSetLike(ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDsiItemTracking
+	Friend Shared Function GetDataSetLike(ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDsiItemTracking
 		Try
 			Dim lstPredicates As New List(Of String)
 			Dim strSQL As String = "SELECT [ItemTrackingID], [ItemTrackingSerialNumber], [PalletID], [LotID], [IsInInventory], [InventoryID]" & " FROM [iItemTracking]"
@@ -50,7 +50,7 @@ Partial Friend NotInheritable Class clsDbiItemTracking
     ''' <summary>
     ''' Same filter rules as GetDataSetLike, with the ORDER BY appended after the WHERE clause.
     ''' </summary>
-    Friend Overloads Shared Function GetDataSetLikeSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDsiItemTracking
+    Friend Shared Function GetDataSetLikeSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDsiItemTracking
         Try
             Dim lstPredicates As New List(Of String)
             Dim strSQL As String = "SELECT [ItemTrackingID], [ItemTrackingSerialNumber], [PalletID], [LotID], [IsInInventory], [InventoryID]" & " FROM [iItemTracking]"
@@ -92,7 +92,7 @@ Partial Friend NotInheritable Class clsDbiItemTracking
     ''' <summary>
     ''' Returns a data set whose table is empty when no row has this ID.
     ''' </summary>
-    Friend Overloads Shared Function GetDataSet(ByVal scConnection As SqlClient.SqlConnection, ByVal lngItemTrackingID As Int64) As clsDsiItemTracking
+    Friend Shared Function GetDataSet(ByVal scConnection As SqlClient.SqlConnection, ByVal lngItemTrackingID As Int64) As clsDsiItemTracking
 		Try
 			Dim strSQL As String = "SELECT [ItemTrackingID], [ItemTrackingSerialNumber], [PalletID], [LotID], [IsInInventory], [InventoryID]" & " FROM [iItemTracking] WHERE [ItemTrackingID] = @ItemTrackingID"
 
@@ -117,7 +117,7 @@ Partial Friend NotInheritable Class clsDbiItemTracking
     ''' The order is checked before the SQL is built, so no command is created for a rejected
     ''' clause.
     ''' </summary>
-    Friend Overloads Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal lngItemTrackingID As Int64) As clsDsiItemTracking
+    Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal lngItemTrackingID As Int64) As clsDsiItemTracking
         Try
             CheckOrderBy(strOrderBy)
             Dim strSQL As String = "SELECT [ItemTrackingID], [ItemTrackingSerialNumber], [PalletID], [LotID], [IsInInventory], [InventoryID]" & " FROM [iItemTracking] WHERE [ItemTrackingID] = @ItemTrackingID ORDER BY " & strOrderBy
@@ -142,7 +142,7 @@ Partial Friend NotInheritable Class clsDbiItemTracking
     ''' Same query and result as GetDataSet by ID, differing only in the method name in the error
     ''' text.
     ''' </summary>
-    Friend Overloads Shared Function GetRecord(ByVal scConnection As SqlClient.SqlConnection, ByVal lngItemTrackingID As Int64) As clsDsiItemTracking
+    Friend Shared Function GetRecord(ByVal scConnection As SqlClient.SqlConnection, ByVal lngItemTrackingID As Int64) As clsDsiItemTracking
 		Try
 			Dim strSQL As String = "SELECT [ItemTrackingID], [ItemTrackingSerialNumber], [PalletID], [LotID], [IsInInventory], [InventoryID]" & " FROM [iItemTracking] WHERE [ItemTrackingID] = @ItemTrackingID"
 
@@ -169,7 +169,7 @@ Partial Friend NotInheritable Class clsDbiItemTracking
     ''' <summary>
     ''' Exact-match filter: string values also use =, so wildcards in them are compared literally.
     ''' </summary>
-    Friend Overloads Shared Function GetRecord(ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDsiItemTracking
+    Friend Shared Function GetRecord(ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDsiItemTracking
 		Try
 			Dim lstPredicates As New List(Of String)
 			Dim strSQL As String = "SELECT [ItemTrackingID], [ItemTrackingSerialNumber], [PalletID], [LotID], [IsInInventory], [InventoryID]" & " FROM [iItemTracking]"
@@ -199,7 +199,7 @@ Partial Friend NotInheritable Class clsDbiItemTracking
     ''' <summary>
     ''' Same LIKE-for-strings rule as GetDataSetLike, without sorting.
     ''' </summary>
-    Friend Overloads Shared Function GetRecordLike(ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDsiItemTracking
+    Friend Shared Function GetRecordLike(ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDsiItemTracking
 		Try
 			Dim lstPredicates As New List(Of String)
 			Dim strSQL As String = "SELECT [ItemTrackingID], [ItemTrackingSerialNumber], [PalletID], [LotID], [IsInInventory], [InventoryID]" & " FROM [iItemTracking]"
@@ -241,7 +241,7 @@ Partial Friend NotInheritable Class clsDbiItemTracking
     ''' Reads the whole table with no ORDER BY and returns the first row the server sends. Which row
     ''' that is is not fixed.
     ''' </summary>
-    Friend Overloads Shared Function GetDataRow(ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction) As clsDriItemTracking
+    Friend Shared Function GetDataRow(ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction) As clsDriItemTracking
 		' Preset so an empty result returns Nothing instead of throwing.
 		GetDataRow = Nothing
 		Try
@@ -272,7 +272,7 @@ Partial Friend NotInheritable Class clsDbiItemTracking
     ''' Exact-match filter, returning the first matching row or Nothing. With no parameters it
     ''' behaves like the overload above.
     ''' </summary>
-    Friend Overloads Shared Function GetDataRow(ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDriItemTracking
+    Friend Shared Function GetDataRow(ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDriItemTracking
 		GetDataRow = Nothing
 		Try
 			Dim lstPredicates As New List(Of String)
@@ -305,7 +305,7 @@ Partial Friend NotInheritable Class clsDbiItemTracking
     ''' <summary>
     ''' LIKE filter for strings. When several rows match, the one returned depends on server order.
     ''' </summary>
-    Friend Overloads Shared Function GetDataRowLike(ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDriItemTracking
+    Friend Shared Function GetDataRowLike(ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDriItemTracking
 		GetDataRowLike = Nothing
 		Try
 			Dim lstPredicates As New List(Of String)
@@ -343,7 +343,7 @@ Partial Friend NotInheritable Class clsDbiItemTracking
     ''' <summary>
     ''' Returns Nothing when no row has this ID.
     ''' </summary>
-    Friend Overloads Shared Function GetDataRow(ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal lngItemTrackingID As Int64) As clsDriItemTracking
+    Friend Shared Function GetDataRow(ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal lngItemTrackingID As Int64) As clsDriItemTracking
 		GetDataRow = Nothing
 		Try
 			Dim strSQL As String = "SELECT [ItemTrackingID], [ItemTrackingSerialNumber], [PalletID], [LotID], [IsInInventory], [InventoryID]" & " FROM [iItemTracking] WHERE [ItemTrackingID] = @ItemTrackingID"
@@ -373,7 +373,7 @@ Partial Friend NotInheritable Class clsDbiItemTracking
     ''' <summary>
     ''' No filter: every row of the table is loaded into memory.
     ''' </summary>
-    Friend Overloads Shared Function GetDataTable(ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction) As clsDtiItemTracking
+    Friend Shared Function GetDataTable(ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction) As clsDtiItemTracking
 		Try
 			Dim strSQL As String = "SELECT [ItemTrackingID], [ItemTrackingSerialNumber], [PalletID], [LotID], [IsInInventory], [InventoryID]" & " FROM [iItemTracking]"
 
@@ -395,7 +395,7 @@ Partial Friend NotInheritable Class clsDbiItemTracking
     ''' <summary>
     ''' The order is validated before it is concatenated. This overload has no filter.
     ''' </summary>
-    Friend Overloads Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction) As clsDtiItemTracking
+    Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction) As clsDtiItemTracking
         Try
             CheckOrderBy(strOrderBy)
             Dim strSQL As String = "SELECT [ItemTrackingID], [ItemTrackingSerialNumber], [PalletID], [LotID], [IsInInventory], [InventoryID]" & " FROM [iItemTracking] ORDER BY " & strOrderBy
@@ -419,21 +419,5 @@ Partial Friend NotInheritable Class clsDbiItemTracking
 
 #End Region
 
-    ''' <summary>
-    ''' ORDER BY text cannot be sent as a parameter, so every Sort method runs it through this check
-    ''' before adding it to the SQL. Each item is a bare word or a [bracketed] name, optionally
-    ''' dotted, optionally followed by ASC or DESC. Items are separated by commas. For example,
-    ''' "[PalletID] DESC, LotID" passes, but "PalletID; x" or "PalletID)" throws.
-    ''' </summary>
-    Private Shared Sub CheckOrderBy(ByVal strOrderBy As String)
-        ' Bracketed parts may hold any character except [ and ], including spaces. Unbracketed
-        ' parts are limited to \w (letters, digits, underscore).
-        Const strItem As String = "(\[[^\[\]]+\]|\w+)(\.(\[[^\[\]]+\]|\w+))*(\s+(ASC|DESC))?"
-        ' Nothing throws here instead of matching. \z anchors at the true end of the string, so a
-        ' trailing newline fails. IgnoreCase lets asc/desc pass in lower case.
-        If strOrderBy Is Nothing OrElse Not Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^\s*" & strItem & "(\s*,\s*" & strItem & ")*\s*\z", Text.RegularExpressions.RegexOptions.IgnoreCase) Then
-            Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
-        End If
-    End Sub
 
 End Class

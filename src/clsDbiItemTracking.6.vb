@@ -20,31 +20,6 @@ Partial Friend NotInheritable Class clsDbiItemTracking
         Return Array.Exists(mastrColumns, Function(zstrColumn) String.Equals(zstrColumn, strName, StringComparison.OrdinalIgnoreCase))
     End Function
 
-    ''' <summary>
-    ''' Returns the sort expression when it only names columns of the iItemTracking table, each optionally followed by ASC or DESC.
-    ''' </summary>
-    Private Shared Function CheckOrderBy(ByVal strOrderBy As String) As String
-        ' An empty string or a trailing comma yields an empty part and throws, so there is no way
-        ' to ask for no sort here. A null sort expression fails on Split. Example: "LotID,
-        ' PalletID desc" splits into "LotID" and "PalletID desc", and both are accepted.
-        For Each zstrPart As String In strOrderBy.Split(","c)
-            ' Only spaces separate words. A tab leaves the column and direction as one word, which
-            ' then fails the column check.
-            Dim astrWords() As String = zstrPart.Trim.Split(New Char() {" "c}, StringSplitOptions.RemoveEmptyEntries)
-
-            ' Brackets are trimmed only for the lookup, so "[PalletID] DESC" passes and reaches
-            ' the SQL with its brackets. A third word after the column, as in "PalletID DESC X",
-            ' fails.
-            If astrWords.Length = 0 OrElse astrWords.Length > 2 OrElse Not IsColumn(astrWords(0).Trim("["c, "]"c)) OrElse _
-               (astrWords.Length = 2 AndAlso Not (astrWords(1).Equals("ASC", StringComparison.OrdinalIgnoreCase) OrElse astrWords(1).Equals("DESC", StringComparison.OrdinalIgnoreCase))) Then
-                Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
-            End If
-        Next
-
-        ' The caller's text is returned unchanged, not rebuilt, and is pasted straight into the
-        ' SQL. The checks above are the only thing keeping it to column names and ASC or DESC.
-        Return strOrderBy
-    End Function
 
 #Region "Methods"
 

@@ -211,7 +211,7 @@ Partial Friend NotInheritable Class clsDbiJob
     '''
     ''' <returns>A strongly typed dataset containing a single record from the iJob table.</returns>
     '''************************************************************************************************
-    Friend Overloads Shared Function GetRecord(ByVal lngJobID As Long) As clsDsiJob
+    Friend Shared Function GetRecord(ByVal lngJobID As Long) As clsDsiJob
 
         ' Same query and result as GetDataSet: a clsDsiJob whose iJob table holds the matching
         ' row, or no row if the ID does not exist.
@@ -310,7 +310,7 @@ Partial Friend NotInheritable Class clsDbiJob
     ''' returned.
     ''' </remarks>
     '''************************************************************************************************
-    Friend Overloads Shared Function GetRecord( _
+    Friend Shared Function GetRecord( _
        ByVal ParamArray aspParams() As SqlParameter _
     ) As clsDsiJob
 
@@ -444,7 +444,7 @@ Partial Friend NotInheritable Class clsDbiJob
     ''' returned.
     ''' </remarks>
     '''************************************************************************************************
-    Friend Overloads Shared Function GetRecordLike( _
+    Friend Shared Function GetRecordLike( _
        ByVal ParamArray aspParams() As SqlParameter _
     ) As clsDsiJob
 
@@ -576,7 +576,7 @@ Partial Friend NotInheritable Class clsDbiJob
     '''
     ''' <param name="scConnection">An open sql connection.</param>
     '''************************************************************************************************
-    Friend Overloads Shared Function GetDataRow( _
+    Friend Shared Function GetDataRow( _
        ByVal scConnection As SqlConnection _
     ) As clsDbiJob.clsDriJob
 
@@ -689,7 +689,7 @@ Partial Friend NotInheritable Class clsDbiJob
     ''' returned.
     ''' </remarks>
     '''************************************************************************************************
-    Friend Overloads Shared Function GetDataRow( _
+    Friend Shared Function GetDataRow( _
        ByVal scConnection As SqlConnection, _
        ByVal ParamArray aspParams() As SqlParameter _
     ) As clsDbiJob.clsDriJob
@@ -823,7 +823,7 @@ Partial Friend NotInheritable Class clsDbiJob
     ''' returned.
     ''' </remarks>
     '''************************************************************************************************
-    Friend Overloads Shared Function GetDataRowLike( _
+    Friend Shared Function GetDataRowLike( _
        ByVal scConnection As SqlConnection, _
        ByVal ParamArray aspParams() As SqlParameter _
     ) As clsDbiJob.clsDriJob
@@ -956,7 +956,7 @@ Partial Friend NotInheritable Class clsDbiJob
     ''' <param name="scConnection">An open sql connection.</param>
     ''' <param name="lngJobID">A value for the JobID field</param>
     '''************************************************************************************************
-    Friend Overloads Shared Function GetDataRow( _
+    Friend Shared Function GetDataRow( _
        ByVal scConnection As SqlConnection, _
        ByVal lngJobID As Long _
     ) As clsDbiJob.clsDriJob
@@ -1061,7 +1061,7 @@ Partial Friend NotInheritable Class clsDbiJob
     '''
     ''' <param name="scConnection">An open sql connection.</param>
     '''************************************************************************************************
-    Friend Overloads Shared Function GetDataTable( _
+    Friend Shared Function GetDataTable( _
        ByVal scConnection As SqlConnection _
     ) As clsDbiJob.clsDtiJob
 
@@ -1225,7 +1225,7 @@ Partial Friend NotInheritable Class clsDbiJob
     ''' returned.
     ''' </remarks>
     '''************************************************************************************************
-    Friend Overloads Shared Function GetDataTable( _
+    Friend Shared Function GetDataTable( _
        ByVal scConnection As SqlConnection, _
        ByVal ParamArray aspParams() As SqlParameter _
     ) As clsDbiJob.clsDtiJob

@@ -8,7 +8,7 @@ Partial Friend NotInheritable Class clsDbiJobContactType
 ''' compared with LIKE and other values with equality. With no parameters, the whole table is
 ''' returned.
 ''' </summary>
-Friend Overloads Shared Function GetDataSetLikeSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDsiJobContactType
+Friend Shared Function GetDataSetLikeSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDsiJobContactType
 	Try
 		'Create a parameter list
 		Dim alParams As New List(Of String)
@@ -61,7 +61,7 @@ End Function
 ''' Returns a typed dataset holding the row with this identifier, or an empty table when no row
 ''' matches.
 ''' </summary>
-Friend Overloads Shared Function GetDataSet(ByVal scConnection As SqlConnection, ByVal guidJobContactTypeID As Guid) As clsDsiJobContactType
+Friend Shared Function GetDataSet(ByVal scConnection As SqlConnection, ByVal guidJobContactTypeID As Guid) As clsDsiJobContactType
 	Try
 		Dim strSelect As String = "SELECT [JobContactTypeID], [JobContactTypeDescription], [JobContactTypeIsActive] FROM [iJobContactType] WHERE [JobContactTypeID] = @JobContactTypeID"
 
@@ -83,7 +83,7 @@ End Function
 ''' <summary>
 ''' Same as GetDataSet by identifier, with the result sorted by a checked strOrderBy.
 ''' </summary>
-Friend Overloads Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal guidJobContactTypeID As Guid) As clsDsiJobContactType
+Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal guidJobContactTypeID As Guid) As clsDsiJobContactType
 	Try
 		CheckJobContactTypeOrderBy(strOrderBy)
 		Dim strSelect As String = "SELECT [JobContactTypeID], [JobContactTypeDescription], [JobContactTypeIsActive] FROM [iJobContactType] WHERE [JobContactTypeID] = @JobContactTypeID ORDER BY " & strOrderBy
@@ -110,7 +110,7 @@ End Function
 	''' Reads the record with this identifier into a typed dataset. The table is empty when the
 	''' identifier is not found.
 	''' </summary>
-	Friend Overloads Shared Function GetRecord( _
+	Friend Shared Function GetRecord( _
 				ByVal scConnection As SqlConnection, _
 				ByVal guidJobContactTypeID As Guid _
 						) As clsDsiJobContactType
@@ -136,7 +136,7 @@ End Function
 	''' Returns rows that equal every parameter value, strings included. No LIKE matching is done
 	''' here.
 	''' </summary>
-	Friend Overloads Shared Function GetRecord(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDsiJobContactType
+	Friend Shared Function GetRecord(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDsiJobContactType
 		Try
 			'Create a parameter list
 			Dim alParams As New List(Of String)
@@ -169,7 +169,7 @@ End Function
 	''' <summary>
 	''' Same as GetRecord, except that string values are matched with LIKE.
 	''' </summary>
-	Friend Overloads Shared Function GetRecordLike(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDsiJobContactType
+	Friend Shared Function GetRecordLike(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDsiJobContactType
 		Try
 			'Create a parameter list
 			Dim alParams As New List(Of String)
@@ -210,7 +210,7 @@ End Function
 ''' Returns the first row of the table, or Nothing when the table is empty. The query has no ORDER
 ''' BY, so which row comes first is not fixed.
 ''' </summary>
-Friend Overloads Shared Function GetDataRow(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As clsDriJobContactType
+Friend Shared Function GetDataRow(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As clsDriJobContactType
 	Dim driData As clsDriJobContactType = Nothing
 	Try
 		Dim strSelect As String = "SELECT [JobContactTypeID], [JobContactTypeDescription], [JobContactTypeIsActive] FROM [iJobContactType]"
@@ -239,7 +239,7 @@ End Function
 ''' Returns the first row equal to every parameter value, or Nothing when no row matches. With no
 ''' parameters, this is the first row of the whole table.
 ''' </summary>
-Friend Overloads Shared Function GetDataRow(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDriJobContactType
+Friend Shared Function GetDataRow(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDriJobContactType
 	Dim driData As clsDriJobContactType = Nothing
 	Try
 		'Create a parameter list
@@ -278,7 +278,7 @@ End Function
 ''' Returns the first row matching the parameters, or Nothing when none match. String values are
 ''' matched with LIKE, other values with equality.
 ''' </summary>
-Friend Overloads Shared Function GetDataRowLike(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDriJobContactType
+Friend Shared Function GetDataRowLike(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDriJobContactType
 	Dim driData As clsDriJobContactType = Nothing
 	Try
 		'Create a parameter list
@@ -320,7 +320,7 @@ End Function
 	''' <summary>
 	''' Returns the row with this identifier, or Nothing when it does not exist.
 	''' </summary>
-	Friend Overloads Shared Function GetDataRow(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal guidJobContactTypeID As Guid) As clsDriJobContactType
+	Friend Shared Function GetDataRow(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal guidJobContactTypeID As Guid) As clsDriJobContactType
 		Dim driData As clsDriJobContactType = Nothing
 		Try
 			Dim strSelect As String = "SELECT [JobContactTypeID], [JobContactTypeDescription], [JobContactTypeIsActive] FROM [iJobContactType] WHERE [JobContactTypeID] = @JobContactTypeID"
@@ -350,7 +350,7 @@ End Function
 ''' <summary>
 ''' Returns every row of the table, unsorted, within the given transaction.
 ''' </summary>
-Friend Overloads Shared Function GetDataTable(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As clsDtiJobContactType
+Friend Shared Function GetDataTable(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As clsDtiJobContactType
 	Try
 		Dim strSelect As String = "SELECT [JobContactTypeID], [JobContactTypeDescription], [JobContactTypeIsActive] FROM [iJobContactType]"
 
@@ -371,7 +371,7 @@ End Function
 ''' Returns every row sorted by strOrderBy. The sort text is checked before it is concatenated into
 ''' the query.
 ''' </summary>
-Friend Overloads Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As clsDtiJobContactType
+Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As clsDtiJobContactType
 	Try
 		CheckJobContactTypeOrderBy(strOrderBy)
 		Dim strSelect As String = "SELECT [JobContactTypeID], [JobContactTypeDescription], [JobContactTypeIsActive] FROM [iJobContactType] ORDER BY " & strOrderBy
@@ -393,7 +393,7 @@ End Function
 ''' Returns every row equal to all of the parameter values. Strings are compared exactly, not with
 ''' LIKE.
 ''' </summary>
-Friend Overloads Shared Function GetDataTable(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDtiJobContactType
+Friend Shared Function GetDataTable(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDtiJobContactType
 	Try
 		'Create a parameter list
 		Dim alParams As New List(Of String)

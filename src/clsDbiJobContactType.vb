@@ -618,7 +618,7 @@ Partial Friend NotInheritable Class clsDbiJobContactType
 
     ' "GetDataRow" method. Call this method within your functions. 
     ' It returns a typed data row or nothing.
-    Friend Overloads Shared Function GetDataRow() As clsDriJobContactType
+    Friend Shared Function GetDataRow() As clsDriJobContactType
         ' Stays Nothing unless a row is read, so an empty table returns Nothing.
         Dim driJobContactType As clsDriJobContactType = Nothing
 

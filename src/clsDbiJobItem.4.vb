@@ -273,7 +273,7 @@ Partial Friend NotInheritable Class clsDbiJobItem
     ' Description:  This function will return the first object found in the [iJobItem] table 
     ' in a the collection object.
     ' *************************************************************************************
-    Friend Shared Overloads Function GetDataRow(ByVal scConnection As SqlConnection, _
+    Friend Shared Function GetDataRow(ByVal scConnection As SqlConnection, _
     ByVal stTransaction As SqlTransaction) As clsDriJobItem
 
         ' stTransaction may be Nothing only when scConnection has no open transaction. Otherwise
@@ -325,7 +325,7 @@ Partial Friend NotInheritable Class clsDbiJobItem
     ' Description:  This function will return the first object found in the [iJobItem] table 
     ' that matches the passed parameters. 
     ' *************************************************************************************
-    Friend Shared Overloads Function GetDataRow(ByVal scConnection As SqlConnection, _
+    Friend Shared Function GetDataRow(ByVal scConnection As SqlConnection, _
     ByVal stTransaction As SqlTransaction, _
     ByVal ParamArray aspParams() As SqlParameter) As clsDriJobItem
 
@@ -395,7 +395,7 @@ Partial Friend NotInheritable Class clsDbiJobItem
     ' that matches the passed parameters. Will use the LIKE search function; therefore, 
     ' the wildcard character (%) must be used in the passed parameter value.
     ' *************************************************************************************
-    Friend Shared Overloads Function GetDataRowLike(ByVal scConnection As SqlConnection, _
+    Friend Shared Function GetDataRowLike(ByVal scConnection As SqlConnection, _
     ByVal stTransaction As SqlTransaction, _
     ByVal ParamArray aspParams() As SqlParameter) As clsDriJobItem
 
@@ -469,7 +469,7 @@ Partial Friend NotInheritable Class clsDbiJobItem
     ' Description:  This function will return the first object found in the [iJobItem] table 
     ' by primary key. 
     ' *************************************************************************************
-    Friend Shared Overloads Function GetDataRow(ByVal scConnection As SqlConnection, _
+    Friend Shared Function GetDataRow(ByVal scConnection As SqlConnection, _
     ByVal stTransaction As SqlTransaction, _
     ByVal lngJobItemID As Int64) As clsDriJobItem
 
@@ -522,7 +522,7 @@ Partial Friend NotInheritable Class clsDbiJobItem
     ' Description: This function will recurn a data table object containing all records 
     ' from the [iJobItem] table.
     ' *************************************************************************************
-    Friend Shared Overloads Function GetDataTable(ByVal scConnection As SqlConnection, _
+    Friend Shared Function GetDataTable(ByVal scConnection As SqlConnection, _
     ByVal stTransaction As SqlTransaction) As clsDtiJobItem
 
         Dim strSQL As String
@@ -562,7 +562,7 @@ Partial Friend NotInheritable Class clsDbiJobItem
     ' Description: This function will recurn a data table object containing all records 
     ' from the [iJobItem] table.
     ' *************************************************************************************
-    Friend Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, _
+    Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, _
     ByVal stTransaction As SqlTransaction) As clsDtiJobItem
 
         Dim strSQL As String
@@ -602,7 +602,7 @@ Partial Friend NotInheritable Class clsDbiJobItem
     ' Description:  This function will recurn a datatable containing all records found in 
     ' the [iJobItem] table that match the passed parameters.
     ' *************************************************************************************
-    Friend Shared Overloads Function GetDataTable(ByVal scConnection As SqlConnection, _
+    Friend Shared Function GetDataTable(ByVal scConnection As SqlConnection, _
     ByVal stTransaction As SqlTransaction, _
     ByVal ParamArray aspParams() As SqlParameter) As clsDtiJobItem
 
@@ -663,7 +663,7 @@ Partial Friend NotInheritable Class clsDbiJobItem
     ' Description:  This function will recurn a datatable containing all records found in 
     ' the [iJobItem] table that match the passed parameters.
     ' *************************************************************************************
-    Friend Shared Overloads Function GetDataTableSort(strOrderBy As String, _
+    Friend Shared Function GetDataTableSort(strOrderBy As String, _
     ByVal scConnection As SqlConnection, _
     ByVal stTransaction As SqlTransaction, _
     ByVal ParamArray aspParams() As SqlParameter) As clsDtiJobItem
@@ -731,7 +731,7 @@ Partial Friend NotInheritable Class clsDbiJobItem
     ' function; therefore, the wildcard character (%) must be used in the passed parameter 
     ' value.
     ' *************************************************************************************
-    Friend Shared Overloads Function GetDataTableLike(ByVal scConnection As SqlConnection, _
+    Friend Shared Function GetDataTableLike(ByVal scConnection As SqlConnection, _
     ByVal stTransaction As SqlTransaction, _
     ByVal ParamArray aspParams() As SqlParameter) As clsDtiJobItem
 

@@ -145,7 +145,7 @@ Partial Friend NotInheritable Class clsDbiKitItems
     ''' <summary>
     ''' Exact match on the key. A key with no record gives a data set with no rows, not an error.
     ''' </summary>
-    Friend Overloads Shared Function GetDataSet(ByVal lngKitItemID As Long) As clsDsiKitItems
+    Friend Shared Function GetDataSet(ByVal lngKitItemID As Long) As clsDsiKitItems
 
         Try
 
@@ -183,7 +183,7 @@ Partial Friend NotInheritable Class clsDbiKitItems
     ''' The sort string comes first here, before the key. It is checked before the connection is
     ''' opened.
     ''' </summary>
-    Friend Overloads Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal lngKitItemID As Long) As clsDsiKitItems
+    Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal lngKitItemID As Long) As clsDsiKitItems
 
         Try
 
@@ -368,7 +368,7 @@ Partial Friend NotInheritable Class clsDbiKitItems
     ''' The caller owns the connection, and it is not disposed here. Fill opens it if it is closed
     ''' and closes it again afterwards.
     ''' </summary>
-    Friend Overloads Shared Function GetDataRow(ByVal scConnection As SqlConnection) As clsDriKitItems
+    Friend Shared Function GetDataRow(ByVal scConnection As SqlConnection) As clsDriKitItems
 
         Dim driKitItems As clsDriKitItems = Nothing
 
@@ -409,7 +409,7 @@ Partial Friend NotInheritable Class clsDbiKitItems
     ''' Follows the same connection rules as the overload above, and every value, strings included,
     ''' is compared with "=".
     ''' </summary>
-    Friend Overloads Shared Function GetDataRow(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDriKitItems
+    Friend Shared Function GetDataRow(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDriKitItems
 
         Dim driKitItems As clsDriKitItems = Nothing
 
@@ -466,7 +466,7 @@ Partial Friend NotInheritable Class clsDbiKitItems
     ''' Strings match with LIKE as in GetDataSetLike. The result is the first matching row, or
     ''' Nothing when none match.
     ''' </summary>
-    Friend Overloads Shared Function GetDataRowLike(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDriKitItems
+    Friend Shared Function GetDataRowLike(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDriKitItems
 
         Dim driKitItems As clsDriKitItems = Nothing
 
@@ -524,7 +524,7 @@ Partial Friend NotInheritable Class clsDbiKitItems
     ''' <summary>
     ''' Returns Nothing when no row has the key.
     ''' </summary>
-    Friend Overloads Shared Function GetDataRow(ByVal scConnection As SqlConnection, ByVal lngKitItemID As Long) As clsDriKitItems
+    Friend Shared Function GetDataRow(ByVal scConnection As SqlConnection, ByVal lngKitItemID As Long) As clsDriKitItems
 
         Dim driKitItems As clsDriKitItems = Nothing
 

@@ -11,7 +11,7 @@ Partial Friend NotInheritable Class clsDbiKitItems
     '''<param name="aspParams">Zero or more SqlParameter objects used to filter rows.</param>
     '''<param name="scConnection">A SqlConnection to the database.</param>
     '''<returns>The iKitItems data in a standard iKitItemsDataTable.</returns>
-    Friend Overloads Shared Function GetDataTable(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDtiKitItems
+    Friend Shared Function GetDataTable(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDtiKitItems
         Try
             Dim sbSelect As New List(Of String)
             Dim strSelect As String = _
@@ -68,7 +68,7 @@ Partial Friend NotInheritable Class clsDbiKitItems
     '''<param name="strOrderBy">A comma-delimited list of column names
     ''' on which to sort.</param>
     '''<returns>The iKitItems data in a standard iKitItemsDataTable.</returns>
-    Friend Overloads Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDtiKitItems
+    Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDtiKitItems
         Try
             Dim sbSelect As New List(Of String)
             Dim strSelect As String = _
@@ -115,7 +115,7 @@ Partial Friend NotInheritable Class clsDbiKitItems
     '''<param name="aspParams">Zero or more SqlParameter objects used to filter rows.</param>
     '''<param name="scConnection">A SqlConnection to the database.</param>
     '''<returns>The iKitItems data in a standard iKitItemsDataTable.</returns>
-    Friend Overloads Shared Function GetDataTableLike(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDtiKitItems
+    Friend Shared Function GetDataTableLike(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDtiKitItems
         Try
             Dim sbSelect As New List(Of String)
             Dim strSelect As String = _
@@ -166,7 +166,7 @@ Partial Friend NotInheritable Class clsDbiKitItems
     '''<param name="aspParams">Zero or more SqlParameter objects used to filter rows.</param>
     '''<param name="scConnection">A SqlConnection to the database.</param>
     '''<returns>The iKitItems data in a standard iKitItemsDataTable.</returns>
-    Friend Overloads Shared Function GetDataTableLikeSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDtiKitItems
+    Friend Shared Function GetDataTableLikeSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDtiKitItems
         Try
             Dim sbSelect As New List(Of String)
             Dim strSelect As String = _
@@ -214,7 +214,7 @@ Partial Friend NotInheritable Class clsDbiKitItems
     '''<param name="lngKitItemID">The value for the KitItemID column.</param>
     '''<param name="scConnection">A SqlConnection to the database.</param>
     '''<returns>The row in a standard iKitItemsDataTable.</returns>
-    Friend Overloads Shared Function GetDataTable(ByVal scConnection As SqlConnection, ByVal lngKitItemID As Int64) As clsDtiKitItems
+    Friend Shared Function GetDataTable(ByVal scConnection As SqlConnection, ByVal lngKitItemID As Int64) As clsDtiKitItems
         Try
             ' This is a fixed query. The ID is always sent as a parameter and never placed in the
             ' text.
@@ -250,7 +250,7 @@ Partial Friend NotInheritable Class clsDbiKitItems
     '''<param name="strOrderBy">A comma-delimited list of column names
     ''' on which to sort.</param>
     '''<returns>The row in a standard iKitItemsDataTable.</returns>
-    Friend Overloads Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal lngKitItemID As Int64) As clsDtiKitItems
+    Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal lngKitItemID As Int64) As clsDtiKitItems
         Try
             ' CheckOrderBy runs while the string is built, so a bad sort list throws before the
             ' command exists and reaches the caller wrapped.
@@ -281,7 +281,7 @@ Partial Friend NotInheritable Class clsDbiKitItems
     '''<summary>Get the rows for the current select.</summary>
     '''<param name="scConnection">A SqlConnection to the database.</param>
     '''<returns>The iKitItems data in a standard iKitItemsDataSet.</returns>
-    Friend Overloads Shared Function GetDataSet(ByVal scConnection As SqlConnection) As clsDsiKitItems
+    Friend Shared Function GetDataSet(ByVal scConnection As SqlConnection) As clsDsiKitItems
         Try
             ' There is no filter, so every row in iKitItems is loaded.
             Const strSelect As String = _
@@ -313,7 +313,7 @@ Partial Friend NotInheritable Class clsDbiKitItems
     '''<param name="strOrderBy">A comma-delimited list of column names
     ''' on which to sort.</param>
     '''<returns>The iKitItems data in a standard iKitItemsDataSet.</returns>
-    Friend Overloads Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection) As clsDsiKitItems
+    Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection) As clsDsiKitItems
         Try
             ' The sort list is checked before the query runs, and an invalid one reaches the
             ' caller wrapped.
@@ -345,7 +345,7 @@ Partial Friend NotInheritable Class clsDbiKitItems
     '''<param name="aspParams">Zero or more SqlParameter objects used to filter rows.</param>
     '''<param name="scConnection">A SqlConnection to the database.</param>
     '''<returns>The iKitItems data in a standard iKitItemsDataSet.</returns>
-    Friend Overloads Shared Function GetDataSet(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDsiKitItems
+    Friend Shared Function GetDataSet(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDsiKitItems
         Try
             Dim sbSelect As New List(Of String)
             Dim strSelect As String = _
@@ -392,7 +392,7 @@ Partial Friend NotInheritable Class clsDbiKitItems
     '''<param name="strOrderBy">A comma-delimited list of column names
     ''' on which to sort.</param>
     '''<returns>The iKitItems data in a standard iKitItemsDataSet.</returns>
-    Friend Overloads Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDsiKitItems
+    Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDsiKitItems
         Try
             Dim sbSelect As New List(Of String)
             Dim strSelect As String = _
@@ -436,7 +436,7 @@ Partial Friend NotInheritable Class clsDbiKitItems
     '''<param name="aspParams">Zero or more SqlParameter objects used to filter rows.</param>
     '''<param name="scConnection">A SqlConnection to the database.</param>
     '''<returns>The iKitItems data in a standard iKitItemsDataSet.</returns>
-    Friend Overloads Shared Function GetDataSetLike(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDsiKitItems
+    Friend Shared Function GetDataSetLike(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDsiKitItems
         Try
             Dim sbSelect As New List(Of String)
             Dim strSelect As String = _
@@ -485,7 +485,7 @@ Partial Friend NotInheritable Class clsDbiKitItems
     '''<param name="aspParams">Zero or more SqlParameter objects used to filter rows.</param>
     '''<param name="scConnection">A SqlConnection to the database.</param>
     '''<returns>The iKitItems data in a standard iKitItemsDataSet.</returns>
-    Friend Overloads Shared Function GetDataSetLikeSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDsiKitItems
+    Friend Shared Function GetDataSetLikeSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDsiKitItems
         Try
             Dim sbSelect As New List(Of String)
             Dim strSelect As String = _
@@ -533,7 +533,7 @@ Partial Friend NotInheritable Class clsDbiKitItems
     '''<param name="lngKitItemID">The value for the KitItemID column.</param>
     '''<param name="scConnection">A SqlConnection to the database.</param>
     '''<returns>The row in a standard iKitItemsDataSet.</returns>
-    Friend Overloads Shared Function GetDataSet(ByVal scConnection As SqlConnection, ByVal lngKitItemID As Int64) As clsDsiKitItems
+    Friend Shared Function GetDataSet(ByVal scConnection As SqlConnection, ByVal lngKitItemID As Int64) As clsDsiKitItems
         Try
             Const strSelect As String = _
                     "SELECT [KitItemID], [KitID], [ItemID], [KitItemQuantity] " & _
@@ -566,7 +566,7 @@ Partial Friend NotInheritable Class clsDbiKitItems
     '''<param name="strOrderBy">A comma-delimited list of column names
     ''' on which to sort.</param>
     '''<returns>The row in a standard iKitItemsDataSet.</returns>
-    Friend Overloads Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal lngKitItemID As Int64) As clsDsiKitItems
+    Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal lngKitItemID As Int64) As clsDsiKitItems
         Try
             ' The sort list is checked while the string is built, before any command is created.
             Dim strSelect As String = _
@@ -595,51 +595,6 @@ Partial Friend NotInheritable Class clsDbiKitItems
         End Try
     End Function
 
-    '''<summary>Make sure a sort list names only columns of the table,
-    ''' each optionally followed by ASC or DESC.</summary>
-    '''<param name="strOrderBy">A comma-delimited list of column names
-    ''' on which to sort.</param>
-    '''<returns>The sort list, unchanged.</returns>
-    Private Shared Function CheckOrderBy(ByVal strOrderBy As String) As String
-        ' These names must match the SELECT lists in this class. The ORDER BY text goes into the
-        ' query as written, and a parameter cannot stand for a column name.
-        Dim astrColumns() As String = {"KitItemID", "KitID", "ItemID", "KitItemQuantity"}
-        ' Every comma-separated part must pass. An empty list gives one empty part and so fails.
-        ' For example, "KitID, [ItemID] desc" checks "KitID" and then "ItemID".
-        For Each strPart As String In Split(strOrderBy, ",")
-            Dim strColumn As String = Trim(strPart)
-            ' Only one trailing direction word is removed, and it must follow a space. "KitID
-            ' DESC" (10 characters) loses 5 and leaves "KitID". "KitIDDESC" is compared whole and
-            ' fails.
-            If strColumn.EndsWith(" DESC", StringComparison.OrdinalIgnoreCase) Then
-                strColumn = Trim(strColumn.Substring(0, strColumn.Length - 5))
-            ElseIf strColumn.EndsWith(" ASC", StringComparison.OrdinalIgnoreCase) Then
-                strColumn = Trim(strColumn.Substring(0, strColumn.Length - 4))
-            End If
-            ' A bracketed name such as "[KitID]" is compared without its brackets. A bracket on
-            ' only one side stays in place and fails the match.
-            If strColumn.Length >= 2 AndAlso strColumn.StartsWith("[") AndAlso strColumn.EndsWith("]") Then
-                strColumn = strColumn.Substring(1, strColumn.Length - 2)
-            End If
-            Dim blnFound As Boolean = False
-            For Each strAllowed As String In astrColumns
-                ' The match ignores case, so "kitid" passes and is sent to the server spelled that
-                ' way.
-                If String.Equals(strAllowed, strColumn, StringComparison.OrdinalIgnoreCase) Then
-                    blnFound = True
-                    Exit For
-                End If
-            Next
-            ' This exception is raised inside the caller's Try, so callers receive it wrapped in a
-            ' second ApplicationException.
-            If Not blnFound Then
-                Throw New ApplicationException("Invalid sort column. Sort: " & strOrderBy)
-            End If
-        Next
-        ' The caller's own text is returned, not a rebuilt one, so the query receives exactly the
-        ' checked string, including brackets and direction words.
-        Return strOrderBy
-    End Function
 
 #End Region
 

@@ -566,23 +566,6 @@ Partial Friend NotInheritable Class clsDbiLocation
 
 #Region "Private Methods"
 
-    ' Accepts only comma-separated column names, optionally bracketed or qualified, each with an optional ASC/DESC
-    Private Shared Function CheckOrderBy(ByVal strOrderBy As String) As String
-        ' A null or empty sort is returned unchanged without being checked.
-        If String.IsNullOrEmpty(strOrderBy) Then Return strOrderBy
-        Dim strItem As String
-        ' Splitting on commas means each sort key is validated on its own, and a single bad key
-        ' rejects the whole expression.
-        For Each strItem In strOrderBy.Split(","c)
-            ' Each piece must be a plain or bracketed name, optionally dot-qualified, with an
-            ' optional ASC or DESC in any case. For example "dbo.[iLocation].LocationName desc,
-            ' SiteID" passes, while "LEN(LocationName)" or "LocationName + 1" throws.
-            If Not Regex.IsMatch(strItem, "^\s*(\[[^\]]+\]|[A-Za-z_][A-Za-z0-9_]*)(\.(\[[^\]]+\]|[A-Za-z_][A-Za-z0-9_]*))*(\s+(ASC|DESC))?\s*$", RegexOptions.IgnoreCase) Then
-                Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
-            End If
-        Next
-        Return strOrderBy
-    End Function
 
 #End Region
 

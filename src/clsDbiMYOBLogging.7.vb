@@ -15,7 +15,7 @@ Partial Friend NotInheritable Class clsDbiMYOBLogging
     ''' Returns every row of iMYOBLogging ordered by strOrderBy. The sort text is spliced into the
     ''' SQL, so it is checked before the command is built.
     ''' </summary>
-    Friend Overloads Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction) As clsDtiMYOBLogging
+    Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction) As clsDtiMYOBLogging
         Dim dtResult As clsDtiMYOBLogging
         Try
             ' Only letters, digits, underscore, whitespace, brackets, commas and dots pass. For
@@ -46,7 +46,7 @@ Partial Friend NotInheritable Class clsDbiMYOBLogging
     ''' Exact-match filter. Each parameter name doubles as a column name, and all conditions are
     ''' joined with AND. Calling with no parameters returns the whole table.
     ''' </summary>
-    Friend Overloads Shared Function GetDataTable(ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDtiMYOBLogging
+    Friend Shared Function GetDataTable(ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDtiMYOBLogging
         Dim dtResult As clsDtiMYOBLogging
         Try
             Dim lstWhere As New List(Of String)
@@ -84,7 +84,7 @@ Partial Friend NotInheritable Class clsDbiMYOBLogging
     ''' <summary>
     ''' Combines the exact-match filter with a caller-supplied ORDER BY.
     ''' </summary>
-    Friend Overloads Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDtiMYOBLogging
+    Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDtiMYOBLogging
         Dim dtResult As clsDtiMYOBLogging
         Try
             Dim lstWhere As New List(Of String)
@@ -116,7 +116,7 @@ Partial Friend NotInheritable Class clsDbiMYOBLogging
     ''' <summary>
     ''' Partial-match filter. String values are compared with LIKE, and all other values with "=".
     ''' </summary>
-    Friend Overloads Shared Function GetDataTableLike(ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDtiMYOBLogging
+    Friend Shared Function GetDataTableLike(ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDtiMYOBLogging
         Dim dtResult As clsDtiMYOBLogging
         Try
             Dim lstWhere As New List(Of String)
@@ -153,7 +153,7 @@ Partial Friend NotInheritable Class clsDbiMYOBLogging
     ''' <summary>
     ''' Same as GetDataTableLike, followed by a checked ORDER BY.
     ''' </summary>
-    Friend Overloads Shared Function GetDataTableLikeSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDtiMYOBLogging
+    Friend Shared Function GetDataTableLikeSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDtiMYOBLogging
         Dim dtResult As clsDtiMYOBLogging
         Try
             Dim lstWhere As New List(Of String)
@@ -189,7 +189,7 @@ Partial Friend NotInheritable Class clsDbiMYOBLogging
     ''' pending local transaction, SqlClient refuses to run the command. Pass the open transaction
     ''' in that case.
     ''' </summary>
-    Friend Overloads Shared Function GetDataTable(ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal guidiMYOBLoggingID As Guid) As clsDtiMYOBLogging
+    Friend Shared Function GetDataTable(ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal guidiMYOBLoggingID As Guid) As clsDtiMYOBLogging
         Dim dtResult As clsDtiMYOBLogging
         Try
             Dim strSQL As String = "SELECT [iMYOBLoggingID], [MYOBLoggingDate], [MYOBLoggingType], [MYOBLoggingCode], [MYOBLoggingDescription], [MYOBLoggingAmount], [MYOBLoggingUser], [MYOBLoggingError], [MYOBLoggingReceivedItemID] FROM [iMYOBLogging] WHERE [iMYOBLoggingID] = @iMYOBLoggingID"
@@ -213,7 +213,7 @@ Partial Friend NotInheritable Class clsDbiMYOBLogging
     ''' Lookup by ID with a sort. The sort is checked first, so an invalid expression fails before
     ''' the command is created.
     ''' </summary>
-    Friend Overloads Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal guidiMYOBLoggingID As Guid) As clsDtiMYOBLogging
+    Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal guidiMYOBLoggingID As Guid) As clsDtiMYOBLogging
         Dim dtResult As clsDtiMYOBLogging
         Try
             If Not Regex.IsMatch(If(strOrderBy, ""), "^[\w\s\[\],\.]+$") Then Throw New ArgumentException("Invalid sort expression.", "strOrderBy")
@@ -240,7 +240,7 @@ Partial Friend NotInheritable Class clsDbiMYOBLogging
     ''' <summary>
     ''' Data set variant that returns all rows in a clsDsiMYOBLogging.
     ''' </summary>
-    Friend Overloads Shared Function GetDataSet(ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction) As clsDsiMYOBLogging
+    Friend Shared Function GetDataSet(ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction) As clsDsiMYOBLogging
         Dim dsResult As clsDsiMYOBLogging
         Try
             Dim strSQL As String = "SELECT [iMYOBLoggingID], [MYOBLoggingDate], [MYOBLoggingType], [MYOBLoggingCode], [MYOBLoggingDescription], [MYOBLoggingAmount], [MYOBLoggingUser], [MYOBLoggingError], [MYOBLoggingReceivedItemID] FROM [iMYOBLogging]"
@@ -264,7 +264,7 @@ Partial Friend NotInheritable Class clsDbiMYOBLogging
     ''' <summary>
     ''' Data set variant of GetDataTableSort, with the same rules for the sort text.
     ''' </summary>
-    Friend Overloads Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction) As clsDsiMYOBLogging
+    Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction) As clsDsiMYOBLogging
         Dim dsResult As clsDsiMYOBLogging
         Try
             If Not Regex.IsMatch(If(strOrderBy, ""), "^[\w\s\[\],\.]+$") Then Throw New ArgumentException("Invalid sort expression.", "strOrderBy")
@@ -287,7 +287,7 @@ Partial Friend NotInheritable Class clsDbiMYOBLogging
     ''' Data set variant of the exact-match filter. Parameter names map to columns as in
     ''' GetDataTable.
     ''' </summary>
-    Friend Overloads Shared Function GetDataSet(ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDsiMYOBLogging
+    Friend Shared Function GetDataSet(ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDsiMYOBLogging
         Dim dsResult As clsDsiMYOBLogging
         Try
             Dim lstWhere As New List(Of String)
@@ -316,7 +316,7 @@ Partial Friend NotInheritable Class clsDbiMYOBLogging
     ''' Data set variant of the exact-match filter plus sort. The sort is checked after the WHERE
     ''' clause is built and before execution.
     ''' </summary>
-    Friend Overloads Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDsiMYOBLogging
+    Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDsiMYOBLogging
         Dim dsResult As clsDsiMYOBLogging
         Try
             Dim lstWhere As New List(Of String)
@@ -347,7 +347,7 @@ Partial Friend NotInheritable Class clsDbiMYOBLogging
     ''' Data set variant of GetDataTableLike. Only String values use LIKE, and the caller supplies
     ''' the wildcards.
     ''' </summary>
-    Friend Overloads Shared Function GetDataSetLike(ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDsiMYOBLogging
+    Friend Shared Function GetDataSetLike(ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDsiMYOBLogging
         Dim dsResult As clsDsiMYOBLogging
         Try
             Dim lstWhere As New List(Of String)

@@ -93,7 +93,7 @@ Partial Friend NotInheritable Class clsDbiMobileDevice
     ''' </summary>
     ''' <returns>Return single DataRow object or null reference (Nothing in VB).</returns>
     ''' <remarks>Always call within a Try/Catch block.</remarks>
-    Friend Overloads Shared Function GetDataRow() As clsDbiMobileDevice.clsDriMobileDevice
+    Friend Shared Function GetDataRow() As clsDbiMobileDevice.clsDriMobileDevice
         ' This stays Nothing when the table has no rows, and that is what is returned.
         Dim driData As clsDbiMobileDevice.clsDriMobileDevice = Nothing
         Dim strSql As String
@@ -165,7 +165,7 @@ Partial Friend NotInheritable Class clsDbiMobileDevice
     ''' </summary>
     ''' <returns>Return single DataRow object or null reference (Nothing in VB).</returns>
     ''' <remarks>Always call within a Try/Catch block.</remarks>
-    Friend Overloads Shared Function GetDataRow(ByVal ParamArray aspParams() As SqlParameter) As clsDbiMobileDevice.clsDriMobileDevice
+    Friend Shared Function GetDataRow(ByVal ParamArray aspParams() As SqlParameter) As clsDbiMobileDevice.clsDriMobileDevice
         ' This stays Nothing when no row matches the conditions.
         Dim driData As clsDbiMobileDevice.clsDriMobileDevice = Nothing
         ' The entries are joined with AND, so a row must meet every condition.
@@ -264,7 +264,7 @@ Partial Friend NotInheritable Class clsDbiMobileDevice
     ''' </summary>
     ''' <returns>Return single DataRow object or null reference (Nothing in VB).</returns>
     ''' <remarks>Always call within a Try/Catch block.</remarks>
-    Friend Overloads Shared Function GetDataRowLike(ByVal ParamArray aspParams() As SqlParameter) As clsDbiMobileDevice.clsDriMobileDevice
+    Friend Shared Function GetDataRowLike(ByVal ParamArray aspParams() As SqlParameter) As clsDbiMobileDevice.clsDriMobileDevice
         ' This stays Nothing when no row matches the conditions.
         Dim driData As clsDbiMobileDevice.clsDriMobileDevice = Nothing
         Dim listWhere As New List(Of String)
@@ -366,7 +366,7 @@ Partial Friend NotInheritable Class clsDbiMobileDevice
     ''' <param name="guidMobileDeviceID">Identifying value used to target Select call.</param>
     ''' <returns>Return single DataRow object or null reference (Nothing in VB).</returns>
     ''' <remarks>Always call within a Try/Catch block.</remarks>
-    Friend Overloads Shared Function GetDataRow(ByVal guidMobileDeviceID As System.Guid) As clsDbiMobileDevice.clsDriMobileDevice
+    Friend Shared Function GetDataRow(ByVal guidMobileDeviceID As System.Guid) As clsDbiMobileDevice.clsDriMobileDevice
         ' This stays Nothing when the key matches no row.
         Dim driData As clsDbiMobileDevice.clsDriMobileDevice = Nothing
         Dim strSql As String
@@ -443,7 +443,7 @@ Partial Friend NotInheritable Class clsDbiMobileDevice
     ''' </summary>
     ''' <returns>Return empty DataTable if no records found.</returns>
     ''' <remarks>Always call within a Try/Catch block.</remarks>
-    Friend Overloads Shared Function GetDataTable() As clsDbiMobileDevice.clsDtiMobileDevice
+    Friend Shared Function GetDataTable() As clsDbiMobileDevice.clsDtiMobileDevice
         ' The returned table is not disposed here; the caller owns it and disposes it.
         Dim dtiData As clsDbiMobileDevice.clsDtiMobileDevice
         Dim strSql As String
@@ -507,7 +507,7 @@ Partial Friend NotInheritable Class clsDbiMobileDevice
     ''' <param name="strOrderBy">ORDER BY clause to sort returned data.  Do not include the words "ORDER BY".</param>
     ''' <returns>Return empty DataTable if no records found.</returns>
     ''' <remarks>Always call within a Try/Catch block.</remarks>
-    Friend Overloads Shared Function GetDataTableSort(ByVal strOrderBy As String) As clsDbiMobileDevice.clsDtiMobileDevice
+    Friend Shared Function GetDataTableSort(ByVal strOrderBy As String) As clsDbiMobileDevice.clsDtiMobileDevice
         ' The returned table is not disposed here; the caller owns it and disposes it.
         Dim dtiData As clsDbiMobileDevice.clsDtiMobileDevice
         Dim strSql As String
@@ -582,7 +582,7 @@ Partial Friend NotInheritable Class clsDbiMobileDevice
     ''' <param name="aspParams">Array of Sql Parameters used to target Select call.</param>
     ''' <returns>Return empty DataTable if no records found.</returns>
     ''' <remarks>Always call within a Try/Catch block.</remarks>
-    Friend Overloads Shared Function GetDataTable(ByVal ParamArray aspParams() As SqlParameter) As _
+    Friend Shared Function GetDataTable(ByVal ParamArray aspParams() As SqlParameter) As _
         clsDbiMobileDevice.clsDtiMobileDevice
         ' The returned table is not disposed here; the caller owns it and disposes it.
         Dim dtiData As clsDbiMobileDevice.clsDtiMobileDevice
@@ -672,7 +672,7 @@ Partial Friend NotInheritable Class clsDbiMobileDevice
     ''' <param name="aspParams">Array of Sql Parameters used to target Select call.</param>
     ''' <returns>Return empty DataTable if no records found.</returns>
     ''' <remarks>Always call within a Try/Catch block.</remarks>
-    Friend Overloads Shared Function GetDataTableSort(ByVal strOrderBy As String, _
+    Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, _
         ByVal ParamArray aspParams() As SqlParameter) As clsDbiMobileDevice.clsDtiMobileDevice
         ' The returned table is not disposed here; the caller owns it and disposes it.
         Dim dtiData As clsDbiMobileDevice.clsDtiMobileDevice
@@ -773,7 +773,7 @@ Partial Friend NotInheritable Class clsDbiMobileDevice
     ''' <param name="aspParams">Array of Sql Parameters used to target Select call.</param>
     ''' <returns>Return empty DataTable if no records found.</returns>
     ''' <remarks>Always call within a Try/Catch block.</remarks>
-    Friend Overloads Shared Function GetDataTableLike(ByVal ParamArray aspParams() As SqlParameter) As _
+    Friend Shared Function GetDataTableLike(ByVal ParamArray aspParams() As SqlParameter) As _
         clsDbiMobileDevice.clsDtiMobileDevice
         ' The returned table is not disposed here; the caller owns it and disposes it.
         Dim dtiData As clsDbiMobileDevice.clsDtiMobileDevice
@@ -867,7 +867,7 @@ Partial Friend NotInheritable Class clsDbiMobileDevice
     ''' <param name="aspParams">Array of Sql Parameters used to target Select call.</param>
     ''' <returns>Return empty DataTable if no records found.</returns>
     ''' <remarks>Always call within a Try/Catch block.</remarks>
-    Friend Overloads Shared Function GetDataTableLikeSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As _
+    Friend Shared Function GetDataTableLikeSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As _
         SqlParameter) As clsDbiMobileDevice.clsDtiMobileDevice
         ' The returned table is not disposed here; the caller owns it and disposes it.
         Dim dtiData As clsDbiMobileDevice.clsDtiMobileDevice
@@ -971,7 +971,7 @@ Partial Friend NotInheritable Class clsDbiMobileDevice
     ''' <param name="guidMobileDeviceID">Identifying value used to target Select call.</param>
     ''' <returns>Return empty DataTable if no records found.</returns>
     ''' <remarks>Always call within a Try/Catch block.</remarks>
-    Friend Overloads Shared Function GetDataTable(ByVal guidMobileDeviceID As System.Guid) As _
+    Friend Shared Function GetDataTable(ByVal guidMobileDeviceID As System.Guid) As _
         clsDbiMobileDevice.clsDtiMobileDevice
         ' The returned table is not disposed here; the caller owns it and disposes it.
         Dim dtiData As clsDbiMobileDevice.clsDtiMobileDevice

@@ -15,7 +15,7 @@ Partial Friend NotInheritable Class clsDbiPickingList
 	' Returns a data readonly record entity based on parameter query with LIKE and wildcards
 	' NOTE: returns the first record it finds
 	'**********************************************************************
-	Friend Shared Overloads Function GetDataRowLike(ByVal ParamArray aspParams As SqlParameter()) As clsDriPickingList
+	Friend Shared Function GetDataRowLike(ByVal ParamArray aspParams As SqlParameter()) As clsDriPickingList
 
 		' Only String values are tested with LIKE. A Value of Nothing or DBNull is not a String,
 		' so it takes the "=" branch. A string holding no wildcard characters matches only the
@@ -136,7 +136,7 @@ Partial Friend NotInheritable Class clsDbiPickingList
 	'
 	' Returns a data readonly record entity based on its primary key
 	'**********************************************************************
-	Friend Shared Overloads Function GetDataRow(ByVal lngPickingListID As Long) As clsDriPickingList
+	Friend Shared Function GetDataRow(ByVal lngPickingListID As Long) As clsDriPickingList
 
 		' The key travels as a parameter, so no text from it enters the SQL string.
 		Dim strSQL As String
@@ -217,7 +217,7 @@ Partial Friend NotInheritable Class clsDbiPickingList
 	'
 	' Returns a data readonly table entity based on all records of its table.
 	'**********************************************************************
-	Friend Shared Overloads Function GetDataTable() As clsDtiPickingList
+	Friend Shared Function GetDataTable() As clsDtiPickingList
 
 		' With neither WHERE nor ORDER BY, all rows come back in no fixed order.
 		Dim strSQL As String
@@ -283,7 +283,7 @@ Partial Friend NotInheritable Class clsDbiPickingList
 	' Returns a data readonly table entity based on all records of 
 	' its table, sorted appropriately.
 	'**********************************************************************
-	Friend Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String) As clsDtiPickingList
+	Friend Shared Function GetDataTableSort(ByVal strOrderBy As String) As clsDtiPickingList
 
 		' CheckOrderBy runs while the SQL string is built, before the connection opens. An invalid
 		' sort therefore throws without any database call, wrapped by the catch below.
@@ -347,7 +347,7 @@ Partial Friend NotInheritable Class clsDbiPickingList
 	' More parameters would be required if the primary key consists of
 	' more than one field.
 	'**********************************************************************
-	Friend Shared Overloads Function GetDataTable(ByVal ParamArray aspParams As SqlParameter()) As clsDtiPickingList
+	Friend Shared Function GetDataTable(ByVal ParamArray aspParams As SqlParameter()) As clsDtiPickingList
 
 		' Every parameter here becomes an equality test, strings included. A % or _ in a string
 		' value is therefore matched as a literal character, not as a wildcard.
@@ -434,7 +434,7 @@ Partial Friend NotInheritable Class clsDbiPickingList
 	'
 	' An Order By parameter is also accepted.
 	'**********************************************************************
-	Friend Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, ByVal ParamArray aspParams As SqlParameter()) As clsDtiPickingList
+	Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal ParamArray aspParams As SqlParameter()) As clsDtiPickingList
 
 		' WHERE must come before ORDER BY, so the sort is appended only after the conditions. With
 		' no parameters, the whole table is sorted.
@@ -522,7 +522,7 @@ Partial Friend NotInheritable Class clsDbiPickingList
 	'
 	' Returns a data readonly table entity based on parameter query with LIKE and wildcards
 	'**********************************************************************
-	Friend Shared Overloads Function GetDataTableLike(ByVal ParamArray aspParams As SqlParameter()) As clsDtiPickingList
+	Friend Shared Function GetDataTableLike(ByVal ParamArray aspParams As SqlParameter()) As clsDtiPickingList
 
 		' Strings are tested with LIKE and other values with "=", as in GetDataRowLike, but every
 		' matching row is kept. No match yields an empty table, not Nothing.
@@ -616,7 +616,7 @@ Partial Friend NotInheritable Class clsDbiPickingList
 	'
 	' Returns a data readonly table entity based on parameter query with LIKE and wildcards
 	'**********************************************************************
-	Friend Shared Overloads Function GetDataTableLikeSort(ByVal strOrderBy As String, ByVal ParamArray aspParams As SqlParameter()) As clsDtiPickingList
+	Friend Shared Function GetDataTableLikeSort(ByVal strOrderBy As String, ByVal ParamArray aspParams As SqlParameter()) As clsDtiPickingList
 
 		' The wildcard conditions and the validated sort are combined in that order. The sort text
 		' is checked before anything is sent to the server.
@@ -714,7 +714,7 @@ Partial Friend NotInheritable Class clsDbiPickingList
 	' Returns a data readonly table entity based on the child foreign
 	' key parameters.
 	'**********************************************************************
-	Friend Overloads Shared Function GetDataTable(ByVal lngPickingListID As Long) As clsDtiPickingList
+	Friend Shared Function GetDataTable(ByVal lngPickingListID As Long) As clsDtiPickingList
 
 		' This is the same query as GetDataRow, but it returns the table itself. A key with no row
 		' gives an empty table, not Nothing.
@@ -784,7 +784,7 @@ Partial Friend NotInheritable Class clsDbiPickingList
 	' Returns a data readonly table entity based on the child foreign
 	' key parameters.
 	'**********************************************************************
-	Friend Overloads Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal lngPickingListID As Long) As clsDtiPickingList
+	Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal lngPickingListID As Long) As clsDtiPickingList
 
 		' The fixed key condition comes before the validated ORDER BY clause.
 		Dim strSQL As String
@@ -853,7 +853,7 @@ Partial Friend NotInheritable Class clsDbiPickingList
 	' Returns a data readonly set entity that may contain records
 	' from other tables depending on the join SQL.
 	'**********************************************************************
-	Friend Overloads Shared Function GetDataSet() As clsDsiPickingList
+	Friend Shared Function GetDataSet() As clsDsiPickingList
 
 		Dim strSQL As String
 		Dim sqlConn As SqlConnection
@@ -917,7 +917,7 @@ Partial Friend NotInheritable Class clsDbiPickingList
 	' Returns a data readonly set entity that may contain records
 	' from other tables depending on the join SQL.
 	'**********************************************************************
-	Friend Overloads Shared Function GetDataSetSort(ByVal strOrderBy As String) As clsDsiPickingList
+	Friend Shared Function GetDataSetSort(ByVal strOrderBy As String) As clsDsiPickingList
 
 		' The sort is validated before the connection opens, and the rows go to the set's
 		' "iPickingList" table.
@@ -983,7 +983,7 @@ Partial Friend NotInheritable Class clsDbiPickingList
 	' from other tables depending on the join SQL and a parameter
 	' query.
 	'**********************************************************************
-	Friend Overloads Shared Function GetDataSet(ByVal ParamArray aspParams As SqlParameter()) As clsDsiPickingList
+	Friend Shared Function GetDataSet(ByVal ParamArray aspParams As SqlParameter()) As clsDsiPickingList
 
 		' Every parameter here is an equality test, as in GetDataTable. With no parameters, the
 		' set receives the whole table.

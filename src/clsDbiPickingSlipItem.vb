@@ -376,7 +376,7 @@ Partial Friend NotInheritable Class clsDbiPickingSlipItem
     '   This function accepts no parameters, reads every record
     '   in the table and returns the first datarow
     '   (this is a VERY dangerous function to call)
-    Friend Overloads Shared Function GetDataRow() As clsDriPickingSlipItem
+    Friend Shared Function GetDataRow() As clsDriPickingSlipItem
         Try
             ' There is no WHERE and no ORDER BY here. The whole table is read, and which row comes
             ' first is up to the server.
@@ -407,7 +407,7 @@ Partial Friend NotInheritable Class clsDbiPickingSlipItem
     '   This function accepts several parameters and returns the first
     '   datarow of the records in the table that have matching fields
     '   to the parameters passed
-    Friend Overloads Shared Function GetDataRow(ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDriPickingSlipItem
+    Friend Shared Function GetDataRow(ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDriPickingSlipItem
         Dim strSQL As String
         Try
             Dim lstFilters As New List(Of String)

@@ -5,25 +5,6 @@ Partial Friend NotInheritable Class clsDbiPreBuiltTransfer
 
 #Region " Read Functions "
 
-    ' Accepts only a comma separated list of column names, each optionally
-    ' followed by ASC or DESC, so that the sort text can't alter the query
-    Private Shared Function CheckOrderBy(ByVal strOrderBy As String) As String
-        ' A sort term is an optional table prefix and a column, each a run of word characters with
-        ' optional brackets, then an optional ASC or DESC. For example "ItemID DESC,
-        ' [iPreBuiltTransfer].[PreBuiltQuantity]" passes, while "ItemID DESC NULLS LAST",
-        ' "LEN(ItemID)" or a bracketed name containing a space fails. At least one word character
-        ' is required, so an empty or blank string is rejected.
-        Const strPattern As String = "^\s*(\[?\w+\]?\.)?\[?\w+\]?(\s+(ASC|DESC))?(\s*,\s*(\[?\w+\]?\.)?\[?\w+\]?(\s+(ASC|DESC))?)*\s*$"
-        ' The Nothing test comes first and OrElse stops there, because Regex.IsMatch throws on a
-        ' Nothing input. Either way the result is an ApplicationException naming the sort text.
-        If strOrderBy Is Nothing OrElse Not Regex.IsMatch(strOrderBy, strPattern, RegexOptions.IgnoreCase) Then
-            ' Every caller reaches this inside its Try. The exception therefore comes back wrapped
-            ' in the caller's "Error retrieving data" ApplicationException, with this one as
-            ' InnerException.
-            Throw New ApplicationException("Invalid sort order: " & strOrderBy)
-        End If
-        Return strOrderBy
-    End Function 'CheckOrderBy
 
 
     ''' <summary>

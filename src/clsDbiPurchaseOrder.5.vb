@@ -49,7 +49,7 @@ Partial Friend NotInheritable Class clsDbiPurchaseOrder
     ''' transaction is passed, so SqlClient refuses this command while the connection has a pending
     ''' transaction.
     ''' </summary>
-    Friend Overloads Shared Function GetRecord(ByVal scConnection As SqlConnection, _
+    Friend Shared Function GetRecord(ByVal scConnection As SqlConnection, _
                                                ByVal ParamArray aspParams() As SqlParameter _
                                                ) As clsDsiPurchaseOrder
         Try
@@ -100,7 +100,7 @@ Partial Friend NotInheritable Class clsDbiPurchaseOrder
     ''' Same as GetRecord, but a parameter holding a String is matched with LIKE, so the caller
     ''' supplies any % and _ wildcards. Other values still use equality.
     ''' </summary>
-    Friend Overloads Shared Function GetRecordLike(ByVal scConnection As SqlConnection, _
+    Friend Shared Function GetRecordLike(ByVal scConnection As SqlConnection, _
                                                ByVal ParamArray aspParams() As SqlParameter _
                                                ) As clsDsiPurchaseOrder
         Try
@@ -148,7 +148,7 @@ Partial Friend NotInheritable Class clsDbiPurchaseOrder
     ''' Returns the first row of the whole table, or Nothing when the table is empty. Without ORDER
     ''' BY, SQL Server fixes no row order, so which row comes first is not defined.
     ''' </summary>
-    Friend Overloads Shared Function GetDataRow(ByVal scConnection As SqlConnection, _
+    Friend Shared Function GetDataRow(ByVal scConnection As SqlConnection, _
                                                 ByVal stTransaction As SqlTransaction _
                                                 ) As clsDriPurchaseOrder
         GetDataRow = Nothing
@@ -183,7 +183,7 @@ Partial Friend NotInheritable Class clsDbiPurchaseOrder
     ''' Returns the first row whose columns equal all the parameters, or Nothing when none match.
     ''' Any further matches are dropped.
     ''' </summary>
-    Friend Overloads Shared Function GetDataRow(ByVal scConnection As SqlConnection, _
+    Friend Shared Function GetDataRow(ByVal scConnection As SqlConnection, _
                                                 ByVal stTransaction As SqlTransaction, _
                                                 ByVal ParamArray aspParams() As SqlParameter _
                                                 ) As clsDriPurchaseOrder
@@ -227,7 +227,7 @@ Partial Friend NotInheritable Class clsDbiPurchaseOrder
     ''' Works like GetDataRow, but String values are matched with LIKE. With wildcards several rows
     ''' may match, and only the first is returned.
     ''' </summary>
-    Friend Overloads Shared Function GetDataRowLike(ByVal scConnection As SqlConnection, _
+    Friend Shared Function GetDataRowLike(ByVal scConnection As SqlConnection, _
                                                 ByVal stTransaction As SqlTransaction, _
                                                 ByVal ParamArray aspParams() As SqlParameter _
                                                 ) As clsDriPurchaseOrder
@@ -275,7 +275,7 @@ Partial Friend NotInheritable Class clsDbiPurchaseOrder
     ''' Looks up one order by its key, sending the Int64 value as a bigint parameter. Returns
     ''' Nothing when no order has that ID.
     ''' </summary>
-    Friend Overloads Shared Function GetDataRow(ByVal scConnection As SqlConnection, _
+    Friend Shared Function GetDataRow(ByVal scConnection As SqlConnection, _
                                                 ByVal stTransaction As SqlTransaction, _
                                                 ByVal lngPurchaseOrderID As Int64 _
                                                 ) As clsDriPurchaseOrder
@@ -313,7 +313,7 @@ Partial Friend NotInheritable Class clsDbiPurchaseOrder
     ''' Returns every order as a typed table. When there are none, the result is an empty table, not
     ''' Nothing.
     ''' </summary>
-    Friend Overloads Shared Function GetDataTable(ByVal scConnection As SqlConnection, _
+    Friend Shared Function GetDataTable(ByVal scConnection As SqlConnection, _
                                                   ByVal stTransaction As SqlTransaction _
                                                   ) As clsDtiPurchaseOrder
         Try
@@ -340,7 +340,7 @@ Partial Friend NotInheritable Class clsDbiPurchaseOrder
     ''' CheckOrderBy validates the sort list before any query runs. A rejected list surfaces as an
     ''' ApplicationException from the Catch below, wrapping the check's own message.
     ''' </summary>
-    Friend Overloads Shared Function GetDataTableSort(ByVal strOrderBy As String, _
+    Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, _
                                                       ByVal scConnection As SqlConnection, _
                                                       ByVal stTransaction As SqlTransaction _
                                                       ) As clsDtiPurchaseOrder
@@ -369,7 +369,7 @@ Partial Friend NotInheritable Class clsDbiPurchaseOrder
     ''' Returns the rows whose columns equal all the parameters. An empty ParamArray returns the
     ''' whole table.
     ''' </summary>
-    Friend Overloads Shared Function GetDataTable(ByVal scConnection As SqlConnection, _
+    Friend Shared Function GetDataTable(ByVal scConnection As SqlConnection, _
                                                   ByVal stTransaction As SqlTransaction, _
                                                   ByVal ParamArray aspParams() As SqlParameter _
                                                   ) As clsDtiPurchaseOrder
@@ -409,7 +409,7 @@ Partial Friend NotInheritable Class clsDbiPurchaseOrder
     ''' Combines exact-match filtering with a checked sort list. The same parameter rules as
     ''' GetDataTable apply.
     ''' </summary>
-    Friend Overloads Shared Function GetDataTableSort(ByVal strOrderBy As String, _
+    Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, _
                                                       ByVal scConnection As SqlConnection, _
                                                       ByVal stTransaction As SqlTransaction, _
                                                       ByVal ParamArray aspParams() As SqlParameter _

@@ -13,7 +13,7 @@ Partial Friend NotInheritable Class clsDbiReceivedItem
     ''' <param name="strOrderBy">Column or columns to sort by.</param>
     ''' <param name="aspParams">Optional list of parameters to match return values by.</param>
     ''' <returns>New instance of class "clsDtiReceivedItem".</returns>
-    Friend Overloads Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlParameter) As clsDbiReceivedItem.clsDtiReceivedItem
+    Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlParameter) As clsDbiReceivedItem.clsDtiReceivedItem
         Try
             Dim lstWhere As New List(Of String) 'Create a new list
             ' The column list is repeated in every method of this class. Each copy must match the
@@ -81,7 +81,7 @@ Partial Friend NotInheritable Class clsDbiReceivedItem
     ''' </summary>
     ''' <param name="aspParams">Optional list of parameters to match return values by.</param>
     ''' <returns>New instance of class "clsDtiReceivedItem".</returns>
-    Friend Overloads Shared Function GetDataTableLike(ByVal ParamArray aspParams() As SqlParameter) As clsDbiReceivedItem.clsDtiReceivedItem
+    Friend Shared Function GetDataTableLike(ByVal ParamArray aspParams() As SqlParameter) As clsDbiReceivedItem.clsDtiReceivedItem
         Try
             Dim lstWhere As New List(Of String)
             Dim sSql As String = "SELECT [iReceivedItemID], [PurchaseOrderItemID], [ReceivedQuantity], [ReceivedDate], [ReceivedSentToMYOB], " & _
@@ -133,7 +133,7 @@ Partial Friend NotInheritable Class clsDbiReceivedItem
     ''' <param name="strOrderBy">Column or columns to sort by.</param>
     ''' <param name="aspParams">Optional list of parameters to match return values by.</param>
     ''' <returns>New instance of class "clsDtiReceivedItem".</returns>
-    Friend Overloads Shared Function GetDataTableLikeSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlParameter) _
+    Friend Shared Function GetDataTableLikeSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlParameter) _
     As clsDbiReceivedItem.clsDtiReceivedItem
         Try
             Dim lstWhere As New List(Of String) 'Create new list
@@ -183,7 +183,7 @@ Partial Friend NotInheritable Class clsDbiReceivedItem
     ''' Creates a new instance of a class for reading/writing to the table "iReceivedItem".
     ''' </summary>
     ''' <returns>New instance of class "clsDtiReceivedItem".</returns>
-    Friend Overloads Shared Function GetDataTable(ByVal guidiReceivedItemID As Guid) As clsDbiReceivedItem.clsDtiReceivedItem
+    Friend Shared Function GetDataTable(ByVal guidiReceivedItemID As Guid) As clsDbiReceivedItem.clsDtiReceivedItem
         Try
             Dim sSql As String = "SELECT [iReceivedItemID], [PurchaseOrderItemID], [ReceivedQuantity], [ReceivedDate], [ReceivedSentToMYOB], " & _
                 "[InventoryID], [ReceivedItemIsItem] FROM [iReceivedItem] WHERE [iReceivedItemID] = @iReceivedItemID" 'Create Query
@@ -215,7 +215,7 @@ Partial Friend NotInheritable Class clsDbiReceivedItem
     ''' </summary>
     ''' <param name="strOrderBy">Column or columns to sort by.</param>
     ''' <returns>New instance of class "clsDtiReceivedItem".</returns>
-    Friend Overloads Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal guidiReceivedItemID As Guid) _
+    Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal guidiReceivedItemID As Guid) _
     As clsDbiReceivedItem.clsDtiReceivedItem
         Try
             ' The sort text is checked before it is joined into the query string.
@@ -284,7 +284,7 @@ Partial Friend NotInheritable Class clsDbiReceivedItem
     ''' </summary>
     ''' <param name="strOrderBy">Column or columns to sort by.</param>
     ''' <returns>New instance of class "clsDsiReceivedItem".</returns>
-    Friend Overloads Shared Function GetDataSetSort(ByVal strOrderBy As String) _
+    Friend Shared Function GetDataSetSort(ByVal strOrderBy As String) _
     As clsDsiReceivedItem
         Try
             ' Without parameters there is no WHERE clause, so the checked sort text follows the
@@ -362,7 +362,7 @@ Partial Friend NotInheritable Class clsDbiReceivedItem
     ''' <param name="aspParams">Optional list of parameters to match return values by.</param>
     ''' <param name="strOrderBy">Column or columns to sort by.</param>
     ''' <returns>New instance of class "clsDsiReceivedItem".</returns>
-    Friend Overloads Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlParameter) _
+    Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlParameter) _
     As clsDsiReceivedItem
         Try
             Dim lstWhere As New List(Of String)
@@ -532,19 +532,5 @@ Partial Friend NotInheritable Class clsDbiReceivedItem
     End Function
 #End Region
 
-    '''<summary>
-    ''' Checks that a sort expression holds only column names, commas and sort directions.
-    ''' </summary>
-    ''' <param name="strOrderBy">Column or columns to sort by.</param>
-    Private Shared Sub CheckOrderBy(ByVal strOrderBy As String)
-        ' The pattern allows only letters, digits, underscores, whitespace, square brackets,
-        ' commas and dots, and needs at least one character. So "[ReceivedDate] DESC,
-        ' [InventoryID]" passes, while an empty string, Nothing, or text with a quote, semicolon
-        ' or hyphen throws. The sort text is joined into the SQL as is, so this check must stay
-        ' ahead of every concatenation of strOrderBy.
-        If strOrderBy Is Nothing OrElse Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],\.]+$") Then
-            Throw New System.ApplicationException("Invalid sort expression: " & strOrderBy)
-        End If
-    End Sub
 
 End Class

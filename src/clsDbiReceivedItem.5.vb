@@ -8,7 +8,7 @@ Partial Friend NotInheritable Class clsDbiReceivedItem
     ' *******************************************************************************
     ' * GetDataTableLike: Retrieves data from table, returns data in a typed data table.
     ' *******************************************************************************
-    Friend Overloads Shared Function GetDataTableLike(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDtiReceivedItem
+    Friend Shared Function GetDataTableLike(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDtiReceivedItem
         ' Declare variables
         Dim strParamList As List(Of String)
         Dim spCurrParameter As SqlParameter
@@ -87,7 +87,7 @@ Partial Friend NotInheritable Class clsDbiReceivedItem
     ' *******************************************************************************
     ' * GetDataTableLikeSort: Retrieves data from table, returns data in a typed data table.
     ' *******************************************************************************
-    Friend Overloads Shared Function GetDataTableLikeSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDtiReceivedItem
+    Friend Shared Function GetDataTableLikeSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDtiReceivedItem
         ' Declare variables
         Dim strParamList As List(Of String)
         Dim spCurrParameter As SqlParameter
@@ -158,7 +158,7 @@ Partial Friend NotInheritable Class clsDbiReceivedItem
     ' *******************************************************************************
     ' * GetDataTable: Retrieves data from table, returns data in a typed data table.
     ' *******************************************************************************
-    Friend Overloads Shared Function GetDataTable(ByVal scConnection As SqlConnection, ByVal guidiReceivedItemID As Guid) As clsDtiReceivedItem
+    Friend Shared Function GetDataTable(ByVal scConnection As SqlConnection, ByVal guidiReceivedItemID As Guid) As clsDtiReceivedItem
         Dim strSQL As String
         Dim dtiData As clsDtiReceivedItem
 
@@ -196,7 +196,7 @@ Partial Friend NotInheritable Class clsDbiReceivedItem
     ' *******************************************************************************
     ' * GetDataTableSort: Retrieves data from table, returns data in a typed data table.
     ' *******************************************************************************
-    Friend Overloads Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal guidiReceivedItemID As Guid) As clsDtiReceivedItem
+    Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal guidiReceivedItemID As Guid) As clsDtiReceivedItem
         Dim strSQL As String
         Dim dtiData As clsDtiReceivedItem
 
@@ -276,7 +276,7 @@ Partial Friend NotInheritable Class clsDbiReceivedItem
     ' *******************************************************************************
     ' * GetDataSetSort: Retrieves data from table, returns data in a typed data set.
     ' *******************************************************************************
-    Friend Overloads Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection) As clsDsiReceivedItem
+    Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection) As clsDsiReceivedItem
         Dim strSQL As String
         Dim dsiData As clsDsiReceivedItem
 
@@ -371,7 +371,7 @@ Partial Friend NotInheritable Class clsDbiReceivedItem
     ' *******************************************************************************
     ' * GetDataSetSort: Retrieves data from table, returns data in a typed data set.
     ' *******************************************************************************
-    Friend Overloads Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDsiReceivedItem
+    Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDsiReceivedItem
         ' Declare variables
         Dim strParamList As List(Of String)
         Dim spCurrParameter As SqlParameter
@@ -596,7 +596,7 @@ Partial Friend NotInheritable Class clsDbiReceivedItem
     ' *******************************************************************************
     ' * GetDataSetSort: Retrieves data from table, returns data in a typed data set.
     ' *******************************************************************************
-    Friend Overloads Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal guidiReceivedItemID As Guid) As clsDsiReceivedItem
+    Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal guidiReceivedItemID As Guid) As clsDsiReceivedItem
         Dim strSQL As String
         Dim dsiData As clsDsiReceivedItem
 
@@ -639,7 +639,7 @@ Partial Friend NotInheritable Class clsDbiReceivedItem
     ' *******************************************************************************
     ' * GetRecord: Retrieves a single record.  Used when modifying an existing record.
     ' *******************************************************************************
-    Friend Overloads Shared Function GetRecord(ByVal scConnection As SqlConnection, ByVal guidiReceivedItemID As Guid) As clsDsiReceivedItem
+    Friend Shared Function GetRecord(ByVal scConnection As SqlConnection, ByVal guidiReceivedItemID As Guid) As clsDsiReceivedItem
         Dim strSQL As String
         Dim dsiData As clsDsiReceivedItem
 

@@ -583,7 +583,7 @@ Partial Friend NotInheritable Class clsDbiReceivedItem
 	''' <param name="decInventoryID">A Nullable(Of Decimal) value containing the "InventoryID" column value.</param>
 	''' <param name="blnReceivedItemIsItem">A Nullable(Of Boolean) value containing the "ReceivedItemIsItem" column value.</param>
 	''' <remarks>This version of the method uses the primary key value supplied as argument.</remarks>
-	Friend Overloads Shared Sub Update( _
+	Friend Shared Sub Update( _
 			ByVal guidiReceivedItemID As Guid, _
 			ByVal decPurchaseOrderItemID As Nullable(Of Decimal), _
 			ByVal intReceivedQuantity As Nullable(Of Integer), _
@@ -677,7 +677,7 @@ Partial Friend NotInheritable Class clsDbiReceivedItem
 	''' <param name="guidiReceivedItemID">A Guid value containing the primary key value.</param>
 	''' <param name="aspParams">An array of SqlParameter objects.</param>
 	''' <remarks>This version of the method uses an array of SqlParameter as argument.</remarks>
-	Friend Overloads Shared Sub Update( _
+	Friend Shared Sub Update( _
 			ByVal guidiReceivedItemID As Guid, _
 			ByVal ParamArray aspParams() As SqlParameter)
 

@@ -13,7 +13,7 @@ Partial Friend Class clsDbiRecertification
 	''' Updates only the columns named by the parameters on a connection of its own. Each call
 	''' commits on its own and is never part of a caller's transaction.
 	''' </summary>
-	Friend Overloads Shared Sub Update(ByVal guidRecertificationID As Guid, ByVal ParamArray aspParams() As SqlParameter)
+	Friend Shared Sub Update(ByVal guidRecertificationID As Guid, ByVal ParamArray aspParams() As SqlParameter)
 		Dim alsFields As New List(Of String)
 		Try
 			' Build field value expressions
@@ -67,7 +67,7 @@ Partial Friend Class clsDbiRecertification
 	''' and is left open. ADO.NET refuses to run a command without its Transaction set while the
 	''' connection has a pending local transaction, so use the transaction overload in that case.
 	''' </summary>
-	Friend Overloads Shared Sub Update(ByVal scConnection As SqlConnection, ByVal guidRecertificationID As Guid, ByVal dtRecertificationDate As DateTime, ByVal decJobID As Decimal?, ByVal strRecertificationSerialNumber As String, ByVal decContactID As Decimal, ByVal strRecertificationBuildingName As String, ByVal guidRecertificationConnectionToStructureID As Guid, ByVal guidRecertificationConditionID As Guid, ByVal guidRecertificationLayoutQualityID As Guid, ByVal guidRecertificationSignageID As Guid, ByVal decRecertificationLatitude As Decimal, ByVal decRecertificationLongitutde As Decimal, ByVal strRecertificationNote As String)
+	Friend Shared Sub Update(ByVal scConnection As SqlConnection, ByVal guidRecertificationID As Guid, ByVal dtRecertificationDate As DateTime, ByVal decJobID As Decimal?, ByVal strRecertificationSerialNumber As String, ByVal decContactID As Decimal, ByVal strRecertificationBuildingName As String, ByVal guidRecertificationConnectionToStructureID As Guid, ByVal guidRecertificationConditionID As Guid, ByVal guidRecertificationLayoutQualityID As Guid, ByVal guidRecertificationSignageID As Guid, ByVal decRecertificationLatitude As Decimal, ByVal decRecertificationLongitutde As Decimal, ByVal strRecertificationNote As String)
 		Try
 			' Build SQL Update statement
 			Dim strUpdate As String = _
@@ -125,7 +125,7 @@ Partial Friend Class clsDbiRecertification
 	''' Same partial update as above, but on the caller's open connection, which stays open
 	''' afterwards.
 	''' </summary>
-	Friend Overloads Shared Sub Update(ByVal scConnection As SqlConnection, ByVal guidRecertificationID As Guid, ByVal ParamArray aspParams() As SqlParameter)
+	Friend Shared Sub Update(ByVal scConnection As SqlConnection, ByVal guidRecertificationID As Guid, ByVal ParamArray aspParams() As SqlParameter)
 		Dim alsFields As New List(Of String)
 		Try
 			' Build field value expressions
@@ -159,7 +159,7 @@ Partial Friend Class clsDbiRecertification
 	''' Full-record update run inside the caller's transaction. Nothing is committed until the
 	''' caller commits it.
 	''' </summary>
-	Friend Overloads Shared Sub Update(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal guidRecertificationID As Guid, ByVal dtRecertificationDate As DateTime, ByVal decJobID As Decimal?, ByVal strRecertificationSerialNumber As String, ByVal decContactID As Decimal, ByVal strRecertificationBuildingName As String, ByVal guidRecertificationConnectionToStructureID As Guid, ByVal guidRecertificationConditionID As Guid, ByVal guidRecertificationLayoutQualityID As Guid, ByVal guidRecertificationSignageID As Guid, ByVal decRecertificationLatitude As Decimal, ByVal decRecertificationLongitutde As Decimal, ByVal strRecertificationNote As String)
+	Friend Shared Sub Update(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal guidRecertificationID As Guid, ByVal dtRecertificationDate As DateTime, ByVal decJobID As Decimal?, ByVal strRecertificationSerialNumber As String, ByVal decContactID As Decimal, ByVal strRecertificationBuildingName As String, ByVal guidRecertificationConnectionToStructureID As Guid, ByVal guidRecertificationConditionID As Guid, ByVal guidRecertificationLayoutQualityID As Guid, ByVal guidRecertificationSignageID As Guid, ByVal decRecertificationLatitude As Decimal, ByVal decRecertificationLongitutde As Decimal, ByVal strRecertificationNote As String)
 		Try
 			' Build SQL Update statement
 			Dim strUpdate As String = _
@@ -213,7 +213,7 @@ Partial Friend Class clsDbiRecertification
 	''' Partial update inside the caller's transaction. Column names come from the parameter names,
 	''' as in the other partial overloads.
 	''' </summary>
-	Friend Overloads Shared Sub Update(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal guidRecertificationID As Guid, ByVal ParamArray aspParams() As SqlParameter)
+	Friend Shared Sub Update(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal guidRecertificationID As Guid, ByVal ParamArray aspParams() As SqlParameter)
 		Dim alsFields As New List(Of String)
 		Try
 			' Build field value expressions
@@ -252,7 +252,7 @@ Partial Friend Class clsDbiRecertification
 	''' Without WHERE or ORDER BY, which row comes first is up to the server, so this returns an
 	''' arbitrary record. It returns Nothing when the table is empty.
 	''' </summary>
-	Friend Overloads Shared Function GetDataRow() As clsDriRecertification
+	Friend Shared Function GetDataRow() As clsDriRecertification
 		Dim driThis As clsDriRecertification = Nothing
 		Try
 			' Build SQL Query statement
@@ -302,7 +302,7 @@ Partial Friend Class clsDbiRecertification
 	End Function
 
 
-	Friend Overloads Shared Function GetDataRow(ByVal ParamArray aspParams() As SqlParameter) As clsDriRecertification
+	Friend Shared Function GetDataRow(ByVal ParamArray aspParams() As SqlParameter) As clsDriRecertification
 		Dim driThis As clsDriRecertification = Nothing
 		Try
 			' Allocate field value expressions
@@ -372,7 +372,7 @@ Partial Friend Class clsDbiRecertification
 	''' Like GetDataRow with filters, except string values are matched with LIKE. Other values are
 	''' still matched with equality.
 	''' </summary>
-	Friend Overloads Shared Function GetDataRowLike(ByVal ParamArray aspParams() As SqlParameter) As clsDriRecertification
+	Friend Shared Function GetDataRowLike(ByVal ParamArray aspParams() As SqlParameter) As clsDriRecertification
 		Dim driThis As clsDriRecertification = Nothing
 		Try
 			' Allocate field value expressions
@@ -444,7 +444,7 @@ Partial Friend Class clsDbiRecertification
 	''' <summary>
 	''' Returns the record with this identifier, or Nothing when no row has it.
 	''' </summary>
-	Friend Overloads Shared Function GetDataRow(ByVal guidRecertificationID As Guid) As clsDriRecertification
+	Friend Shared Function GetDataRow(ByVal guidRecertificationID As Guid) As clsDriRecertification
 		Dim driThis As clsDriRecertification = Nothing
 		Try
 			' Build SQL Query statement
@@ -498,7 +498,7 @@ Partial Friend Class clsDbiRecertification
 	''' Returns every record. An empty table yields an empty table rather than Nothing, and the
 	''' caller owns the returned table.
 	''' </summary>
-	Friend Overloads Shared Function GetDataTable() As clsDtiRecertification
+	Friend Shared Function GetDataTable() As clsDtiRecertification
 		Dim dtiThis As clsDtiRecertification
 		Try
 			' Build SQL Query statement
@@ -548,7 +548,7 @@ Partial Friend Class clsDbiRecertification
 	''' statement. Nothing makes Regex.IsMatch throw. Both cases are wrapped as
 	''' ApplicationException.
 	''' </summary>
-	Friend Overloads Shared Function GetDataTableSort(ByVal strOrderBy As String) As clsDtiRecertification
+	Friend Shared Function GetDataTableSort(ByVal strOrderBy As String) As clsDtiRecertification
 		Dim dtiThis As clsDtiRecertification
 		Try
 			' Allow only column names, brackets, commas and sort keywords in the sort clause

@@ -472,37 +472,5 @@ Partial Friend NotInheritable Class clsDbiRecertification
 
 #End Region
 
-    ''' <summary>
-    ''' Guards the sort text, which is concatenated into the SQL rather than passed as a parameter.
-    ''' Each comma-separated term must be one known column name, optionally in square brackets,
-    ''' optionally followed by ASC or DESC in any case; anything else throws. "[JobID] desc,
-    ''' RecertificationDate" passes. "JobID DESC," and "" fail, because the empty term splits into
-    ''' no parts. Nothing fails with a NullReferenceException on Split.
-    ''' </summary>
-    Private Shared Sub CheckOrderBy(ByVal strOrderBy As String)
-        ' Must list the same columns as the SELECT statements. A column added to the queries
-        ' cannot be sorted on until it is added here too.
-        Dim astrColumns() As String = {"RecertificationID", "RecertificationDate", "JobID", "RecertificationSerialNumber", "ContactID", "RecertificationBuildingName", "RecertificationConnectionToStructureID", "RecertificationConditionID", "RecertificationLayoutQualityID", "RecertificationSignageID", "RecertificationLatitude", "RecertificationLongitutde", "RecertificationNote"}
-        For Each strTerm As String In strOrderBy.Split(","c)
-            ' Tabs and line breaks count as separators, so a column and its direction may sit on
-            ' different lines. A term of three or more words, such as "JobID DESC NULLS", is
-            ' rejected.
-            Dim astrParts() As String = strTerm.Split(New Char() {" "c, ControlChars.Tab, ControlChars.Cr, ControlChars.Lf}, StringSplitOptions.RemoveEmptyEntries)
-            Dim blnValid As Boolean = astrParts.Length = 1 OrElse (astrParts.Length = 2 AndAlso (String.Equals(astrParts(1), "ASC", StringComparison.OrdinalIgnoreCase) OrElse String.Equals(astrParts(1), "DESC", StringComparison.OrdinalIgnoreCase)))
-            If blnValid Then
-                Dim strColumn As String = astrParts(0)
-                ' Only one enclosing bracket pair is removed. The length test keeps "[]" from
-                ' becoming an empty name, so it fails the lookup. "[[JobID]]" becomes "[JobID]"
-                ' and also fails.
-                If strColumn.Length > 2 AndAlso strColumn.StartsWith("[") AndAlso strColumn.EndsWith("]") Then
-                    strColumn = strColumn.Substring(1, strColumn.Length - 2)
-                End If
-                blnValid = Array.Exists(astrColumns, Function(strName As String) String.Equals(strName, strColumn, StringComparison.OrdinalIgnoreCase))
-            End If
-            If Not blnValid Then
-                Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
-            End If
-        Next
-    End Sub
 
 End Class

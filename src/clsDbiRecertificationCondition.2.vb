@@ -583,17 +583,5 @@ Partial Friend NotInheritable Class clsDbiRecertificationCondition
 
 #End Region
 
-    ''' <summary>
-    ''' Allows only a list of column names, each optionally followed by ASC or DESC, as a sort expression.
-    ''' </summary>
-    Private Shared Sub CheckOrderBy(ByVal strOrderBy As String)
-        ' Only bare or bracketed word-character names, each optionally followed by ASC or DESC and
-        ' separated by commas, get through, because the sort text is joined into the SQL as is and
-        ' ORDER BY cannot be passed as a parameter. "[RecertificationConditionOrder] DESC,
-        ' RecertificationCondition" passes. Nothing, an empty string, or anything with a
-        ' semicolon, quote, dot or parenthesis throws.
-        If strOrderBy Is Nothing OrElse Not Regex.IsMatch(strOrderBy, "^\s*\[?\w+\]?(\s+(ASC|DESC))?(\s*,\s*\[?\w+\]?(\s+(ASC|DESC))?)*\s*$", RegexOptions.IgnoreCase) Then _
-            Throw New ApplicationException(String.Format("Invalid sort expression: {0}", strOrderBy))
-    End Sub
 
 End Class

@@ -8,7 +8,7 @@ Partial Friend NotInheritable Class clsDbiRecertificationCondition
     ''' Retrieve data from table "iRecertificationCondition"
     ''' ' </summary>
     ''' <returns>"clsDsiRecertificationCondition" with data from table "iRecertificationCondition"</returns>
-    Friend Overloads Shared Function GetDataSet(ParamArray aspParams() As SqlParameter) As clsDsiRecertificationCondition
+    Friend Shared Function GetDataSet(ParamArray aspParams() As SqlParameter) As clsDsiRecertificationCondition
 
         ' Catch order matters. ThreadAbortException is caught first so it reaches the caller
         ' unwrapped. Every other failure, including the missing '@' check below and any SQL error,
@@ -74,7 +74,7 @@ Partial Friend NotInheritable Class clsDbiRecertificationCondition
     ''' <summary>
     ''' Retrieve data from table "iRecertificationCondition"
     ''' </summary>
-    Friend Overloads Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlParameter) As clsDsiRecertificationCondition
+    Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlParameter) As clsDsiRecertificationCondition
 
         Try
 
@@ -129,7 +129,7 @@ Partial Friend NotInheritable Class clsDbiRecertificationCondition
     ''' Retrieve data from table "iRecertificationCondition" with string fields using "LIKE" instead of "="
     ''' ' </summary>
     ''' <returns>"clsDsiRecertificationCondition" with data from table "iRecertificationCondition"</returns>
-    Friend Overloads Shared Function GetDataSetLike(ParamArray aspParams() As SqlParameter) As clsDsiRecertificationCondition
+    Friend Shared Function GetDataSetLike(ParamArray aspParams() As SqlParameter) As clsDsiRecertificationCondition
 
         Try
 
@@ -186,7 +186,7 @@ Partial Friend NotInheritable Class clsDbiRecertificationCondition
     ''' <summary>
     ''' Retrieve data from table "iRecertificationCondition" with string fields using "LIKE" instead of "="
     ''' </summary>
-    Friend Overloads Shared Function GetDataSetLikeSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlParameter) As clsDsiRecertificationCondition
+    Friend Shared Function GetDataSetLikeSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlParameter) As clsDsiRecertificationCondition
 
         Try
 
@@ -246,7 +246,7 @@ Partial Friend NotInheritable Class clsDbiRecertificationCondition
     ''' Retrieve data from table "iRecertificationCondition"
     ''' </summary>
     ''' <returns>"clsDsiRecertificationCondition" with data from table "iRecertificationCondition"</returns>
-    Friend Overloads Shared Function GetDataSet(ByVal guidRecertificationConditionID As Guid) As clsDsiRecertificationCondition
+    Friend Shared Function GetDataSet(ByVal guidRecertificationConditionID As Guid) As clsDsiRecertificationCondition
 
         Try
 
@@ -284,7 +284,7 @@ Partial Friend NotInheritable Class clsDbiRecertificationCondition
     ''' Retrieve data from table "iRecertificationCondition"
     ''' </summary>
     ''' <returns>"clsDsiRecertificationCondition" with data from table "iRecertificationCondition"</returns>
-    Friend Overloads Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal guidRecertificationConditionID As Guid) As clsDsiRecertificationCondition
+    Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal guidRecertificationConditionID As Guid) As clsDsiRecertificationCondition
 
         ' ValidateOrderBy runs while the SQL string is built inside this Try. An invalid sort
         ' therefore throws before the connection opens and comes back wrapped in an
@@ -356,7 +356,7 @@ Partial Friend NotInheritable Class clsDbiRecertificationCondition
     ''' Retrieve data from table "iRecertificationCondition" for a single record
     ''' </summary>
     ''' <returns>"clsDsiRecertificationCondition" with data from table "iRecertificationCondition"</returns>
-    Friend Overloads Shared Function GetRecord(ByVal guidRecertificationConditionID As Guid) As clsDsiRecertificationCondition
+    Friend Shared Function GetRecord(ByVal guidRecertificationConditionID As Guid) As clsDsiRecertificationCondition
 
         ' Same query and result as GetDataSet(Guid). Only the method name in the error message
         ' differs.
@@ -396,7 +396,7 @@ Partial Friend NotInheritable Class clsDbiRecertificationCondition
     ''' Retrieve data from table "iRecertificationCondition" for a single record
     ''' </summary>
     ''' <returns>"clsDsiRecertificationCondition" with data from table "iRecertificationCondition"</returns>
-    Friend Overloads Shared Function GetRecord(ParamArray aspParams() As SqlParameter) As clsDsiRecertificationCondition
+    Friend Shared Function GetRecord(ParamArray aspParams() As SqlParameter) As clsDsiRecertificationCondition
 
         Try
 
@@ -451,7 +451,7 @@ Partial Friend NotInheritable Class clsDbiRecertificationCondition
     ''' Retrieve data from table "iRecertificationCondition" for a single record (using STRING fields as LIKE instead of "=")
     ''' </summary>
     ''' <returns>"clsDsiRecertificationCondition" with data from table "iRecertificationCondition"</returns>
-    Friend Overloads Shared Function GetRecordLike(ParamArray aspParams() As SqlParameter) As clsDsiRecertificationCondition
+    Friend Shared Function GetRecordLike(ParamArray aspParams() As SqlParameter) As clsDsiRecertificationCondition
 
         Try
 
@@ -511,7 +511,7 @@ Partial Friend NotInheritable Class clsDbiRecertificationCondition
     ''' closed connection for the query and closes it again afterwards, but leaves an already open
     ''' connection open.
     ''' </summary>
-    Friend Overloads Shared Function GetDataRow(ByVal scConnection As SqlConnection) As clsDbiRecertificationCondition.clsDriRecertificationCondition
+    Friend Shared Function GetDataRow(ByVal scConnection As SqlConnection) As clsDbiRecertificationCondition.clsDriRecertificationCondition
 
         Dim drRecertificationCondition As clsDbiRecertificationCondition.clsDriRecertificationCondition = Nothing
 
@@ -554,7 +554,7 @@ Partial Friend NotInheritable Class clsDbiRecertificationCondition
     ''' The caller's connection is used as in the overload above. Every value is compared with "=",
     ''' including strings, so no wildcards apply.
     ''' </summary>
-    Friend Overloads Shared Function GetDataRow(ByVal scConnection As SqlConnection, ParamArray aspParams() As SqlParameter) As clsDbiRecertificationCondition.clsDriRecertificationCondition
+    Friend Shared Function GetDataRow(ByVal scConnection As SqlConnection, ParamArray aspParams() As SqlParameter) As clsDbiRecertificationCondition.clsDriRecertificationCondition
 
         Dim drRecertificationCondition As clsDbiRecertificationCondition.clsDriRecertificationCondition = Nothing
 

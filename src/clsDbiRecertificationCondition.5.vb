@@ -9,27 +9,6 @@ Partial Friend NotInheritable Class clsDbiRecertificationCondition
 
 #Region "'        Method  - ValidateOrderBy'"
 
-    ''' <summary>
-    ''' Checks a caller-supplied sort expression before it is pasted into the SQL text, because
-    ''' ORDER BY cannot be passed as a parameter. Only letters, digits, underscore, whitespace,
-    ''' square brackets, commas and dots are allowed.
-    ''' </summary>
-    Private Shared Function ValidateOrderBy(ByVal strOrderBy As String) As String
-        ' Nothing is returned without a check, and an empty string also passes because the pattern
-        ' allows zero characters. For example, "[RecertificationConditionOrder] DESC,
-        ' RecertificationCondition" passes, while any quote, semicolon, parenthesis or hyphen is
-        ' rejected.
-        If strOrderBy IsNot Nothing AndAlso
-           Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\s\[\],\.]*$") Then
-            ' Every caller runs this inside its Try, so the rejection reaches the caller as the
-            ' inner exception of the table or data set error.
-            Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
-        End If
-
-        ' The accepted text is returned exactly as given; nothing is quoted or rewritten.
-        Return strOrderBy
-
-    End Function
 
 #End Region
 

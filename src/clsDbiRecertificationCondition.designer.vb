@@ -16,7 +16,7 @@ Partial Friend NotInheritable Class clsDbiRecertificationCondition
     ''' </returns>
     ''' <remarks>Transactioning and Connections are not handled by this function.</remarks>
     ''' <exception cref="ApplicationException">If a thread-abort occurs or any other error occurs.</exception>
-    Friend Overloads Shared Function GetDataRowLike(ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDriRecertificationCondition
+    Friend Shared Function GetDataRowLike(ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDriRecertificationCondition
         Dim driRecertificationCondition As clsDriRecertificationCondition = Nothing
         Try
 
@@ -69,7 +69,7 @@ Partial Friend NotInheritable Class clsDbiRecertificationCondition
     ''' </returns>
     ''' <remarks>Transactioning and Connections are not handled by this function.</remarks>
     ''' <exception cref="ApplicationException">If a thread-abort occurs or any other error occurs.</exception>
-    Friend Overloads Shared Function GetDataRow(ByVal scConnection As SqlClient.SqlConnection, ByVal guidRecertificationConditionID As System.Guid) As clsDriRecertificationCondition
+    Friend Shared Function GetDataRow(ByVal scConnection As SqlClient.SqlConnection, ByVal guidRecertificationConditionID As System.Guid) As clsDriRecertificationCondition
         Dim driRecertificationCondition As clsDriRecertificationCondition = Nothing
         Try
 
@@ -109,7 +109,7 @@ Partial Friend NotInheritable Class clsDbiRecertificationCondition
     ''' The filled object.</returns>
     ''' <remarks>Transactioning and Connections are not handled by this function.</remarks>
     ''' <exception cref="ApplicationException">If a thread-abort occurs or any other error occurs.</exception>
-    Friend Overloads Shared Function GetDataTable(ByVal scConnection As SqlClient.SqlConnection) As clsDtiRecertificationCondition
+    Friend Shared Function GetDataTable(ByVal scConnection As SqlClient.SqlConnection) As clsDtiRecertificationCondition
         Try
 
             Dim strSQL As String = _
@@ -145,7 +145,7 @@ Partial Friend NotInheritable Class clsDbiRecertificationCondition
     ''' The filled object.</returns>
     ''' <remarks>Transactioning and Connections are not handled by this function.</remarks>
     ''' <exception cref="ApplicationException">If a thread-abort occurs or any other error occurs.</exception>
-    Friend Overloads Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection) As clsDtiRecertificationCondition
+    Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection) As clsDtiRecertificationCondition
         Try
 
             Dim strSQL As String = _
@@ -181,7 +181,7 @@ Partial Friend NotInheritable Class clsDbiRecertificationCondition
     ''' The filled object.</returns>
     ''' <remarks>Transactioning and Connections are not handled by this function.</remarks>
     ''' <exception cref="ApplicationException">If a thread-abort occurs or any other error occurs.</exception>
-    Friend Overloads Shared Function GetDataTable( _
+    Friend Shared Function GetDataTable( _
         ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDtiRecertificationCondition
         Try
 
@@ -229,7 +229,7 @@ Partial Friend NotInheritable Class clsDbiRecertificationCondition
     ''' The filled object.</returns>
     ''' <remarks>Transactioning and Connections are not handled by this function.</remarks>
     ''' <exception cref="ApplicationException">If a thread-abort occurs or any other error occurs.</exception>
-    Friend Overloads Shared Function GetDataTableSort( _
+    Friend Shared Function GetDataTableSort( _
         ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, _
         ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDtiRecertificationCondition
         Try
@@ -278,7 +278,7 @@ Partial Friend NotInheritable Class clsDbiRecertificationCondition
     ''' The filled object.</returns>
     ''' <remarks>Transactioning and Connections are not handled by this function.</remarks>
     ''' <exception cref="ApplicationException">If a thread-abort occurs or any other error occurs.</exception>
-    Friend Overloads Shared Function GetDataTableLike( _
+    Friend Shared Function GetDataTableLike( _
         ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDtiRecertificationCondition
         Try
 
@@ -328,7 +328,7 @@ Partial Friend NotInheritable Class clsDbiRecertificationCondition
     ''' The filled object.</returns>
     ''' <remarks>Transactioning and Connections are not handled by this function.</remarks>
     ''' <exception cref="ApplicationException">If a thread-abort occurs or any other error occurs.</exception>
-    Friend Overloads Shared Function GetDataTableLikeSort( _
+    Friend Shared Function GetDataTableLikeSort( _
         ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, _
         ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDtiRecertificationCondition
         Try
@@ -379,7 +379,7 @@ Partial Friend NotInheritable Class clsDbiRecertificationCondition
     ''' The filled object.</returns>
     ''' <remarks>Transactioning and Connections are not handled by this function.</remarks>
     ''' <exception cref="ApplicationException">If a thread-abort occurs or any other error occurs.</exception>
-    Friend Overloads Shared Function GetDataTable(ByVal scConnection As SqlClient.SqlConnection, ByVal guidRecertificationConditionID As System.Guid) As clsDtiRecertificationCondition
+    Friend Shared Function GetDataTable(ByVal scConnection As SqlClient.SqlConnection, ByVal guidRecertificationConditionID As System.Guid) As clsDtiRecertificationCondition
         Try
 
             Dim strSQL As String = _
@@ -417,7 +417,7 @@ Partial Friend NotInheritable Class clsDbiRecertificationCondition
     ''' The filled object.</returns>
     ''' <remarks>Transactioning and Connections are not handled by this function.</remarks>
     ''' <exception cref="ApplicationException">If a thread-abort occurs or any other error occurs.</exception>
-    Friend Overloads Shared Function GetDataTableSort( _
+    Friend Shared Function GetDataTableSort( _
         ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal guidRecertificationConditionID As System.Guid) As clsDtiRecertificationCondition
         Try
 
@@ -455,7 +455,7 @@ Partial Friend NotInheritable Class clsDbiRecertificationCondition
     ''' The filled object.</returns>
     ''' <remarks>Transactioning and Connections are not handled by this function.</remarks>
     ''' <exception cref="ApplicationException">If a thread-abort occurs or any other error occurs.</exception>
-    Friend Overloads Shared Function GetDataSet(ByVal scConnection As SqlClient.SqlConnection) As clsDsiRecertificationCondition
+    Friend Shared Function GetDataSet(ByVal scConnection As SqlClient.SqlConnection) As clsDsiRecertificationCondition
         Try
 
             Dim strSQL As String = _
@@ -489,7 +489,7 @@ Partial Friend NotInheritable Class clsDbiRecertificationCondition
     ''' The filled object.</returns>
     ''' <remarks>Transactioning and Connections are not handled by this function.</remarks>
     ''' <exception cref="ApplicationException">If a thread-abort occurs or any other error occurs.</exception>
-    Friend Overloads Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection) As clsDsiRecertificationCondition
+    Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection) As clsDsiRecertificationCondition
         Try
 
             Dim strSQL As String = _
@@ -523,7 +523,7 @@ Partial Friend NotInheritable Class clsDbiRecertificationCondition
     ''' The filled object.</returns>
     ''' <remarks>Transactioning and Connections are not handled by this function.</remarks>
     ''' <exception cref="ApplicationException">If a thread-abort occurs or any other error occurs.</exception>
-    Friend Overloads Shared Function GetDataSet(ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDsiRecertificationCondition
+    Friend Shared Function GetDataSet(ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDsiRecertificationCondition
         Try
 
             Dim lstrWheres As New List(Of String)

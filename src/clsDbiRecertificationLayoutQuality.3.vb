@@ -593,22 +593,6 @@ Partial Friend NotInheritable Class clsDbiRecertificationLayoutQuality
 
 #Region "Private Methods"
 
-	''' <summary>
-	''' Accept only column names, optionally qualified, each with an optional ASC or DESC
-	''' </summary>
-	Private Shared Sub CheckOrderBy(ByVal strOrderBy As String)
-		' In .NET, \w matches letters, digits and underscore, including non-ASCII letters, so only
-		' those can appear inside a name or qualifier.
-		Const strColumn As String = "\s*(\[?\w+\]?\.)?\[?\w+\]?(\s+(ASC|DESC))?\s*"
-		' The whole string must be one or more comma-separated column names. Each may have one
-		' qualifier prefix and may end in ASC or DESC, in any case.
-		' "[RecertificationLayoutQualityOrder] DESC, RecertificationLayoutQuality" passes.
-		' Nothing, an empty string, a function call such as "LEN(x)" or any text containing a
-		' semicolon throws.
-		If strOrderBy Is Nothing OrElse Not Regex.IsMatch(strOrderBy, "^" & strColumn & "(," & strColumn & ")*$", RegexOptions.IgnoreCase) Then
-			Throw New ApplicationException("Invalid sort order: " & strOrderBy)
-		End If
-	End Sub
 
 	''' <summary>
 	''' Parameter names are used as column names, so only word characters are accepted

@@ -493,68 +493,6 @@ Partial Friend NotInheritable Class clsDbiRecertificationLayoutQuality
         Return drReturn
     End Function
 
-    ''' <summary>
-    ''' Builds the ORDER BY list from caller text. Only the four known column names and ASC or DESC
-    ''' get through, and anything else throws. Example:
-    ''' "iRecertificationLayoutQuality.RecertificationLayoutQualityOrder desc,
-    ''' [recertificationlayoutquality]" gives "[RecertificationLayoutQualityOrder] DESC,
-    ''' [RecertificationLayoutQuality]".
-    ''' </summary>
-    Private Shared Function GetOrderByClause(ByVal strOrderBy As String) As String
-        Dim astrColumns() As String = {"RecertificationLayoutQualityID", "RecertificationLayoutQuality", "RecertificationLayoutQualityOrder", "RecertificationLayoutQualityIsActive"}
-        Dim lstrItems As New List(Of String)
-
-        ' Each comma-separated item is checked on its own. An empty string, a blank item or a
-        ' trailing comma yields an item with no tokens, which throws below. A Nothing string fails
-        ' here on Split.
-        For Each strItem As String In strOrderBy.Split(","c)
-            ' Any run of spaces, tabs or line breaks separates tokens, so "
-            ' RecertificationLayoutQualityOrder   DESC " splits into exactly two parts.
-            Dim astrParts() As String = strItem.Split(New Char() {" "c, ControlChars.Tab, ControlChars.Cr, ControlChars.Lf}, StringSplitOptions.RemoveEmptyEntries)
-            Dim strDirection As String = ""
-            Dim strColumn As String = Nothing
-
-            ' One token means the column alone, sorted in the server's default ascending order.
-            ' Two tokens are accepted only when the second is ASC or DESC in any case. Any other
-            ' count throws.
-            If astrParts.Length = 2 AndAlso (String.Equals(astrParts(1), "ASC", StringComparison.OrdinalIgnoreCase) OrElse String.Equals(astrParts(1), "DESC", StringComparison.OrdinalIgnoreCase)) Then
-                strDirection = " " & astrParts(1).ToUpperInvariant()
-            ElseIf astrParts.Length <> 1 Then
-                Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
-            End If
-
-            Dim strName As String = astrParts(0)
-            ' A prefix is allowed only when it names this table, with or without brackets. The
-            ' split is at the last dot, so a schema-qualified prefix such as
-            ' "dbo.iRecertificationLayoutQuality" does not match and throws.
-            Dim intDot As Integer = strName.LastIndexOf("."c)
-            If intDot >= 0 Then
-                If Not String.Equals(strName.Substring(0, intDot).Trim("["c, "]"c), "iRecertificationLayoutQuality", StringComparison.OrdinalIgnoreCase) Then
-                    Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
-                End If
-                strName = strName.Substring(intDot + 1)
-            End If
-            ' Only outer brackets are removed, so "[RecertificationLayoutQualityID]" and
-            ' "RecertificationLayoutQualityID" are treated alike.
-            strName = strName.Trim("["c, "]"c)
-
-            ' The match ignores case and compares whole names, not prefixes, so at most one entry
-            ' matches. The spelling emitted is the one from astrColumns, never the caller's.
-            For Each strKnown As String In astrColumns
-                If String.Equals(strKnown, strName, StringComparison.OrdinalIgnoreCase) Then
-                    strColumn = strKnown
-                End If
-            Next
-            If strColumn Is Nothing Then
-                Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
-            End If
-
-            lstrItems.Add("[" & strColumn & "]" & strDirection)
-        Next
-
-        ' Items keep the caller's order, so the first item is the primary sort key.
-        Return Join(lstrItems.ToArray, ", ")
-    End Function
 
 #End Region
 

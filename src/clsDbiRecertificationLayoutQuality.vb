@@ -664,7 +664,7 @@ Partial Friend NotInheritable Class clsDbiRecertificationLayoutQuality
     ''' Returns the first row the query yields, or Nothing when the table is empty. The SELECT has
     ''' no WHERE or ORDER BY, so which row comes first is left to the server.
     ''' </summary>
-    Friend Overloads Shared Function GetDataRow() As clsDriRecertificationLayoutQuality
+    Friend Shared Function GetDataRow() As clsDriRecertificationLayoutQuality
 
         Dim driReturn As clsDriRecertificationLayoutQuality = Nothing
         Dim strSQL As String

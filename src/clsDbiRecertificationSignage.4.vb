@@ -60,7 +60,7 @@ Partial Friend NotInheritable Class clsDbiRecertificationSignage
     ''' </summary>
     ''' <param name="scConnection"> The connection with which to execute the SqlCommand. </param>
     ''' <returns> Returns the DataRow found, or Nothing if no record has been located. </returns>
-    Friend Overloads Shared Function GetDataRow(ByVal scConnection As SqlClient.SqlConnection, ByVal guidRecertificationSignageID As Guid) As clsDriRecertificationSignage
+    Friend Shared Function GetDataRow(ByVal scConnection As SqlClient.SqlConnection, ByVal guidRecertificationSignageID As Guid) As clsDriRecertificationSignage
 
         Dim drRow As clsDriRecertificationSignage = Nothing
 
@@ -99,7 +99,7 @@ Partial Friend NotInheritable Class clsDbiRecertificationSignage
     ''' Returns all records in iRecertificationSignage.
     ''' </summary>
     ''' <param name="scConnection"> The connection with which to execute the SqlCommand. </param>
-    Friend Overloads Shared Function GetDataTable(ByVal scConnection As SqlClient.SqlConnection) As clsDtiRecertificationSignage
+    Friend Shared Function GetDataTable(ByVal scConnection As SqlClient.SqlConnection) As clsDtiRecertificationSignage
 
         Dim dtiTable As clsDtiRecertificationSignage
 
@@ -133,7 +133,7 @@ Partial Friend NotInheritable Class clsDbiRecertificationSignage
     ''' Returns all records in iRecertificationSignage.
     ''' </summary>
     ''' <param name="scConnection"> The connection with which to execute the SqlCommand. </param>
-    Friend Overloads Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection) As clsDtiRecertificationSignage
+    Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection) As clsDtiRecertificationSignage
 
         Dim dtiTable As clsDtiRecertificationSignage
 
@@ -168,7 +168,7 @@ Partial Friend NotInheritable Class clsDbiRecertificationSignage
     ''' </summary>
     ''' <param name="scConnection"> The connection with which to execute the SqlCommand. </param>
     ''' <param name="aspParams"> An array of SqlParameter containing the desired WHERE criteria. </param>
-    Friend Overloads Shared Function GetDataTable(ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDtiRecertificationSignage
+    Friend Shared Function GetDataTable(ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDtiRecertificationSignage
 
         Dim dtiTable As clsDtiRecertificationSignage
 
@@ -215,7 +215,7 @@ Partial Friend NotInheritable Class clsDbiRecertificationSignage
     ''' <param name="strOrderBy"> The clause by which to sort the Data; useful for sorting by Precedence. </param>
     ''' <param name="scConnection"> The connection with which to execute the SqlCommand. </param>
     ''' <param name="aspParams"> An array of SqlParameter containing the desired WHERE criteria. </param>
-    Friend Overloads Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDtiRecertificationSignage
+    Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDtiRecertificationSignage
 
         Dim dtiTable As clsDtiRecertificationSignage
 
@@ -363,7 +363,7 @@ Partial Friend NotInheritable Class clsDbiRecertificationSignage
     ''' Returns the records in iRecertificationSignage matching the given primary key.
     ''' </summary>
     ''' <param name="scConnection"> The connection with which to execute the SqlCommand. </param>
-    Friend Overloads Shared Function GetDataTable(ByVal scConnection As SqlClient.SqlConnection, ByVal guidRecertificationSignageID As Guid) As clsDtiRecertificationSignage
+    Friend Shared Function GetDataTable(ByVal scConnection As SqlClient.SqlConnection, ByVal guidRecertificationSignageID As Guid) As clsDtiRecertificationSignage
 
         Dim dtiTable As clsDtiRecertificationSignage
 
@@ -400,7 +400,7 @@ Partial Friend NotInheritable Class clsDbiRecertificationSignage
     ''' Returns the records in iRecertificationSignage matching the given primary key, in the given order.
     ''' </summary>
     ''' <param name="scConnection"> The connection with which to execute the SqlCommand. </param>
-    Friend Overloads Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal guidRecertificationSignageID As Guid) As clsDtiRecertificationSignage
+    Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal guidRecertificationSignageID As Guid) As clsDtiRecertificationSignage
 
         Dim dtiTable As clsDtiRecertificationSignage
 
@@ -471,7 +471,7 @@ Partial Friend NotInheritable Class clsDbiRecertificationSignage
     ''' Returns all records in iRecertificationSignage.
     ''' </summary>
     ''' <param name="scConnection"> The connection with which to execute the SqlCommand. </param>
-    Friend Overloads Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection) As clsDsiRecertificationSignage
+    Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection) As clsDsiRecertificationSignage
 
         Dim dsiSet As clsDsiRecertificationSignage
 
@@ -506,7 +506,7 @@ Partial Friend NotInheritable Class clsDbiRecertificationSignage
     ''' </summary>
     ''' <param name="scConnection"> The connection with which to execute the SqlCommand. </param>
     ''' <param name="aspParams"> An array of SqlParameter containing the desired WHERE criteria. </param>
-    Friend Overloads Shared Function GetDataSet(ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDsiRecertificationSignage
+    Friend Shared Function GetDataSet(ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDsiRecertificationSignage
 
         Dim dsiSet As clsDsiRecertificationSignage
 

@@ -73,7 +73,7 @@ Partial Friend NotInheritable Class clsDbiRemoveItem
   ''' and commit, rollback and closing stay with the caller. The ID comes from the caller; nothing
   ''' here generates one.
   ''' </summary>
-  Friend Overloads Shared Sub Insert( _
+  Friend Shared Sub Insert( _
    ByVal scConnection As SqlConnection, _
    ByVal stTransaction As SqlTransaction, _
    ByVal guidRemoveItemID As System.Guid, _

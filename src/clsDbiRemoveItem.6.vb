@@ -11,7 +11,7 @@ Partial Friend NotInheritable Class clsDbiRemoveItem
     ''' <summary>
     ''' Retrieve all database records 
     ''' </summary>
-    Friend Shared Overloads Function GetDataSet(ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDsiRemoveItem
+    Friend Shared Function GetDataSet(ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDsiRemoveItem
         ' Each parameter name without its "@" is taken as a column name and compared with =, and
         ' all conditions are joined by AND. With no parameters every row of iRemoveItem is
         ' returned.
@@ -70,7 +70,7 @@ Partial Friend NotInheritable Class clsDbiRemoveItem
     ''' <summary>
     ''' Retrieve all database records, and sort by specified order.
     ''' </summary>
-    Friend Overloads Shared Function GetDataSetSort _
+    Friend Shared Function GetDataSetSort _
         (ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, _
             ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDsiRemoveItem
         Try
@@ -115,7 +115,7 @@ Partial Friend NotInheritable Class clsDbiRemoveItem
     ''' <summary>
     ''' Retrieve all database records that are like parameters specified.
     ''' </summary>
-    Friend Overloads Shared Function GetDataSetLike _
+    Friend Shared Function GetDataSetLike _
         (ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDsiRemoveItem
         Try
             Dim lstQueryConditions As New List(Of String)
@@ -164,7 +164,7 @@ Partial Friend NotInheritable Class clsDbiRemoveItem
     ''' <summary>
     ''' Retrieve all database records that are like parameters specified, and sort by specified order
     ''' </summary>
-    Friend Overloads Shared Function GetDataSetLikeSort _
+    Friend Shared Function GetDataSetLikeSort _
         (ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, _
             ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDsiRemoveItem
         Try
@@ -215,7 +215,7 @@ Partial Friend NotInheritable Class clsDbiRemoveItem
     ''' <summary>
     ''' Retrieve a single database record from the table based on the primary key provided.
     ''' </summary>
-    Friend Overloads Shared Function GetDataSet(ByVal scConnection As SqlClient.SqlConnection, _
+    Friend Shared Function GetDataSet(ByVal scConnection As SqlClient.SqlConnection, _
         ByVal guidRemoveItemID As System.Guid) As clsDsiRemoveItem
         Try
             Dim strQuery As String = "SELECT [RemoveItemID], [RemoveItemDate], [InventoryID], [RemoveItemQuantity], [RemoveItemPallet], [RemoveItemLot], [RemoveItemSerial], [RemoveItemMachine], [RemoveItemIsActive], [RemoveItemGrouping], [RemoveItemCustomer] FROM [iRemoveItem]" & _
@@ -246,7 +246,7 @@ Partial Friend NotInheritable Class clsDbiRemoveItem
     ''' <summary>
     ''' Retrieve a single database record from the table based on the primary key provided, and sort by specified order.
     ''' </summary>
-    Friend Overloads Shared Function GetDataSetSort(ByVal strOrderBy As String, _
+    Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, _
         ByVal scConnection As SqlClient.SqlConnection, ByVal guidRemoveItemID As System.Guid) As clsDsiRemoveItem
         Try
             Dim strQuery As String = "SELECT [RemoveItemID], [RemoveItemDate], [InventoryID], [RemoveItemQuantity], [RemoveItemPallet], [RemoveItemLot], [RemoveItemSerial], [RemoveItemMachine], [RemoveItemIsActive], [RemoveItemGrouping], [RemoveItemCustomer] FROM [iRemoveItem]" & _
@@ -276,7 +276,7 @@ Partial Friend NotInheritable Class clsDbiRemoveItem
     ''' <summary>
     ''' Retrieve a single database row from the table based on the primary key provided.
     ''' </summary>
-    Friend Overloads Shared Function GetRecord(ByVal scConnection As SqlClient.SqlConnection, _
+    Friend Shared Function GetRecord(ByVal scConnection As SqlClient.SqlConnection, _
         ByVal guidRemoveItemID As System.Guid) As clsDsiRemoveItem
         Try
             Dim strQuery As String = "SELECT [RemoveItemID], [RemoveItemDate], [InventoryID], [RemoveItemQuantity], [RemoveItemPallet], [RemoveItemLot], [RemoveItemSerial], [RemoveItemMachine], [RemoveItemIsActive], [RemoveItemGrouping], [RemoveItemCustomer] FROM [iRemoveItem]" & _
@@ -305,7 +305,7 @@ Partial Friend NotInheritable Class clsDbiRemoveItem
     ''' <summary>
     ''' Retrieve all database records 
     ''' </summary>
-    Friend Shared Overloads Function GetRecord _
+    Friend Shared Function GetRecord _
         (ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDsiRemoveItem
         ' Every row that matches all parameters is returned in the data set, not only the first.
         Try
@@ -347,7 +347,7 @@ Partial Friend NotInheritable Class clsDbiRemoveItem
     ''' <summary>
     ''' Retrieve all database records that are like parameters specified.
     ''' </summary>
-    Friend Overloads Shared Function GetRecordLike _
+    Friend Shared Function GetRecordLike _
         (ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDsiRemoveItem
         Try
             Dim lstQueryConditions As New List(Of String)
@@ -398,7 +398,7 @@ Partial Friend NotInheritable Class clsDbiRemoveItem
     ''' <summary>
     ''' Retrieve a table adapter data row based on a database query which returns a set of rows.
     ''' </summary>
-    Friend Overloads Shared Function GetDataRow _
+    Friend Shared Function GetDataRow _
         (ByVal scConnection As SqlClient.SqlConnection, _
          ByVal stTransaction As SqlClient.SqlTransaction) As clsDriRemoveItem
         ' This stays Nothing when the query returns no rows, so callers must check the result
@@ -441,7 +441,7 @@ Partial Friend NotInheritable Class clsDbiRemoveItem
     ''' <summary>
     ''' Retrieve a table adapter data row based on a database query which returns a set of rows.
     ''' </summary>
-    Friend Overloads Shared Function GetDataRow _
+    Friend Shared Function GetDataRow _
         (ByVal scConnection As SqlClient.SqlConnection, _
          ByVal stTransaction As SqlClient.SqlTransaction, _
          ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDriRemoveItem
@@ -495,7 +495,7 @@ Partial Friend NotInheritable Class clsDbiRemoveItem
     ''' <summary>
     ''' Retrieve a table adapter data row based on a database query which returns a set of rows.
     ''' </summary>
-    Friend Overloads Shared Function GetDataRowLike _
+    Friend Shared Function GetDataRowLike _
          (ByVal scConnection As SqlClient.SqlConnection, _
          ByVal stTransaction As SqlClient.SqlTransaction, _
          ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDriRemoveItem

@@ -13,7 +13,7 @@ Partial Friend NotInheritable Class clsDbiRequestPicking
     ''' written through the caller's connection and transaction. The connection must already be
     ''' open, and committing or rolling back is left to the caller.
     ''' </summary>
-    Friend Overloads Shared Function Insert( _
+    Friend Shared Function Insert( _
     ByVal scConnection As SqlConnection, _
     ByVal stTransaction As SqlTransaction, _
     ByVal decJobID As Decimal?, _
@@ -161,7 +161,7 @@ Partial Friend NotInheritable Class clsDbiRequestPicking
     ''' connection and transaction. Nothing is returned, and commit or rollback is left to the
     ''' caller.
     ''' </summary>
-    Friend Overloads Shared Sub Insert( _
+    Friend Shared Sub Insert( _
     ByVal scConnection As SqlConnection, _
     ByVal stTransaction As SqlTransaction, _
     ByVal guidRequestPickingID As Guid, _

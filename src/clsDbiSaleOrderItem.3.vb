@@ -3,19 +3,6 @@ Imports System.Text.RegularExpressions
 
 Partial Friend NotInheritable Class clsDbiSaleOrderItem
 
-    ' only column names, optionally bracketed or qualified, each with an optional ASC or DESC, may be used to sort
-    Private Shared Function CheckOrderBy(ByVal strOrderBy As String) As String
-        ' Accepts only comma-separated column names, each optionally bracketed or prefixed by one
-        ' qualifier, with an optional ASC or DESC in any case. For example, "SaleOrderID DESC,
-        ' [ItemID]" and "i.ItemID asc" pass. Nothing, an empty or blank string, names containing
-        ' spaces, expressions, functions, quoted text and semicolons all fail.
-        If strOrderBy Is Nothing OrElse Not Regex.IsMatch(strOrderBy, "^\s*\[?\w+\]?(\.\[?\w+\]?)?(\s+(ASC|DESC))?(\s*,\s*\[?\w+\]?(\.\[?\w+\]?)?(\s+(ASC|DESC))?)*\s*$", RegexOptions.IgnoreCase) Then
-            Throw New ApplicationException("Invalid sort order: " & strOrderBy)
-        End If
-        ' The text is returned unchanged and is concatenated into the SQL as it stands, so this
-        ' check is the only thing between the caller's sort text and the query.
-        Return strOrderBy
-    End Function
 
     ''' <summary>
     ''' Returns every row of iSaleOrderItem in the order given by strOrderBy.

@@ -14,7 +14,7 @@ Partial Friend NotInheritable Class clsDbiStockTakeLevel
     ''' <param name="aspParams">Parameters to search.</param>
     ''' <returns>clsDriStockTakeLevel.</returns>
     ''' <remarks>All parameter names must match the corresponding column name.</remarks>
-    Friend Overloads Shared Function GetDataRow( _
+    Friend Shared Function GetDataRow( _
         ByVal ParamArray aspParams() As SqlClient.SqlParameter) _
         As clsDriStockTakeLevel
 
@@ -143,7 +143,7 @@ Partial Friend NotInheritable Class clsDbiStockTakeLevel
     ''' <summary>Fills a data row with data from the database.</summary>
     ''' <param name="lngStockTakeLevelID">ID of the StockTakeLevel to retrieve.</param>
     ''' <returns>clsDriStockTakeLevel.</returns>
-    Friend Overloads Shared Function GetDataRow( _
+    Friend Shared Function GetDataRow( _
         ByVal lngStockTakeLevelID As Long) _
         As clsDriStockTakeLevel
 
@@ -185,7 +185,7 @@ Partial Friend NotInheritable Class clsDbiStockTakeLevel
 
     ''' <summary>All StockTakeLevels from the database.</summary>
     ''' <returns>clsDtiStockTakeLevel.</returns>
-    Friend Overloads Shared Function GetDataTable() As clsDtiStockTakeLevel
+    Friend Shared Function GetDataTable() As clsDtiStockTakeLevel
         ' dtData is assigned only inside the Try. Every failure path throws, so the Return is
         ' reached only after Fill has succeeded.
         Dim dtData As clsDtiStockTakeLevel
@@ -220,7 +220,7 @@ Partial Friend NotInheritable Class clsDbiStockTakeLevel
 
     ''' <summary>All StockTakeLevels from the database in a certain sort order.</summary>
     ''' <returns>clsDtiStockTakeLevel.</returns>
-    Friend Overloads Shared Function GetDataTableSort(ByVal strOrderBy As String) As clsDtiStockTakeLevel
+    Friend Shared Function GetDataTableSort(ByVal strOrderBy As String) As clsDtiStockTakeLevel
         Dim dtData As clsDtiStockTakeLevel
 
         Try
@@ -257,7 +257,7 @@ Partial Friend NotInheritable Class clsDbiStockTakeLevel
     ''' <summary>Fills a data table with data from the database.</summary>
     ''' <returns>clsDtiStockTakeLevel.</returns>
     ''' <remarks>All parameter names must match the corresponding column name.</remarks>
-    Friend Overloads Shared Function GetDataTable( _
+    Friend Shared Function GetDataTable( _
         ByVal ParamArray aspParams() As SqlClient.SqlParameter) _
         As clsDtiStockTakeLevel
 
@@ -304,7 +304,7 @@ Partial Friend NotInheritable Class clsDbiStockTakeLevel
     ''' <summary>Fills a data table with data from the database in a certain sort order.</summary>
     ''' <returns>clsDtiStockTakeLevel.</returns>
     ''' <remarks>All parameter names must match the corresponding column name.</remarks>
-    Friend Overloads Shared Function GetDataTableSort( _
+    Friend Shared Function GetDataTableSort( _
         ByVal strOrderBy As String, _
         ByVal ParamArray aspParams() As SqlClient.SqlParameter) _
         As clsDtiStockTakeLevel
@@ -354,7 +354,7 @@ Partial Friend NotInheritable Class clsDbiStockTakeLevel
     ''' <summary>Fills a data table with data from the database. The parameters are used for a LIKE comparison (except for non-string values).</summary>
     ''' <returns>clsDtiStockTakeLevel.</returns>
     ''' <remarks>All parameter names must match the corresponding column name.</remarks>
-    Friend Overloads Shared Function GetDataTableLike( _
+    Friend Shared Function GetDataTableLike( _
         ByVal ParamArray aspParams() As SqlClient.SqlParameter) _
         As clsDtiStockTakeLevel
 
@@ -405,7 +405,7 @@ Partial Friend NotInheritable Class clsDbiStockTakeLevel
     ''' <summary>Fills a data table with data from the database in a certain sort order. The parameters are used for a LIKE comparison (except for non-string values).</summary>
     ''' <returns>clsDtiStockTakeLevel.</returns>
     ''' <remarks>All parameter names must match the corresponding column name.</remarks>
-    Friend Overloads Shared Function GetDataTableLikeSort( _
+    Friend Shared Function GetDataTableLikeSort( _
         ByVal strOrderBy As String, _
         ByVal ParamArray aspParams() As SqlClient.SqlParameter) _
         As clsDtiStockTakeLevel
@@ -458,7 +458,7 @@ Partial Friend NotInheritable Class clsDbiStockTakeLevel
     ''' <summary>Fills a data table with data from the database.</summary>
     ''' <param name="lngStockTakeLevelID">ID of the StockTakeLevel to retrieve.</param>
     ''' <returns>clsDtiStockTakeLevel.</returns>
-    Friend Overloads Shared Function GetDataTable( _
+    Friend Shared Function GetDataTable( _
         ByVal lngStockTakeLevelID As Long) _
         As clsDtiStockTakeLevel
 
@@ -496,7 +496,7 @@ Partial Friend NotInheritable Class clsDbiStockTakeLevel
     ''' <summary>Fills a data table with data from the database in a certain sort order.</summary>
     ''' <param name="lngStockTakeLevelID">ID of the StockTakeLevel to retrieve.</param>
     ''' <returns>clsDtiStockTakeLevel.</returns>
-    Friend Overloads Shared Function GetDataTableSort( _
+    Friend Shared Function GetDataTableSort( _
         ByVal strOrderBy As String, _
         ByVal lngStockTakeLevelID As Long) _
         As clsDtiStockTakeLevel

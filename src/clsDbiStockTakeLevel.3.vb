@@ -18,7 +18,7 @@ Partial Friend NotInheritable Class clsDbiStockTakeLevel
 	'           database table using given sort.
 	' Entry:    strOrderBy
 	' ------------------------------------------------------------------------
-	Friend Overloads Shared Function GetDataSetSort(ByVal strOrderBy As String) As clsDsiStockTakeLevel
+	Friend Shared Function GetDataSetSort(ByVal strOrderBy As String) As clsDsiStockTakeLevel
 		' Returns every row of the table sorted by strOrderBy. The sort string is checked before
 		' the connection is opened.
 		Try
@@ -61,7 +61,7 @@ Partial Friend NotInheritable Class clsDbiStockTakeLevel
 	'           from the database table.
 	' Entry:    aspParams - the SQL parameters for a SQL WHERE clause
 	' ------------------------------------------------------------------------
-	Friend Overloads Shared Function GetDataSet(ByVal ParamArray aspParams() As SqlParameter) As clsDsiStockTakeLevel
+	Friend Shared Function GetDataSet(ByVal ParamArray aspParams() As SqlParameter) As clsDsiStockTakeLevel
 		Try
 			' Form the SQL string
 			Dim strSQL As String
@@ -123,7 +123,7 @@ Partial Friend NotInheritable Class clsDbiStockTakeLevel
 	' Entry:    strOrderBy
 	'           aspParams - the SQL parameters for a SQL WHERE clause
 	' ------------------------------------------------------------------------
-	Friend Overloads Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlParameter) As clsDsiStockTakeLevel
+	Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlParameter) As clsDsiStockTakeLevel
 		Try
 			' Form the SQL string
 			Dim strSQL As String
@@ -172,7 +172,7 @@ Partial Friend NotInheritable Class clsDbiStockTakeLevel
 	'           from the database table.
 	' Entry:    aspParams - the SQL parameters for a SQL WHERE clause
 	' ------------------------------------------------------------------------
-	Friend Overloads Shared Function GetDataSetLike(ByVal ParamArray aspParams() As SqlParameter) As clsDsiStockTakeLevel
+	Friend Shared Function GetDataSetLike(ByVal ParamArray aspParams() As SqlParameter) As clsDsiStockTakeLevel
 		Try
 			' Form the SQL string
 			Dim strSQL As String
@@ -230,7 +230,7 @@ Partial Friend NotInheritable Class clsDbiStockTakeLevel
 	' Entry:    strOrderBy
 	'           aspParams - the SQL parameters for a SQL WHERE clause
 	' ------------------------------------------------------------------------
-	Friend Overloads Shared Function GetDataSetLikeSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlParameter) As clsDsiStockTakeLevel
+	Friend Shared Function GetDataSetLikeSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlParameter) As clsDsiStockTakeLevel
 		Try
 			' Form the SQL string
 			Dim strSQL As String
@@ -287,7 +287,7 @@ Partial Friend NotInheritable Class clsDbiStockTakeLevel
 	'           record from the database table using the primary key.
 	' Entry:    lngStockTakeLevelID    the StockTakeLevelID to use as the primary key
 	' ------------------------------------------------------------------------
-	Friend Overloads Shared Function GetDataSet(ByVal lngStockTakeLevelID As Long) As clsDsiStockTakeLevel
+	Friend Shared Function GetDataSet(ByVal lngStockTakeLevelID As Long) As clsDsiStockTakeLevel
 		' When no row has this ID, the dataset comes back with an empty table, not Nothing.
 		Try
 			Dim strSQL As String
@@ -322,7 +322,7 @@ Partial Friend NotInheritable Class clsDbiStockTakeLevel
 	'           record from the database table using the primary key.
 	' Entry:    lngStockTakeLevelID    the StockTakeLevelID to use as the primary key
 	' ------------------------------------------------------------------------
-	Friend Overloads Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal lngStockTakeLevelID As Long) As clsDsiStockTakeLevel
+	Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal lngStockTakeLevelID As Long) As clsDsiStockTakeLevel
 		Try
 			Dim strSQL As String
 			' The sort string is checked here as in the other sort overloads, so an invalid value
@@ -357,7 +357,7 @@ Partial Friend NotInheritable Class clsDbiStockTakeLevel
 	'           record from the database table using the primary key.
 	' Entry:    lngStockTakeLevelID    the StockTakeLevelID to use as the primary key
 	' ------------------------------------------------------------------------
-	Friend Overloads Shared Function GetRecord(ByVal lngStockTakeLevelID As Long) As clsDsiStockTakeLevel
+	Friend Shared Function GetRecord(ByVal lngStockTakeLevelID As Long) As clsDsiStockTakeLevel
 		Try
 			Dim strSQL As String
 			strSQL = "SELECT [StockTakeLevelID], [InventoryID], [StockTakeLevelPrevious], [StockTakeLevelCurrent], [StockTakeLevelDateStamp] FROM [iStockTakeLevel] WHERE [StockTakeLevelID] = @StockTakeLevelID"
@@ -391,7 +391,7 @@ Partial Friend NotInheritable Class clsDbiStockTakeLevel
 	'           SQL parameters.
 	' Entry:    aspParams
 	' ------------------------------------------------------------------------
-	Friend Overloads Shared Function GetRecord(ByVal ParamArray aspParams() As SqlParameter) As clsDsiStockTakeLevel
+	Friend Shared Function GetRecord(ByVal ParamArray aspParams() As SqlParameter) As clsDsiStockTakeLevel
 		' Despite the name, every matching row is returned in the dataset, not only the first.
 		Try
 			' Form the SQL string
@@ -437,7 +437,7 @@ Partial Friend NotInheritable Class clsDbiStockTakeLevel
 	''' Builds the same LIKE and "=" filter as GetDataSetLike and returns the whole result as a
 	''' dataset, with no limit to one row.
 	''' </summary>
-	Friend Overloads Shared Function GetRecordLike(ByVal ParamArray aspParams() As SqlParameter) As clsDsiStockTakeLevel
+	Friend Shared Function GetRecordLike(ByVal ParamArray aspParams() As SqlParameter) As clsDsiStockTakeLevel
 #Region "Body"
 
 		Try
@@ -496,7 +496,7 @@ Partial Friend NotInheritable Class clsDbiStockTakeLevel
   ''' is returned, or Nothing when the table is empty; with no ORDER BY, which row comes first is up
   ''' to the server.
   ''' </summary>
-  Friend Overloads Shared Function GetDataRow(ByVal scConnection As SqlConnection) As clsDbiStockTakeLevel.clsDriStockTakeLevel
+  Friend Shared Function GetDataRow(ByVal scConnection As SqlConnection) As clsDbiStockTakeLevel.clsDriStockTakeLevel
 #Region "Body"
 
     Dim drRow as clsDbiStockTakeLevel.clsDriStockTakeLevel = Nothing
@@ -538,7 +538,7 @@ Partial Friend NotInheritable Class clsDbiStockTakeLevel
   ''' first matching row, or Nothing when none match. With no parameters it behaves like the
   ''' overload above.
   ''' </summary>
-  Friend Overloads Shared Function GetDataRow(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDbiStockTakeLevel.clsDriStockTakeLevel
+  Friend Shared Function GetDataRow(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDbiStockTakeLevel.clsDriStockTakeLevel
 #Region "Body"
 
     Dim drRow as clsDbiStockTakeLevel.clsDriStockTakeLevel = Nothing

@@ -10,7 +10,7 @@ Partial Friend NotInheritable Class clsDbiTask
     ''' unchanged. The connection and transaction belong to the caller and are neither opened nor
     ''' closed here.
     ''' </summary>
-    Friend Overloads Shared Sub Update( _
+    Friend Shared Sub Update( _
         ByVal scConnection As SqlConnection, _
         ByVal stTransaction As SqlTransaction, _
         ByVal guidiTaskID As Guid, _
@@ -162,7 +162,7 @@ Partial Friend NotInheritable Class clsDbiTask
     ''' connection and transaction. With no parameters the SET list is empty, the statement fails at
     ''' the server, and the error surfaces as the wrapped ApplicationException.
     ''' </summary>
-    Friend Overloads Shared Sub Update( _
+    Friend Shared Sub Update( _
         ByVal scConnection As SqlConnection, _
         ByVal stTransaction As SqlTransaction, _
         ByVal guidiTaskID As Guid, _
@@ -205,7 +205,7 @@ Partial Friend NotInheritable Class clsDbiTask
     ''' Reads the whole table and returns its first row, or Nothing when the table is empty. No
     ''' ORDER BY is applied, so the row returned is not fixed.
     ''' </summary>
-    Friend Overloads Shared Function GetDataRow() As clsDriTask
+    Friend Shared Function GetDataRow() As clsDriTask
         Dim rowData As clsDriTask = Nothing
         Try
             Dim strSql As String = "SELECT [iTaskID], [TaskNumber], [TaskDate], [JobID], [TaskDescription], [TaskPriorityID], [TaskOrder], [TaskDuration], [TaskStatusID], [TaskStartDate], [TaskCompleteDate], [TaskAssignToID], [TaskPercentageComplete], [TaskComment], [TaskIsInvoiced], [TaskDurationHours], [TaskDurationMins], [TaskIsFabrication], [TaskIsEmailNotification], [TaskNote], [TaskFixCost] FROM [iTask]"
@@ -239,7 +239,7 @@ Partial Friend NotInheritable Class clsDbiTask
     ''' there is no ORDER BY, which row is "first" among several matches is not fixed. With no
     ''' parameters there is no WHERE clause and any row of the table can come back.
     ''' </summary>
-    Friend Overloads Shared Function GetDataRow( _
+    Friend Shared Function GetDataRow( _
         ByVal ParamArray aspParams() As SqlParameter _
     ) As clsDriTask
         Dim rowData As clsDriTask = Nothing
@@ -283,7 +283,7 @@ Partial Friend NotInheritable Class clsDbiTask
     ''' every other parameter matches by equality. The conditions are joined with AND, and the
     ''' result is Nothing when no row qualifies.
     ''' </summary>
-    Friend Overloads Shared Function GetDataRowLike(ByVal ParamArray aspParams() As SqlParameter) As clsDriTask
+    Friend Shared Function GetDataRowLike(ByVal ParamArray aspParams() As SqlParameter) As clsDriTask
         Dim rowData As clsDriTask = Nothing
         Try
             Dim strlstParams As New List(Of String)
@@ -329,7 +329,7 @@ Partial Friend NotInheritable Class clsDbiTask
     ''' <summary>
     ''' Looks up one task by its key and returns Nothing when no row has that iTaskID.
     ''' </summary>
-    Friend Overloads Shared Function GetDataRow( _
+    Friend Shared Function GetDataRow( _
         ByVal guidiTaskID As Guid _
     ) As clsDriTask
         Dim rowData As clsDriTask = Nothing
@@ -364,7 +364,7 @@ Partial Friend NotInheritable Class clsDbiTask
     ''' <summary>
     ''' Returns every row of iTask. An empty table is returned, not Nothing, when there are no rows.
     ''' </summary>
-    Friend Overloads Shared Function GetDataTable() As clsDtiTask
+    Friend Shared Function GetDataTable() As clsDtiTask
         Dim dtiTable As clsDtiTask
         Try
             Dim strSql As String = "SELECT [iTaskID], [TaskNumber], [TaskDate], [JobID], [TaskDescription], [TaskPriorityID], [TaskOrder], [TaskDuration], [TaskStatusID], [TaskStartDate], [TaskCompleteDate], [TaskAssignToID], [TaskPercentageComplete], [TaskComment], [TaskIsInvoiced], [TaskDurationHours], [TaskDurationMins], [TaskIsFabrication], [TaskIsEmailNotification], [TaskNote], [TaskFixCost] FROM [iTask]"
@@ -393,7 +393,7 @@ Partial Friend NotInheritable Class clsDbiTask
     ''' Returns every row sorted by strOrderBy, which is appended to the SQL text as written after
     ''' the pattern check below.
     ''' </summary>
-    Friend Overloads Shared Function GetDataTableSort( _
+    Friend Shared Function GetDataTableSort( _
         ByVal strOrderBy As String _
     ) As clsDtiTask
         Dim dtiTable As clsDtiTask
@@ -428,7 +428,7 @@ Partial Friend NotInheritable Class clsDbiTask
     ''' Returns all rows whose columns equal every given parameter, joined with AND. With no
     ''' parameters it returns the whole table, and with no match it returns an empty table.
     ''' </summary>
-    Friend Overloads Shared Function GetDataTable( _
+    Friend Shared Function GetDataTable( _
         ByVal ParamArray aspParams() As SqlParameter _
     ) As clsDtiTask
         Dim dtiTable As clsDtiTask

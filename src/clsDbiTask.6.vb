@@ -7,7 +7,7 @@ Partial Friend NotInheritable Class clsDbiTask
 	''' </summary>
 	''' <returns>The matching data in table 'iTask' within a strongly-typed dataset.</returns>
 	''' <remarks>Generated Code</remarks>
-	Friend Overloads Shared Function GetDataSet(ByVal guidiTaskID As Guid) As clsDsiTask
+	Friend Shared Function GetDataSet(ByVal guidiTaskID As Guid) As clsDsiTask
 
 		' When no row has this ID, the dataset comes back with an empty iTask table rather than
 		' Nothing.
@@ -58,7 +58,7 @@ Partial Friend NotInheritable Class clsDbiTask
 	''' Runs the same lookup by ID as GetDataSet, with a caller-supplied ORDER BY appended once it
 	''' passes the pattern check.
 	''' </summary>
-	Friend Overloads Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal guidiTaskID As Guid) As clsDsiTask
+	Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal guidiTaskID As Guid) As clsDsiTask
 
 		Dim strSQL As String
 
@@ -110,7 +110,7 @@ Partial Friend NotInheritable Class clsDbiTask
     ''' <summary>
     ''' Gets a strongly-typed dataset containing the record with the given ID.
     ''' </summary>
-    Friend Overloads Shared Function GetRecord(ByVal guidiTaskID As Guid) As clsDsiTask
+    Friend Shared Function GetRecord(ByVal guidiTaskID As Guid) As clsDsiTask
 
         ' Gives the same result as GetDataSet(Guid): a dataset with the rows for this ID, and an
         ' empty table when there are none.
@@ -149,7 +149,7 @@ Partial Friend NotInheritable Class clsDbiTask
     ''' <summary>
     ''' Gets a strongly-typed dataset containing the records that exactly match the filter parameters.
     ''' </summary>
-    Friend Overloads Shared Function GetRecord(ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter) As clsDsiTask
+    Friend Shared Function GetRecord(ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter) As clsDsiTask
         ' Each parameter name is also the column name, so "@TaskStatusID" becomes "[TaskStatusID]
         ' = @TaskStatusID". With no parameters there is no WHERE clause and every row in the table
         ' is returned.
@@ -204,7 +204,7 @@ Partial Friend NotInheritable Class clsDbiTask
     ''' <summary>
     ''' Gets a strongly-typed dataset containing the records with LIKE matches for strings.
     ''' </summary>
-    Friend Overloads Shared Function GetRecordLike(ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter) As clsDsiTask
+    Friend Shared Function GetRecordLike(ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter) As clsDsiTask
         ' String values are compared with LIKE, so the caller supplies any wildcards. "Weld%" on
         ' @TaskDescription matches descriptions starting with "Weld", and a string with no
         ' wildcard acts almost as an equality test. Non-string values use "=".
@@ -261,7 +261,7 @@ Partial Friend NotInheritable Class clsDbiTask
     ''' </summary>
     ''' <returns>The first record in table 'iTask' as a strongly-typed datarow.</returns>
     ''' <remarks>Generated Code</remarks>
-    Friend Overloads Shared Function GetDataRow(ByVal scConnection As SqlClient.SqlConnection) As clsDriTask
+    Friend Shared Function GetDataRow(ByVal scConnection As SqlClient.SqlConnection) As clsDriTask
 
         ' Returns Nothing when the table has no rows. Otherwise it returns the first row read, and
         ' since the query has no ORDER BY, which row that is is not fixed.
@@ -297,7 +297,7 @@ Partial Friend NotInheritable Class clsDbiTask
     ''' <summary>
     ''' Gets a strongly-typed datarow containing a single record in the database that exactly matches the filter parameters.
     ''' </summary>
-    Friend Overloads Shared Function GetDataRow(ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter) As clsDriTask
+    Friend Shared Function GetDataRow(ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter) As clsDriTask
         ' Several rows may match the filters. Only the first one read is returned, and Nothing is
         ' returned when none match.
         Dim driTask As clsDriTask = Nothing
@@ -345,7 +345,7 @@ Partial Friend NotInheritable Class clsDbiTask
     ''' <summary>
     ''' Gets a strongly-typed datarow containing a single record in the database that contains the filter parameters.
     ''' </summary>
-    Friend Overloads Shared Function GetDataRowLike(ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter) As clsDriTask
+    Friend Shared Function GetDataRowLike(ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter) As clsDriTask
         ' Same as the exact-match GetDataRow, except string values use LIKE. With a wildcard
         ' pattern, several rows may match and only the first one read is kept.
         Dim driTask As clsDriTask = Nothing
@@ -399,7 +399,7 @@ Partial Friend NotInheritable Class clsDbiTask
     ''' <summary>
     ''' Returns a strongly-typed datarow containing a single record.
     ''' </summary>
-    Friend Overloads Shared Function GetDataRow(ByVal scConnection As SqlClient.SqlConnection, ByVal guidiTaskID As Guid) As clsDriTask
+    Friend Shared Function GetDataRow(ByVal scConnection As SqlClient.SqlConnection, ByVal guidiTaskID As Guid) As clsDriTask
 
         ' Returns Nothing when no row has this ID. The caller's connection is used as is.
         Dim driTask As clsDriTask = Nothing
@@ -439,7 +439,7 @@ Partial Friend NotInheritable Class clsDbiTask
     ''' </summary>
     ''' <returns>All data in table 'iTask' within a strongly-typed datatable.</returns>
     ''' <remarks>Generated Code</remarks>
-    Friend Overloads Shared Function GetDataTable(ByVal scConnection As SqlClient.SqlConnection) As clsDtiTask
+    Friend Shared Function GetDataTable(ByVal scConnection As SqlClient.SqlConnection) As clsDtiTask
         ' Returns every row of the table through the caller's connection. The returned table is
         ' not disposed here and belongs to the caller.
         Try
@@ -467,7 +467,7 @@ Partial Friend NotInheritable Class clsDbiTask
 	''' <summary>
 	''' Returns the whole table sorted by the caller's expression, using the caller's connection.
 	''' </summary>
-	Friend Overloads Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection) As clsDtiTask
+	Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection) As clsDtiTask
 
 		' As in GetDataSetSort, a rejected or null sort expression reaches the caller wrapped in
 		' an ApplicationException.
@@ -505,7 +505,7 @@ Partial Friend NotInheritable Class clsDbiTask
     ''' <summary>
     ''' Gets a strongly-typed datatable containing records that exactly match the filter parameters.
     ''' </summary>
-    Friend Overloads Shared Function GetDataTable(ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter) As clsDtiTask
+    Friend Shared Function GetDataTable(ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter) As clsDtiTask
         ' Builds exact-match filters the same way as GetRecord. An empty parameter list returns
         ' the whole table.
         Try

@@ -40,7 +40,7 @@ Partial Friend NotInheritable Class clsDbiTempInventory
 	''' Returns a data set holding the row with the given TempInventoryID. The command runs without
 	''' a transaction.
 	''' </summary>
-	Friend Overloads Shared Function GetRecord( _
+	Friend Shared Function GetRecord( _
 				ByVal scConnection As SqlConnection, _
 				ByVal lngTempInventoryID As Int64 _
 		) As clsDsiTempInventory
@@ -100,7 +100,7 @@ Partial Friend NotInheritable Class clsDbiTempInventory
 	''' Exact-match lookup: each parameter names a column and supplies the value that column must
 	''' equal.
 	''' </summary>
-	Friend Overloads Shared Function GetRecord( _
+	Friend Shared Function GetRecord( _
 				ByVal scConnection As SqlConnection, _
 				ByVal ParamArray aspParams() As SqlParameter _
 		) As clsDsiTempInventory
@@ -168,7 +168,7 @@ Partial Friend NotInheritable Class clsDbiTempInventory
 	''' <summary>
 	''' Pattern lookup: String parameters are matched with LIKE, all others with "=".
 	''' </summary>
-	Friend Overloads Shared Function GetRecordLike( _
+	Friend Shared Function GetRecordLike( _
 				ByVal scConnection As SqlConnection, _
 				ByVal ParamArray aspParams() As SqlParameter _
 		) As clsDsiTempInventory
@@ -239,7 +239,7 @@ Partial Friend NotInheritable Class clsDbiTempInventory
 	''' Returns a clsDbiTempInventory.clsDriTempInventory object filled with the data taken from the table "iTempInventory".
 	''' </summary>
 	''' <returns>A clsDbiTempInventory.clsDriTempInventory object filled with data.</returns>
-	Friend Overloads Shared Function GetDataRow( _
+	Friend Shared Function GetDataRow( _
 				ByVal scConnection As SqlConnection, _
 				ByVal stTransaction As SqlTransaction _
 		) As clsDbiTempInventory.clsDriTempInventory
@@ -299,7 +299,7 @@ Partial Friend NotInheritable Class clsDbiTempInventory
 	''' Returns only the first row matching all parameters, or Nothing when none match. Without an
 	''' ORDER BY the first row is not defined.
 	''' </summary>
-	Friend Overloads Shared Function GetDataRow( _
+	Friend Shared Function GetDataRow( _
 				ByVal scConnection As SqlConnection, _
 				ByVal stTransaction As SqlTransaction, _
 				ByVal ParamArray aspParams() As SqlParameter _
@@ -365,7 +365,7 @@ Partial Friend NotInheritable Class clsDbiTempInventory
 	''' <summary>
 	''' As GetDataRow with parameters, but String values are matched with LIKE.
 	''' </summary>
-	Friend Overloads Shared Function GetDataRowLike( _
+	Friend Shared Function GetDataRowLike( _
 				ByVal scConnection As SqlConnection, _
 				ByVal stTransaction As SqlTransaction, _
 				ByVal ParamArray aspParams() As SqlParameter _
@@ -439,7 +439,7 @@ Partial Friend NotInheritable Class clsDbiTempInventory
 	''' Returns the row with the given TempInventoryID read within the given transaction, or Nothing
 	''' if there is none.
 	''' </summary>
-	Friend Overloads Shared Function GetDataRow( _
+	Friend Shared Function GetDataRow( _
 				ByVal scConnection As SqlConnection, _
 				ByVal stTransaction As SqlTransaction, _
 				ByVal lngTempInventoryID As Int64 _
@@ -502,7 +502,7 @@ Partial Friend NotInheritable Class clsDbiTempInventory
 	''' Returns a clsDbiTempInventory.clsDtiTempInventory object filled with the data taken from the table "iTempInventory".
 	''' </summary>
 	''' <returns>A clsDbiTempInventory.clsDtiTempInventory object filled with data.</returns>
-	Friend Overloads Shared Function GetDataTable( _
+	Friend Shared Function GetDataTable( _
 				ByVal scConnection As SqlConnection, _
 				ByVal stTransaction As SqlTransaction _
 		) As clsDbiTempInventory.clsDtiTempInventory
@@ -556,7 +556,7 @@ Partial Friend NotInheritable Class clsDbiTempInventory
 	''' <remarks>Use ORDER BY to sort in ascending or descending order. Use the optional keyword ASC to specify ascending order, DESC for descending.
 	''' The default sort order is ascending. You can sort by more than one column in a list. Separate the names with commas.
 	''' Sort Expression examples: "LastName DESC", "Region ASC, PostalCode"</remarks>
-	Friend Overloads Shared Function GetDataTableSort( _
+	Friend Shared Function GetDataTableSort( _
 				ByVal strOrderBy As String, _
 				ByVal scConnection As SqlConnection, _
 				ByVal stTransaction As SqlTransaction _
@@ -613,7 +613,7 @@ Partial Friend NotInheritable Class clsDbiTempInventory
 	''' </summary>
 	''' <param name="aspParams">An array of SqlParameter objects.</param>
 	''' <returns>A clsDbiTempInventory.clsDtiTempInventory object filled with data.</returns>
-	Friend Overloads Shared Function GetDataTable( _
+	Friend Shared Function GetDataTable( _
 				ByVal scConnection As SqlConnection, _
 				ByVal stTransaction As SqlTransaction, _
 				ByVal ParamArray aspParams() As SqlParameter _
@@ -679,7 +679,7 @@ Partial Friend NotInheritable Class clsDbiTempInventory
 	''' <remarks>Use ORDER BY to sort in ascending or descending order. Use the optional keyword ASC to specify ascending order, DESC for descending.
 	''' The default sort order is ascending. You can sort by more than one column in a list. Separate the names with commas.
 	''' Sort Expression examples: "LastName DESC", "Region ASC, PostalCode"</remarks>
-	Friend Overloads Shared Function GetDataTableSort( _
+	Friend Shared Function GetDataTableSort( _
 				ByVal strOrderBy As String, _
 				ByVal scConnection As SqlConnection, _
 				ByVal stTransaction As SqlTransaction, _
@@ -754,7 +754,7 @@ Partial Friend NotInheritable Class clsDbiTempInventory
 	''' There are two wildcards that are often used in conjunction with the LIKE operator:
 	''' <list type="bullet"><item>The percent sign (%) represents zero, one, or multiple characters</item>
 	''' <item>The underscore sign (_) represents one, single character</item></list></remarks>
-	Friend Overloads Shared Function GetDataTableLike( _
+	Friend Shared Function GetDataTableLike( _
 				ByVal scConnection As SqlConnection, _
 				ByVal stTransaction As SqlTransaction, _
 				ByVal ParamArray aspParams() As SqlParameter _
@@ -820,7 +820,7 @@ Partial Friend NotInheritable Class clsDbiTempInventory
 	''' <summary>
 	''' Pattern filter as in GetDataTableLike, then sorted by the checked ORDER BY expression.
 	''' </summary>
-	Friend Overloads Shared Function GetDataTableLikeSort( _
+	Friend Shared Function GetDataTableLikeSort( _
 				ByVal strOrderBy As String, _
 				ByVal scConnection As SqlConnection, _
 				ByVal stTransaction As SqlTransaction, _

@@ -13,7 +13,7 @@ Partial Friend NotInheritable Class clsDbiTempPick
     ''' local transaction, or SqlCommand throws. Fill opens a closed connection and closes it again
     ''' afterwards.
     ''' </summary>
-    Friend Overloads Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal lngTempPickID As Long) As clsDsiTempPick
+    Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal lngTempPickID As Long) As clsDsiTempPick
         Try
             ' strOrderBy is appended as SQL text, not as a parameter, so it must already be a
             ' valid ORDER BY list such as "[TempPickQty] DESC".
@@ -44,7 +44,7 @@ Partial Friend NotInheritable Class clsDbiTempPick
     ''' exists. The connection must have no pending transaction, because none is attached to the
     ''' command.
     ''' </summary>
-    Friend Overloads Shared Function GetRecord(ByVal scConnection As SqlConnection, ByVal lngTempPickID As Long) As clsDsiTempPick
+    Friend Shared Function GetRecord(ByVal scConnection As SqlConnection, ByVal lngTempPickID As Long) As clsDsiTempPick
         Try
             Dim strSQL As String = "SELECT [TempPickID], [InventoryItemTrackingID], [TempPickQty], [TempBackOrderQty] FROM [iTempPick] WHERE [TempPickID] = @TempPickID"
             Using scmCommand As New SqlClient.SqlCommand(strSQL, scConnection)
@@ -67,7 +67,7 @@ Partial Friend NotInheritable Class clsDbiTempPick
     ''' Returns the rows whose columns equal every given parameter, ANDed together. The connection
     ''' must have no pending transaction.
     ''' </summary>
-    Friend Overloads Shared Function GetRecord(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDsiTempPick
+    Friend Shared Function GetRecord(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDsiTempPick
         Try
             ' Build list of parameters.
             Dim lstWhere As New List(Of String)
@@ -115,7 +115,7 @@ Partial Friend NotInheritable Class clsDbiTempPick
     ''' Same as GetRecord with parameters, except that String values are matched with LIKE and other
     ''' values with "=".
     ''' </summary>
-    Friend Overloads Shared Function GetRecordLike(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDsiTempPick
+    Friend Shared Function GetRecordLike(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDsiTempPick
         Try
             ' Build list of parameters.
             Dim lstWhere As New List(Of String)
@@ -164,7 +164,7 @@ Partial Friend NotInheritable Class clsDbiTempPick
     ''' <summary>
     ''' Returns the first row of the whole table, or Nothing when the table is empty.
     ''' </summary>
-    Friend Overloads Shared Function GetDataRow(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As clsDriTempPick
+    Friend Shared Function GetDataRow(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As clsDriTempPick
         Dim driTempPick As clsDriTempPick = Nothing
         Try
             Dim strSQL As String = "SELECT [TempPickID], [InventoryItemTrackingID], [TempPickQty], [TempBackOrderQty] FROM [iTempPick]"
@@ -196,7 +196,7 @@ Partial Friend NotInheritable Class clsDbiTempPick
     ''' Uses the same filtering rules as GetRecord with parameters, but runs inside the transaction
     ''' and returns only the first matching row, or Nothing.
     ''' </summary>
-    Friend Overloads Shared Function GetDataRow(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDriTempPick
+    Friend Shared Function GetDataRow(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDriTempPick
         Dim driTempPick As clsDriTempPick = Nothing
         Try
             ' Build list of parameters.
@@ -241,7 +241,7 @@ Partial Friend NotInheritable Class clsDbiTempPick
     ''' Like GetDataRow with parameters, but String values are matched with LIKE. Only the first
     ''' matching row comes back, or Nothing when none match.
     ''' </summary>
-    Friend Overloads Shared Function GetDataRowLike(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDriTempPick
+    Friend Shared Function GetDataRowLike(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDriTempPick
         Dim driTempPick As clsDriTempPick = Nothing
         Try
             ' Build list of parameters.
@@ -287,7 +287,7 @@ Partial Friend NotInheritable Class clsDbiTempPick
     ''' Looks up one record by key inside the transaction, and returns Nothing when no row has that
     ''' TempPickID.
     ''' </summary>
-    Friend Overloads Shared Function GetDataRow(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal lngTempPickID As Long) As clsDriTempPick
+    Friend Shared Function GetDataRow(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal lngTempPickID As Long) As clsDriTempPick
         Dim driTempPick As clsDriTempPick = Nothing
         Try
             Dim strSQL As String = "SELECT [TempPickID], [InventoryItemTrackingID], [TempPickQty], [TempBackOrderQty] FROM [iTempPick] WHERE [TempPickID] = @TempPickID"
@@ -318,7 +318,7 @@ Partial Friend NotInheritable Class clsDbiTempPick
     ''' Loads every row of iTempPick into a new typed table, inside the given transaction. The table
     ''' is empty, not Nothing, when there are no rows.
     ''' </summary>
-    Friend Overloads Shared Function GetDataTable(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As clsDtiTempPick
+    Friend Shared Function GetDataTable(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As clsDtiTempPick
         Try
             Dim strSQL As String = "SELECT [TempPickID], [InventoryItemTrackingID], [TempPickQty], [TempBackOrderQty] FROM [iTempPick]"
             Using scmCommand As New SqlClient.SqlCommand(strSQL, scConnection, stTransaction)
@@ -339,7 +339,7 @@ Partial Friend NotInheritable Class clsDbiTempPick
     ''' <summary>
     ''' Loads every row, sorted by strOrderBy, which is inserted as SQL text after ORDER BY.
     ''' </summary>
-    Friend Overloads Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As clsDtiTempPick
+    Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As clsDtiTempPick
         Try
             Dim strSQL As String = "SELECT [TempPickID], [InventoryItemTrackingID], [TempPickQty], [TempBackOrderQty] FROM [iTempPick] ORDER BY " & strOrderBy
             Using scmCommand As New SqlClient.SqlCommand(strSQL, scConnection, stTransaction)
@@ -361,7 +361,7 @@ Partial Friend NotInheritable Class clsDbiTempPick
     ''' Returns all rows whose columns equal every given parameter. With no parameters, every row
     ''' comes back.
     ''' </summary>
-    Friend Overloads Shared Function GetDataTable(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDtiTempPick
+    Friend Shared Function GetDataTable(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDtiTempPick
         Dim dtbDataTable As clsDtiTempPick
         Try
             ' Build list of parameters.
@@ -402,7 +402,7 @@ Partial Friend NotInheritable Class clsDbiTempPick
     ''' Filters as GetDataTable with parameters does, then sorts by strOrderBy. The parameter names
     ''' must still match column names.
     ''' </summary>
-    Friend Overloads Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDtiTempPick
+    Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDtiTempPick
         Dim dtbDataTable As clsDtiTempPick
         Try
             ' Build list of parameters.
@@ -446,7 +446,7 @@ Partial Friend NotInheritable Class clsDbiTempPick
     ''' Filters with LIKE for String values and "=" for others, ANDed together, inside the given
     ''' transaction.
     ''' </summary>
-    Friend Overloads Shared Function GetDataTableLike(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDtiTempPick
+    Friend Shared Function GetDataTableLike(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDtiTempPick
         Dim dtbDataTable As clsDtiTempPick
         Try
             ' Build list of parameters.

@@ -462,7 +462,7 @@ Partial Friend NotInheritable Class clsDbiTempSynch
     'Returns a clsDriTempSynch object filled with the data taken from table "iTempSynch"
     'Throws ThreadAbortException, ApplicationException
     '***************************************************************************
-    Friend Overloads Shared Function GetDataRow() As clsDbiTempSynch.clsDriTempSynch
+    Friend Shared Function GetDataRow() As clsDbiTempSynch.clsDriTempSynch
 
         ' Returns Nothing when the table holds no rows.
         GetDataRow = Nothing
@@ -506,7 +506,7 @@ Partial Friend NotInheritable Class clsDbiTempSynch
     'Returns a clsDriTempSynch object filled with the data taken from table "iTempSynch"
     'Throws ThreadAbortException, ApplicationException
     '***************************************************************************
-    Friend Overloads Shared Function GetDataRow(ParamArray aspParams() As SqlParameter) As clsDbiTempSynch.clsDriTempSynch
+    Friend Shared Function GetDataRow(ParamArray aspParams() As SqlParameter) As clsDbiTempSynch.clsDriTempSynch
         ' Each parameter becomes an equality test on the column named by the parameter without its
         ' "@", and the tests are joined with AND. Example: "@JobID" and "@ItemID" give "WHERE
         ' [JobID] = @JobID AND [ItemID] = @ItemID". With no parameters no WHERE is added, so this
@@ -566,7 +566,7 @@ Partial Friend NotInheritable Class clsDbiTempSynch
     'Returns a clsDriTempSynch object filled with the data taken from table "iTempSynch"
     'Throws ThreadAbortException, ApplicationException
     '***************************************************************************
-    Friend Overloads Shared Function GetDataRowLike(ParamArray aspParams() As SqlParameter) As clsDbiTempSynch.clsDriTempSynch
+    Friend Shared Function GetDataRowLike(ParamArray aspParams() As SqlParameter) As clsDbiTempSynch.clsDriTempSynch
         ' Works like GetDataRow, except that string values are matched with LIKE, so "%" and "_"
         ' in a value act as wildcards and the caller supplies any it wants. Example:
         ' "@SerialNumber" with value "AB%" gives "[SerialNumber] LIKE @SerialNumber" and matches

@@ -3,7 +3,7 @@ Partial Friend NotInheritable Class clsDbiTimeSheet
     ''' Returns, in a new dataset, the timesheet rows where each parameter's column equals its
     ''' value, sorted by strOrderBy. The connection is opened and closed here.
     ''' </summary>
-    Friend Overloads Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDsiTimeSheet
+    Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDsiTimeSheet
 
         Try
 
@@ -71,7 +71,7 @@ Partial Friend NotInheritable Class clsDbiTimeSheet
     ''' Works like GetDataSetSort, but string values are matched as patterns and no sort is applied,
     ''' so the server decides the row order.
     ''' </summary>
-    Friend Overloads Shared Function GetDataSetLike(ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDsiTimeSheet
+    Friend Shared Function GetDataSetLike(ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDsiTimeSheet
 
         Try
 
@@ -126,7 +126,7 @@ Partial Friend NotInheritable Class clsDbiTimeSheet
     ''' <summary>
     ''' Combines the pattern matching of GetDataSetLike with the validated sort of GetDataSetSort.
     ''' </summary>
-    Friend Overloads Shared Function GetDataSetLikeSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDsiTimeSheet
+    Friend Shared Function GetDataSetLikeSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDsiTimeSheet
 
         Try
 
@@ -180,7 +180,7 @@ Partial Friend NotInheritable Class clsDbiTimeSheet
     ''' Returns a dataset holding the timesheet with this ID. When no such row exists, the table is
     ''' empty.
     ''' </summary>
-    Friend Overloads Shared Function GetDataSet(ByVal guidTimeSheetID As Guid) As clsDsiTimeSheet
+    Friend Shared Function GetDataSet(ByVal guidTimeSheetID As Guid) As clsDsiTimeSheet
 
         Try
 
@@ -225,7 +225,7 @@ Partial Friend NotInheritable Class clsDbiTimeSheet
     ''' The sort expression passes through the same validation as the filtered overloads before it
     ''' is appended.
     ''' </summary>
-    Friend Overloads Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal guidTimeSheetID As Guid) As clsDsiTimeSheet
+    Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal guidTimeSheetID As Guid) As clsDsiTimeSheet
 
         Try
 
@@ -269,7 +269,7 @@ Partial Friend NotInheritable Class clsDbiTimeSheet
     ''' <summary>
     ''' Runs the same query as GetDataSet for one ID and returns the same result.
     ''' </summary>
-    Friend Overloads Shared Function GetRecord(ByVal guidTimeSheetID As Guid) _
+    Friend Shared Function GetRecord(ByVal guidTimeSheetID As Guid) _
         As clsDsiTimeSheet
 
         Try
@@ -313,7 +313,7 @@ Partial Friend NotInheritable Class clsDbiTimeSheet
     ''' Uses the exact-match filter of GetDataSetSort without sorting. Every matching row is
     ''' returned, not just one.
     ''' </summary>
-    Friend Overloads Shared Function GetRecord(ByVal ParamArray aspParams() As SqlClient.SqlParameter) _
+    Friend Shared Function GetRecord(ByVal ParamArray aspParams() As SqlClient.SqlParameter) _
         As clsDsiTimeSheet
 
         Try
@@ -375,7 +375,7 @@ Partial Friend NotInheritable Class clsDbiTimeSheet
     ''' <summary>
     ''' Pattern-match variant of GetRecord. Every matching row is returned.
     ''' </summary>
-    Friend Overloads Shared Function GetRecordLike(ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDsiTimeSheet
+    Friend Shared Function GetRecordLike(ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDsiTimeSheet
 
         Try
 
@@ -442,7 +442,7 @@ Partial Friend NotInheritable Class clsDbiTimeSheet
     ''' Returns the first row read, or Nothing when the table is empty. With no ORDER BY, the server
     ''' decides which row comes first.
     ''' </summary>
-    Friend Overloads Shared Function GetDataRow(ByVal scConnection As SqlClient.SqlConnection) As clsDriTimeSheet
+    Friend Shared Function GetDataRow(ByVal scConnection As SqlClient.SqlConnection) As clsDriTimeSheet
 
         Try
 
@@ -476,7 +476,7 @@ Partial Friend NotInheritable Class clsDbiTimeSheet
     ''' overload above. When several rows match, only the first is returned, and with no ORDER BY
     ''' the server decides which one that is.
     ''' </summary>
-    Friend Overloads Shared Function GetDataRow(ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDriTimeSheet
+    Friend Shared Function GetDataRow(ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDriTimeSheet
 
         Try
 
@@ -531,7 +531,7 @@ Partial Friend NotInheritable Class clsDbiTimeSheet
     ''' Pattern-match variant of GetDataRow on the caller's connection. When several rows match,
     ''' only the first is returned.
     ''' </summary>
-    Friend Overloads Shared Function GetDataRowLike(ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDriTimeSheet
+    Friend Shared Function GetDataRowLike(ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDriTimeSheet
 
         Try
 
@@ -587,7 +587,7 @@ Partial Friend NotInheritable Class clsDbiTimeSheet
     ''' <summary>
     ''' Returns the row with this ID on the caller's connection, or Nothing when none exists.
     ''' </summary>
-    Friend Overloads Shared Function GetDataRow(ByVal scConnection As SqlClient.SqlConnection, ByVal guidTimeSheetID As Guid) As clsDriTimeSheet
+    Friend Shared Function GetDataRow(ByVal scConnection As SqlClient.SqlConnection, ByVal guidTimeSheetID As Guid) As clsDriTimeSheet
 
         Try
 

@@ -27,7 +27,7 @@ Partial Friend NotInheritable Class clsDbiTimeSheetAction
     ''' </summary>
     ''' <param name="strOrderBy">The sort order for the DataSet.</param>
     ''' -----------------------------------------------------------------------------
-    Friend Shared Overloads Function GetDataSetSort(ByVal strOrderBy As String) As clsDsiTimeSheetAction
+    Friend Shared Function GetDataSetSort(ByVal strOrderBy As String) As clsDsiTimeSheetAction
 
         ' Every failure leaves through the Catch blocks, so reaching Return always means a
         ' DataSet, possibly with no rows.
@@ -87,7 +87,7 @@ Partial Friend NotInheritable Class clsDbiTimeSheetAction
     ''' </summary>
     ''' <param name="aspParams">The parameters by which to filter the DataSet.</param>
     ''' -----------------------------------------------------------------------------
-    Friend Shared Overloads Function GetDataSet(ByVal ParamArray aspParams() As SqlParameter) As clsDsiTimeSheetAction
+    Friend Shared Function GetDataSet(ByVal ParamArray aspParams() As SqlParameter) As clsDsiTimeSheetAction
 
         ' Equality filter on any number of columns. GetDataSetLike handles pattern matching.
         Dim result As clsDsiTimeSheetAction = Nothing
@@ -168,7 +168,7 @@ Partial Friend NotInheritable Class clsDbiTimeSheetAction
     ''' <param name="strOrderBy">The sort order for the DataSet.</param>
     ''' <param name="aspParams">The parameters by which to filter the DataSet.</param>
     ''' -----------------------------------------------------------------------------
-    Friend Shared Overloads Function GetDataSetSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlParameter) As clsDsiTimeSheetAction
+    Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlParameter) As clsDsiTimeSheetAction
 
         Dim result As clsDsiTimeSheetAction = Nothing
 
@@ -398,7 +398,7 @@ Partial Friend NotInheritable Class clsDbiTimeSheetAction
     ''' </summary>
     ''' <param name="guidTimeSheetActionID">The TimeSheetActionID primary key.</param>
     ''' -----------------------------------------------------------------------------
-    Friend Shared Overloads Function GetDataSet(ByVal guidTimeSheetActionID As Guid) As clsDsiTimeSheetAction
+    Friend Shared Function GetDataSet(ByVal guidTimeSheetActionID As Guid) As clsDsiTimeSheetAction
 
         Dim result As clsDsiTimeSheetAction = Nothing
 
@@ -456,7 +456,7 @@ Partial Friend NotInheritable Class clsDbiTimeSheetAction
     ''' <param name="strOrderBy">The sort order for the DataSet.</param>
     ''' <param name="guidTimeSheetActionID">The TimeSheetActionID primary key.</param>
     ''' -----------------------------------------------------------------------------
-    Friend Shared Overloads Function GetDataSetSort(ByVal strOrderBy As String, ByVal guidTimeSheetActionID As Guid) As clsDsiTimeSheetAction
+    Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal guidTimeSheetActionID As Guid) As clsDsiTimeSheetAction
 
         Dim result As clsDsiTimeSheetAction = Nothing
 
@@ -716,7 +716,7 @@ Partial Friend NotInheritable Class clsDbiTimeSheetAction
     ''' </summary>
     ''' <param name="scConnection">The SqlClient.SqlConnection.</param>
     ''' -----------------------------------------------------------------------------
-    Friend Overloads Shared Function GetDataRow(ByVal scConnection As System.Data.SqlClient.SqlConnection) As clsDbiTimeSheetAction.clsDriTimeSheetAction
+    Friend Shared Function GetDataRow(ByVal scConnection As System.Data.SqlClient.SqlConnection) As clsDbiTimeSheetAction.clsDriTimeSheetAction
 
         ' The caller owns the connection; it is neither opened, closed nor disposed here. Fill
         ' opens a closed connection and closes it again afterwards, and leaves an open one open,
@@ -771,7 +771,7 @@ Partial Friend NotInheritable Class clsDbiTimeSheetAction
     ''' <param name="scConnection">The SqlClient.SqlConnection.</param>
     ''' <param name="aspParams">The parameters to filter the DataRow.</param>
     ''' -----------------------------------------------------------------------------
-    Friend Overloads Shared Function GetDataRow(ByVal scConnection As System.Data.SqlClient.SqlConnection, ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter) As clsDbiTimeSheetAction.clsDriTimeSheetAction
+    Friend Shared Function GetDataRow(ByVal scConnection As System.Data.SqlClient.SqlConnection, ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter) As clsDbiTimeSheetAction.clsDriTimeSheetAction
 
         ' Uses the caller's connection like GetDataRow(scConnection), with the same "@" rules and
         ' equality filtering as GetDataSet.

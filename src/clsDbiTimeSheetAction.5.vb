@@ -149,7 +149,7 @@ Partial Friend NotInheritable Class clsDbiTimeSheetAction
     ''' <summary>
     ''' Reads the one entry with this ID. The data set table is left empty when no entry has it.
     ''' </summary>
-    Friend Overloads Shared Function GetDataSet(ByVal scConnection As SqlConnection, ByVal guidTimeSheetActionID As System.Guid) As clsDsiTimeSheetAction
+    Friend Shared Function GetDataSet(ByVal scConnection As SqlConnection, ByVal guidTimeSheetActionID As System.Guid) As clsDsiTimeSheetAction
 
         Try
 
@@ -184,7 +184,7 @@ Partial Friend NotInheritable Class clsDbiTimeSheetAction
     ''' <summary>
     ''' strOrderBy is checked by ValidateOrderBy before it is joined to the SQL.
     ''' </summary>
-    Friend Overloads Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal guidTimeSheetActionID As System.Guid) As clsDsiTimeSheetAction
+    Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal guidTimeSheetActionID As System.Guid) As clsDsiTimeSheetAction
 
         Try
 
@@ -366,7 +366,7 @@ Partial Friend NotInheritable Class clsDbiTimeSheetAction
     ''' Reads the whole list but returns only the first row the server sends, or Nothing when the
     ''' table is empty. With no ORDER BY, which row comes first is not fixed.
     ''' </summary>
-    Friend Overloads Shared Function GetDataRow(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As clsDbiTimeSheetAction.clsDriTimeSheetAction
+    Friend Shared Function GetDataRow(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As clsDbiTimeSheetAction.clsDriTimeSheetAction
 
         ' Stays Nothing when no row matches.
         GetDataRow = Nothing
@@ -412,7 +412,7 @@ Partial Friend NotInheritable Class clsDbiTimeSheetAction
     ''' Exact match on every parameter. Only the first matching row is returned, or Nothing when
     ''' none match.
     ''' </summary>
-    Friend Overloads Shared Function GetDataRow(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDbiTimeSheetAction.clsDriTimeSheetAction
+    Friend Shared Function GetDataRow(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDbiTimeSheetAction.clsDriTimeSheetAction
 
         GetDataRow = Nothing
 
@@ -465,7 +465,7 @@ Partial Friend NotInheritable Class clsDbiTimeSheetAction
     ''' <summary>
     ''' Strings use LIKE, so a pattern can match many rows, but only the first one returned is kept.
     ''' </summary>
-    Friend Overloads Shared Function GetDataRowLike(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDbiTimeSheetAction.clsDriTimeSheetAction
+    Friend Shared Function GetDataRowLike(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDbiTimeSheetAction.clsDriTimeSheetAction
 
         GetDataRowLike = Nothing
 
@@ -523,7 +523,7 @@ Partial Friend NotInheritable Class clsDbiTimeSheetAction
     ''' Looks up the row by ID within the given transaction and returns Nothing when no entry has
     ''' this ID.
     ''' </summary>
-    Friend Overloads Shared Function GetDataRow(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal guidTimeSheetActionID As System.Guid) As clsDbiTimeSheetAction.clsDriTimeSheetAction
+    Friend Shared Function GetDataRow(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal guidTimeSheetActionID As System.Guid) As clsDbiTimeSheetAction.clsDriTimeSheetAction
 
         GetDataRow = Nothing
 
@@ -572,7 +572,7 @@ Partial Friend NotInheritable Class clsDbiTimeSheetAction
     ''' <summary>
     ''' Returns the whole list in server order inside the given transaction.
     ''' </summary>
-    Friend Overloads Shared Function GetDataTable(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As clsDbiTimeSheetAction.clsDtiTimeSheetAction
+    Friend Shared Function GetDataTable(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As clsDbiTimeSheetAction.clsDtiTimeSheetAction
 
         Try
 
@@ -604,7 +604,7 @@ Partial Friend NotInheritable Class clsDbiTimeSheetAction
     ''' <summary>
     ''' Same as GetDataTable, sorted by strOrderBy once ValidateOrderBy accepts it.
     ''' </summary>
-    Friend Overloads Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As clsDbiTimeSheetAction.clsDtiTimeSheetAction
+    Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As clsDbiTimeSheetAction.clsDtiTimeSheetAction
 
         Try
 
@@ -639,62 +639,5 @@ Partial Friend NotInheritable Class clsDbiTimeSheetAction
 
 #End Region
 
-    ''' <summary>
-    ''' Checks a caller-supplied sort list and returns it unchanged. Each comma-separated term must
-    ''' be one known column, optionally followed by ASC or DESC, and anything else throws. Example:
-    ''' "[iTimeSheetAction].[TimeSheetActionCode] DESC, TimeSheetActionID" passes.
-    ''' "TimeSheetActionCode DESC," fails on its empty last term.
-    ''' </summary>
-    Private Shared Function ValidateOrderBy(ByVal strOrderBy As String) As String
-
-        ' Only these columns can be sorted on. A column added to the SELECT lists must also be
-        ' added here before it can be used in ORDER BY.
-        Dim astrColumns() As String = {"TimeSheetActionID", "TimeSheetActionCode", "TimeSheetActionDescription"}
-
-        ' A strOrderBy of Nothing fails here with a NullReferenceException. Every caller runs this
-        ' inside its Try, so it is rethrown wrapped in an ApplicationException.
-        For Each strTerm As String In strOrderBy.Split(","c)
-            ' Removing empty entries lets "TimeSheetActionCode   DESC" split into two parts, while
-            ' a blank term gives none.
-            Dim astrParts() As String = strTerm.Trim().Split(New Char() {" "c, ControlChars.Tab}, StringSplitOptions.RemoveEmptyEntries)
-            ' Zero parts catches an empty string and doubled or trailing commas. More than two
-            ' parts catches extra words after the direction or two columns missing a comma between
-            ' them.
-            If astrParts.Length < 1 OrElse astrParts.Length > 2 Then
-                Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
-            End If
-            Dim strColumn As String = astrParts(0)
-            ' At most one table prefix is removed, matched without regard to case, so
-            ' "ITIMESHEETACTION.TimeSheetActionID" reduces to "TimeSheetActionID".
-            For Each strPrefix As String In New String() {"[iTimeSheetAction].", "iTimeSheetAction."}
-                If strColumn.StartsWith(strPrefix, StringComparison.OrdinalIgnoreCase) Then
-                    strColumn = strColumn.Substring(strPrefix.Length)
-                    Exit For
-                End If
-            Next
-            ' Brackets are removed only as an outer pair, so "[TimeSheetActionCode]" is compared
-            ' as TimeSheetActionCode.
-            If strColumn.Length >= 2 AndAlso strColumn.StartsWith("[") AndAlso strColumn.EndsWith("]") Then
-                strColumn = strColumn.Substring(1, strColumn.Length - 2)
-            End If
-            Dim bFound As Boolean = False
-            For Each strName As String In astrColumns
-                If String.Equals(strName, strColumn, StringComparison.OrdinalIgnoreCase) Then
-                    bFound = True
-                    Exit For
-                End If
-            Next
-            ' The column and direction are compared ignoring case. A term fails if its column is
-            ' unknown or its second word is neither ASC nor DESC.
-            If Not bFound OrElse (astrParts.Length = 2 AndAlso Not String.Equals(astrParts(1), "ASC", StringComparison.OrdinalIgnoreCase) AndAlso Not String.Equals(astrParts(1), "DESC", StringComparison.OrdinalIgnoreCase)) Then
-                Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
-            End If
-        Next
-
-        ' Returns the input rather than a rebuilt string, so prefixes, brackets and spacing reach
-        ' the SQL exactly as the caller gave them and as they were checked.
-        Return strOrderBy
-
-    End Function
 
 End Class

@@ -216,7 +216,7 @@ Partial Friend NotInheritable Class clsDbiTransaction
     ''' <returns>A strongly-typed data table.</returns>
     ''' <exception cref="System.ApplicationException">A general application exception
     ''' with a detailed message.</exception>
-    Friend Overloads Shared Function GetDataTable( _
+    Friend Shared Function GetDataTable( _
             ByVal scConnection As SqlClient.SqlConnection) _
             As clsDtiTransaction
 
@@ -271,7 +271,7 @@ Partial Friend NotInheritable Class clsDbiTransaction
     ''' <returns>A strongly-typed data table.</returns>
     ''' <exception cref="System.ApplicationException">A general application exception
     ''' with a detailed message.</exception>
-    Friend Overloads Shared Function GetDataTableSort( _
+    Friend Shared Function GetDataTableSort( _
             ByVal strOrderBy As String, _
             ByVal scConnection As SqlClient.SqlConnection) _
             As clsDtiTransaction
@@ -331,7 +331,7 @@ Partial Friend NotInheritable Class clsDbiTransaction
     ''' <returns>A strongly-typed data table.</returns>
     ''' <exception cref="System.ApplicationException">A general application exception
     ''' with a detailed message.</exception>
-    Friend Overloads Shared Function GetDataTable( _
+    Friend Shared Function GetDataTable( _
             ByVal scConnection As SqlClient.SqlConnection, _
             ByVal ParamArray aspParams() As SqlClient.SqlParameter) _
             As clsDtiTransaction
@@ -412,7 +412,7 @@ Partial Friend NotInheritable Class clsDbiTransaction
     ''' <returns>A strongly-typed data table.</returns>
     ''' <exception cref="System.ApplicationException">A general application exception
     ''' with a detailed message.</exception>
-    Friend Overloads Shared Function GetDataTableSort( _
+    Friend Shared Function GetDataTableSort( _
             ByVal strOrderBy As String, _
             ByVal scConnection As SqlClient.SqlConnection, _
             ByVal ParamArray aspParams() As SqlClient.SqlParameter) _
@@ -493,7 +493,7 @@ Partial Friend NotInheritable Class clsDbiTransaction
     ''' <returns>A strongly-typed data table.</returns>
     ''' <exception cref="System.ApplicationException">A general application exception
     ''' with a detailed message.</exception>
-    Friend Overloads Shared Function GetDataTableLike( _
+    Friend Shared Function GetDataTableLike( _
             ByVal scConnection As SqlClient.SqlConnection, _
             ByVal ParamArray aspParams() As SqlClient.SqlParameter) _
         As clsDtiTransaction
@@ -576,7 +576,7 @@ Partial Friend NotInheritable Class clsDbiTransaction
     ''' <returns>A strongly-typed data table.</returns>
     ''' <exception cref="System.ApplicationException">A general application exception
     ''' with a detailed message.</exception>
-    Friend Overloads Shared Function GetDataTableLikeSort( _
+    Friend Shared Function GetDataTableLikeSort( _
             ByVal strOrderBy As String, _
             ByVal scConnection As SqlClient.SqlConnection, _
             ByVal ParamArray aspParams() As SqlClient.SqlParameter) _
@@ -658,7 +658,7 @@ Partial Friend NotInheritable Class clsDbiTransaction
     ''' <returns>A strongly-typed data table</returns>
     ''' <exception cref="System.ApplicationException">A general application exception
     ''' with a detailed message.</exception>
-    Friend Overloads Shared Function GetDataTable( _
+    Friend Shared Function GetDataTable( _
             ByVal scConnection As SqlClient.SqlConnection, _
             ByVal lngiTransactionID As Long) _
             As clsDtiTransaction
@@ -716,7 +716,7 @@ Partial Friend NotInheritable Class clsDbiTransaction
     ''' <returns>A strongly-typed data table</returns>
     ''' <exception cref="System.ApplicationException">A general application exception
     ''' with a detailed message.</exception>
-    Friend Overloads Shared Function GetDataTableSort( _
+    Friend Shared Function GetDataTableSort( _
             ByVal strOrderBy As String, _
             ByVal scConnection As SqlClient.SqlConnection, _
             ByVal lngiTransactionID As Long) _
@@ -778,7 +778,7 @@ Partial Friend NotInheritable Class clsDbiTransaction
     ''' <returns>A strongly-typed data set.</returns>
     ''' <exception cref="System.ApplicationException">A general application exception
     ''' with a detailed message.</exception>
-    Friend Overloads Shared Function GetDataSet( _
+    Friend Shared Function GetDataSet( _
             ByVal scConnection As SqlClient.SqlConnection) _
             As clsDsiTransaction
 
@@ -832,7 +832,7 @@ Partial Friend NotInheritable Class clsDbiTransaction
     ''' <returns>A strongly-typed data set.</returns>
     ''' <exception cref="System.ApplicationException">A general application exception
     ''' with a detailed message.</exception>
-    Friend Overloads Shared Function GetDataSetSort( _
+    Friend Shared Function GetDataSetSort( _
             ByVal strOrderBy As String, _
             ByVal scConnection As SqlClient.SqlConnection) _
             As clsDsiTransaction
@@ -889,7 +889,7 @@ Partial Friend NotInheritable Class clsDbiTransaction
     ''' <returns>A strongly-typed data set.</returns>
     ''' <exception cref="System.ApplicationException">A general application exception
     ''' with a detailed message.</exception>
-    Friend Overloads Shared Function GetDataSet( _
+    Friend Shared Function GetDataSet( _
             ByVal scConnection As SqlClient.SqlConnection, _
             ByVal ParamArray aspParams() As SqlClient.SqlParameter) _
             As clsDsiTransaction
@@ -966,7 +966,7 @@ Partial Friend NotInheritable Class clsDbiTransaction
     ''' <returns>A strongly-typed data set.</returns>
     ''' <exception cref="System.ApplicationException">A general application exception
     ''' with a detailed message.</exception>
-    Friend Overloads Shared Function GetDataSetSort( _
+    Friend Shared Function GetDataSetSort( _
             ByVal strOrderBy As String, _
             ByVal scConnection As SqlClient.SqlConnection, _
             ByVal ParamArray aspParams() As SqlClient.SqlParameter) _

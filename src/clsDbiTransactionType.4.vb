@@ -603,15 +603,5 @@ Partial Friend NotInheritable Class clsDbiTransactionType
 	End Function
 
 
-	' Allow only column names, brackets, commas, periods and sort keywords in an ORDER BY clause
-	Private Shared Sub CheckOrderBy(ByVal strOrderBy As String)
-		' Allows letters, digits, underscore, whitespace, brackets, commas and periods.
-		' "[iTransactionTypeNo] DESC, iTransactionTypeDescription" passes, and
-		' "iTransactionTypeNo;" fails because of the ";". Nothing and "" both pass, which leaves a
-		' bare "ORDER BY" that the server rejects as a syntax error.
-		If strOrderBy IsNot Nothing AndAlso Not Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\s\[\],.]*$") Then
-			Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
-		End If
-	End Sub
 
 End Class

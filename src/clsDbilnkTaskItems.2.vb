@@ -8,7 +8,7 @@ Partial Friend NotInheritable Class clsDbilnkTaskItems
     ''' <summary>
     ''' Updates an existing record in table "ilnkTaskItems" using only specified fields that are submitted.
     ''' </summary>
-    Friend Overloads Shared Sub Update(ByVal guidilnkTaskItemsID As Guid, ByVal ParamArray aspParams() As SqlParameter)
+    Friend Shared Sub Update(ByVal guidilnkTaskItemsID As Guid, ByVal ParamArray aspParams() As SqlParameter)
 
         Dim lstParamList As New List(Of String)
 
@@ -69,7 +69,7 @@ Partial Friend NotInheritable Class clsDbilnkTaskItems
     ''' <summary>
     ''' Updates an existing record in table "ilnkTaskItems"
     ''' </summary>
-    Friend Overloads Shared Sub Update(ByVal scConnection As SqlConnection, ByVal guidilnkTaskItemsID As Guid, ByVal guidTaskID As Nullable(Of Guid), ByVal decItemID As Nullable(Of Decimal), ByVal declnkTaskItemsQuantity As Nullable(Of Decimal), ByVal blnlnkTaskItemsIsActive As Nullable(Of Boolean), ByVal dtlnkTaskItemsDate As Nullable(Of Date), ByVal intlnkTaskItemsPicked As Nullable(Of Integer))
+    Friend Shared Sub Update(ByVal scConnection As SqlConnection, ByVal guidilnkTaskItemsID As Guid, ByVal guidTaskID As Nullable(Of Guid), ByVal decItemID As Nullable(Of Decimal), ByVal declnkTaskItemsQuantity As Nullable(Of Decimal), ByVal blnlnkTaskItemsIsActive As Nullable(Of Boolean), ByVal dtlnkTaskItemsDate As Nullable(Of Date), ByVal intlnkTaskItemsPicked As Nullable(Of Integer))
 
         ' This overload writes all six columns. A Nothing argument stores NULL in that column, so
         ' every current value must be passed to keep it.
@@ -134,7 +134,7 @@ Partial Friend NotInheritable Class clsDbilnkTaskItems
     ''' <summary>
     ''' Updates an existing record in table "ilnkTaskItems" using only specified fields that are submitted.
     ''' </summary>
-    Friend Overloads Shared Sub Update(ByVal scConnection As SqlConnection, ByVal guidilnkTaskItemsID As Guid, ByVal ParamArray aspParams() As SqlParameter)
+    Friend Shared Sub Update(ByVal scConnection As SqlConnection, ByVal guidilnkTaskItemsID As Guid, ByVal ParamArray aspParams() As SqlParameter)
 
         ' This overload uses the caller's open connection with no transaction. The same rules
         ' apply: each parameter name is a column name, the parameter list must not be empty, and
@@ -174,7 +174,7 @@ Partial Friend NotInheritable Class clsDbilnkTaskItems
     ''' <summary>
     ''' Updates an existing record in table "ilnkTaskItems"
     ''' </summary>
-    Friend Overloads Shared Sub Update(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal guidilnkTaskItemsID As Guid, ByVal guidTaskID As Nullable(Of Guid), ByVal decItemID As Nullable(Of Decimal), ByVal declnkTaskItemsQuantity As Nullable(Of Decimal), ByVal blnlnkTaskItemsIsActive As Nullable(Of Boolean), ByVal dtlnkTaskItemsDate As Nullable(Of Date), ByVal intlnkTaskItemsPicked As Nullable(Of Integer))
+    Friend Shared Sub Update(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal guidilnkTaskItemsID As Guid, ByVal guidTaskID As Nullable(Of Guid), ByVal decItemID As Nullable(Of Decimal), ByVal declnkTaskItemsQuantity As Nullable(Of Decimal), ByVal blnlnkTaskItemsIsActive As Nullable(Of Boolean), ByVal dtlnkTaskItemsDate As Nullable(Of Date), ByVal intlnkTaskItemsPicked As Nullable(Of Integer))
 
         Try
             Dim cmCommand As SqlCommand
@@ -232,7 +232,7 @@ Partial Friend NotInheritable Class clsDbilnkTaskItems
     ''' <summary>
     ''' Updates an existing record in table "ilnkTaskItems" using only specified fields that are submitted.
     ''' </summary>
-    Friend Overloads Shared Sub Update(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal guidilnkTaskItemsID As Guid, ByVal ParamArray aspParams() As SqlParameter)
+    Friend Shared Sub Update(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal guidilnkTaskItemsID As Guid, ByVal ParamArray aspParams() As SqlParameter)
 
         ' This overload is the same as the connection overload but joins the caller's transaction.
         ' The transaction must belong to scConnection.
@@ -273,7 +273,7 @@ Partial Friend NotInheritable Class clsDbilnkTaskItems
     '''<summary>
     ''' Gets an instance of clsDrilnkTaskItems populated with data of the first row from table "ilnkTaskItems". If no row exists, returns Nothing.
     '''</summary>
-    Friend Overloads Shared Function GetDataRow() As clsDrilnkTaskItems
+    Friend Shared Function GetDataRow() As clsDrilnkTaskItems
 
         ' The result stays Nothing when the table is empty.
         Dim drilnkTaskItems As clsDrilnkTaskItems = Nothing
@@ -321,7 +321,7 @@ Partial Friend NotInheritable Class clsDbilnkTaskItems
     '''<summary>
     ''' Gets an instance of clsDrilnkTaskItems containing the first row of data from table "ilnkTaskItems" that matches the specified criteria. If no rows match the criteria, returns Nothing.
     '''</summary>
-    Friend Overloads Shared Function GetDataRow(ByVal ParamArray aspParams() As SqlParameter) As clsDrilnkTaskItems
+    Friend Shared Function GetDataRow(ByVal ParamArray aspParams() As SqlParameter) As clsDrilnkTaskItems
 
         Dim drilnkTaskItems As clsDrilnkTaskItems = Nothing
 
@@ -384,7 +384,7 @@ Partial Friend NotInheritable Class clsDbilnkTaskItems
     '''<summary>
     ''' Gets an instance of clsDrilnkTaskItems containing the first row of data from table "ilnkTaskItems" that matches the specified criteria. If no rows match the criteria, returns Nothing. This method uses LIKE instead of = for string values.
     '''</summary>
-    Friend Overloads Shared Function GetDataRowLike(ByVal ParamArray aspParams() As SqlParameter) As clsDrilnkTaskItems
+    Friend Shared Function GetDataRowLike(ByVal ParamArray aspParams() As SqlParameter) As clsDrilnkTaskItems
 
         Dim drilnkTaskItems As clsDrilnkTaskItems = Nothing
 
@@ -449,7 +449,7 @@ Partial Friend NotInheritable Class clsDbilnkTaskItems
     '''<summary>
     ''' Gets an instance of clsDrilnkTaskItems containing data from table "ilnkTaskItems" having a ilnkTaskItemsID equal to the submitted argument.
     '''</summary>
-    Friend Overloads Shared Function GetDataRow(ByVal guidilnkTaskItemsID As Guid) As clsDrilnkTaskItems
+    Friend Shared Function GetDataRow(ByVal guidilnkTaskItemsID As Guid) As clsDrilnkTaskItems
 
         Dim drilnkTaskItems As clsDrilnkTaskItems = Nothing
 
@@ -498,7 +498,7 @@ Partial Friend NotInheritable Class clsDbilnkTaskItems
     ''' <summary>
     ''' Gets a clsDtilnkTaskItems instance containing data from table "ilnkTaskItems".
     ''' </summary>
-    Friend Overloads Shared Function GetDataTable() As clsDtilnkTaskItems
+    Friend Shared Function GetDataTable() As clsDtilnkTaskItems
 
         Dim dtilnkTaskItems As clsDtilnkTaskItems
 
@@ -538,7 +538,7 @@ Partial Friend NotInheritable Class clsDbilnkTaskItems
     ''' <summary>
     ''' Gets a clsDtilnkTaskItems instance containing data from table "ilnkTaskItems", sorted by the submitted expression.
     ''' </summary>
-    Friend Overloads Shared Function GetDataTableSort(ByVal strOrderBy As String) As clsDtilnkTaskItems
+    Friend Shared Function GetDataTableSort(ByVal strOrderBy As String) As clsDtilnkTaskItems
 
         Dim dtilnkTaskItems As clsDtilnkTaskItems
 

@@ -20,7 +20,7 @@ Partial Friend NotInheritable Class clsDbilnkTaskItems
       Return strOrderBy
    End Function
 
-   Friend Overloads Shared Function GetDataTable(ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDtilnkTaskItems
+   Friend Shared Function GetDataTable(ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDtilnkTaskItems
       Try
          Dim ColumnNames As New List(Of String)
          Dim strSQL As String = "SELECT [ilnkTaskItemsID], [TaskID], [ItemID], [lnkTaskItemsQuantity], [lnkTaskItemsIsActive], [lnkTaskItemsDate], [lnkTaskItemsPicked] FROM [ilnkTaskItems]"
@@ -63,7 +63,7 @@ Partial Friend NotInheritable Class clsDbilnkTaskItems
       End Try
    End Function
 
-   Friend Overloads Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDtilnkTaskItems
+   Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDtilnkTaskItems
       Try
          Dim ColumnNames As New List(Of String)
          Dim strSQL As String = "SELECT [ilnkTaskItemsID], [TaskID], [ItemID], [lnkTaskItemsQuantity], [lnkTaskItemsIsActive], [lnkTaskItemsDate], [lnkTaskItemsPicked] FROM [ilnkTaskItems]"
@@ -96,7 +96,7 @@ Partial Friend NotInheritable Class clsDbilnkTaskItems
       End Try
    End Function
 
-   Friend Overloads Shared Function GetDataTableLike(ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDtilnkTaskItems
+   Friend Shared Function GetDataTableLike(ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDtilnkTaskItems
       Try
          Dim ColumnNames As New List(Of String)
          Dim strSQL As String = "SELECT [ilnkTaskItemsID], [TaskID], [ItemID], [lnkTaskItemsQuantity], [lnkTaskItemsIsActive], [lnkTaskItemsDate], [lnkTaskItemsPicked] FROM [ilnkTaskItems]"
@@ -135,7 +135,7 @@ Partial Friend NotInheritable Class clsDbilnkTaskItems
       End Try
    End Function
 
-   Friend Overloads Shared Function GetDataTableLikeSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDtilnkTaskItems
+   Friend Shared Function GetDataTableLikeSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDtilnkTaskItems
       Try
          Dim ColumnNames As New List(Of String)
          Dim strSQL As String = "SELECT [ilnkTaskItemsID], [TaskID], [ItemID], [lnkTaskItemsQuantity], [lnkTaskItemsIsActive], [lnkTaskItemsDate], [lnkTaskItemsPicked] FROM [ilnkTaskItems]"
@@ -176,7 +176,7 @@ Partial Friend NotInheritable Class clsDbilnkTaskItems
    ''' Looks up rows by ilnkTaskItemsID. If no record has that ID, the table comes back empty rather
    ''' than throwing.
    ''' </summary>
-   Friend Overloads Shared Function GetDataTable(ByVal scConnection As SqlClient.SqlConnection, ByVal guidilnkTaskItemsID As System.Guid) As clsDtilnkTaskItems
+   Friend Shared Function GetDataTable(ByVal scConnection As SqlClient.SqlConnection, ByVal guidilnkTaskItemsID As System.Guid) As clsDtilnkTaskItems
       Try
          Dim strSQL As String = "SELECT [ilnkTaskItemsID], [TaskID], [ItemID], [lnkTaskItemsQuantity], [lnkTaskItemsIsActive], [lnkTaskItemsDate], [lnkTaskItemsPicked] FROM [ilnkTaskItems] WHERE [ilnkTaskItemsID] = @ilnkTaskItemsID"
          Using scCommand As New SqlClient.SqlCommand(strSQL, scConnection)
@@ -196,7 +196,7 @@ Partial Friend NotInheritable Class clsDbilnkTaskItems
       End Try
    End Function
 
-   Friend Overloads Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal guidilnkTaskItemsID As System.Guid) As clsDtilnkTaskItems
+   Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal guidilnkTaskItemsID As System.Guid) As clsDtilnkTaskItems
       Try
          ' CheckOrderBy runs while the string is built. An invalid sort order is thrown and
          ' wrapped before any command exists.
@@ -222,7 +222,7 @@ Partial Friend NotInheritable Class clsDbilnkTaskItems
    ''' <summary>
    ''' Has no filter and no sort, so it loads the whole table.
    ''' </summary>
-   Friend Overloads Shared Function GetDataSet(ByVal scConnection As SqlClient.SqlConnection) As clsDsilnkTaskItems
+   Friend Shared Function GetDataSet(ByVal scConnection As SqlClient.SqlConnection) As clsDsilnkTaskItems
       Try
          Dim strSQL As String = "SELECT [ilnkTaskItemsID], [TaskID], [ItemID], [lnkTaskItemsQuantity], [lnkTaskItemsIsActive], [lnkTaskItemsDate], [lnkTaskItemsPicked] FROM [ilnkTaskItems]"
          Using scCommand As New SqlClient.SqlCommand(strSQL, scConnection)
@@ -241,7 +241,7 @@ Partial Friend NotInheritable Class clsDbilnkTaskItems
       End Try
    End Function
 
-   Friend Overloads Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection) As clsDsilnkTaskItems
+   Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection) As clsDsilnkTaskItems
       Try
          ' The ORDER BY text comes only from CheckOrderBy, so only the seven listed columns and
          ' ASC or DESC can reach the query.
@@ -260,7 +260,7 @@ Partial Friend NotInheritable Class clsDbilnkTaskItems
       End Try
    End Function
 
-   Friend Overloads Shared Function GetDataSet(ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDsilnkTaskItems
+   Friend Shared Function GetDataSet(ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDsilnkTaskItems
       Try
          Dim ColumnNames As New List(Of String)
          Dim strSQL As String = "SELECT [ilnkTaskItemsID], [TaskID], [ItemID], [lnkTaskItemsQuantity], [lnkTaskItemsIsActive], [lnkTaskItemsDate], [lnkTaskItemsPicked] FROM [ilnkTaskItems]"
@@ -292,7 +292,7 @@ Partial Friend NotInheritable Class clsDbilnkTaskItems
       End Try
    End Function
 
-   Friend Overloads Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDsilnkTaskItems
+   Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDsilnkTaskItems
       Try
          Dim ColumnNames As New List(Of String)
          Dim strSQL As String = "SELECT [ilnkTaskItemsID], [TaskID], [ItemID], [lnkTaskItemsQuantity], [lnkTaskItemsIsActive], [lnkTaskItemsDate], [lnkTaskItemsPicked] FROM [ilnkTaskItems]"
@@ -325,7 +325,7 @@ Partial Friend NotInheritable Class clsDbilnkTaskItems
       End Try
    End Function
 
-   Friend Overloads Shared Function GetDataSetLike(ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDsilnkTaskItems
+   Friend Shared Function GetDataSetLike(ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDsilnkTaskItems
       Try
          Dim ColumnNames As New List(Of String)
          Dim strSQL As String = "SELECT [ilnkTaskItemsID], [TaskID], [ItemID], [lnkTaskItemsQuantity], [lnkTaskItemsIsActive], [lnkTaskItemsDate], [lnkTaskItemsPicked] FROM [ilnkTaskItems]"
@@ -362,7 +362,7 @@ Partial Friend NotInheritable Class clsDbilnkTaskItems
       End Try
    End Function
 
-   Friend Overloads Shared Function GetDataSetLikeSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDsilnkTaskItems
+   Friend Shared Function GetDataSetLikeSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDsilnkTaskItems
       Try
          Dim ColumnNames As New List(Of String)
          Dim strSQL As String = "SELECT [ilnkTaskItemsID], [TaskID], [ItemID], [lnkTaskItemsQuantity], [lnkTaskItemsIsActive], [lnkTaskItemsDate], [lnkTaskItemsPicked] FROM [ilnkTaskItems]"

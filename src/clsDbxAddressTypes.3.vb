@@ -10,7 +10,7 @@ Partial Friend NotInheritable Class clsDbxAddressTypes
 	''' matched with LIKE, so any wildcards must already be in the value. Any other value is matched
 	''' with =. With no parameters, every row is returned.
 	''' </summary>
-	Friend Overloads Shared Function GetDataSetLike(ByVal ParamArray aspParams As System.Data.SqlClient.SqlParameter()) As clsDsxAddressTypes
+	Friend Shared Function GetDataSetLike(ByVal ParamArray aspParams As System.Data.SqlClient.SqlParameter()) As clsDsxAddressTypes
 		Try
 			Dim alstSqlParams As New List(Of String)
 			Dim strSqlQuery As String = "SELECT [AddressTypeID], [AddressTypeName], [AddressTypeShow] FROM [xAddressTypes]"
@@ -79,7 +79,7 @@ Partial Friend NotInheritable Class clsDbxAddressTypes
 	''' <summary>
 	''' Same as GetDataSetLike, with an ORDER BY added. strOrderBy must pass ValidatedOrderBy.
 	''' </summary>
-	Friend Overloads Shared Function GetDataSetLikeSort(ByVal strOrderBy As String, ByVal ParamArray aspParams As System.Data.SqlClient.SqlParameter()) As clsDsxAddressTypes
+	Friend Shared Function GetDataSetLikeSort(ByVal strOrderBy As String, ByVal ParamArray aspParams As System.Data.SqlClient.SqlParameter()) As clsDsxAddressTypes
 		Try
 			Dim alstSqlParams As New List(Of String)
 			Dim strSqlQuery As String = "SELECT [AddressTypeID], [AddressTypeName], [AddressTypeShow] FROM [xAddressTypes]"
@@ -141,7 +141,7 @@ Partial Friend NotInheritable Class clsDbxAddressTypes
 	''' <summary>
 	''' Fills a new data set with the row whose ID matches. If no row matches, the table is empty.
 	''' </summary>
-	Friend Overloads Shared Function GetDataSet(ByVal lngAddressTypeID As Long) As clsDsxAddressTypes
+	Friend Shared Function GetDataSet(ByVal lngAddressTypeID As Long) As clsDsxAddressTypes
 		Try
 			Dim strSqlQuery As String = "SELECT [AddressTypeID], [AddressTypeName], [AddressTypeShow] FROM [xAddressTypes] WHERE [AddressTypeID] = @AddressTypeID"
 
@@ -172,7 +172,7 @@ Partial Friend NotInheritable Class clsDbxAddressTypes
 	''' The sort is checked before the connection opens. A bad sort throws without a database round
 	''' trip, and the error reaches the caller wrapped in an ApplicationException.
 	''' </summary>
-	Friend Overloads Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal lngAddressTypeID As Long) As clsDsxAddressTypes
+	Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal lngAddressTypeID As Long) As clsDsxAddressTypes
 		Try
 			Dim strSqlQuery As String = "SELECT [AddressTypeID], [AddressTypeName], [AddressTypeShow] FROM [xAddressTypes] WHERE [AddressTypeID] = @AddressTypeID ORDER BY " & ValidatedOrderBy(strOrderBy)
 
@@ -203,7 +203,7 @@ Partial Friend NotInheritable Class clsDbxAddressTypes
 	''' Returns a whole typed data set, not a single row. An ID that does not exist gives an empty
 	''' table.
 	''' </summary>
-	Friend Overloads Shared Function GetRecord(ByVal lngAddressTypeID As Long) As clsDsxAddressTypes
+	Friend Shared Function GetRecord(ByVal lngAddressTypeID As Long) As clsDsxAddressTypes
 		Try
 			Dim strSqlQuery As String = "SELECT [AddressTypeID], [AddressTypeName], [AddressTypeShow] FROM [xAddressTypes] WHERE [AddressTypeID] = @AddressTypeID"
 
@@ -234,7 +234,7 @@ Partial Friend NotInheritable Class clsDbxAddressTypes
 	''' Exact match only. Unlike GetRecordLike, string values are compared with = as well, so
 	''' wildcards in them are matched literally.
 	''' </summary>
-	Friend Overloads Shared Function GetRecord(ByVal ParamArray aspParams As System.Data.SqlClient.SqlParameter()) As clsDsxAddressTypes
+	Friend Shared Function GetRecord(ByVal ParamArray aspParams As System.Data.SqlClient.SqlParameter()) As clsDsxAddressTypes
 		Try
 			Dim alstSqlParams As New List(Of String)
 			Dim strSqlQuery As String = "SELECT [AddressTypeID], [AddressTypeName], [AddressTypeShow] FROM [xAddressTypes]"
@@ -290,7 +290,7 @@ Partial Friend NotInheritable Class clsDbxAddressTypes
 	''' <summary>
 	''' Same as GetRecord, but string values are matched with LIKE.
 	''' </summary>
-	Friend Overloads Shared Function GetRecordLike(ByVal ParamArray aspParams As System.Data.SqlClient.SqlParameter()) As clsDsxAddressTypes
+	Friend Shared Function GetRecordLike(ByVal ParamArray aspParams As System.Data.SqlClient.SqlParameter()) As clsDsxAddressTypes
 		Try
 			Dim alstSqlParams As New List(Of String)
 			Dim strSqlQuery As String = "SELECT [AddressTypeID], [AddressTypeName], [AddressTypeShow] FROM [xAddressTypes]"
@@ -346,7 +346,7 @@ Partial Friend NotInheritable Class clsDbxAddressTypes
 	''' Uses the caller's connection and leaves it as it was. Fill opens a closed connection and
 	''' closes it again, and leaves an open one open. Returns Nothing when the table is empty.
 	''' </summary>
-	Friend Overloads Shared Function GetDataRow(ByVal scConnection As System.Data.SqlClient.SqlConnection) As clsDrxAddressTypes
+	Friend Shared Function GetDataRow(ByVal scConnection As System.Data.SqlClient.SqlConnection) As clsDrxAddressTypes
 		Try
 			GetDataRow = Nothing
 			Dim strSqlQuery As String = "SELECT [AddressTypeID], [AddressTypeName], [AddressTypeShow] FROM [xAddressTypes]"
@@ -375,7 +375,7 @@ Partial Friend NotInheritable Class clsDbxAddressTypes
 	''' Exact-match lookup on the caller's connection that returns only the first matching row, or
 	''' Nothing when no row matches.
 	''' </summary>
-	Friend Overloads Shared Function GetDataRow(ByVal scConnection As System.Data.SqlClient.SqlConnection, ByVal ParamArray aspParams As System.Data.SqlClient.SqlParameter()) As clsDrxAddressTypes
+	Friend Shared Function GetDataRow(ByVal scConnection As System.Data.SqlClient.SqlConnection, ByVal ParamArray aspParams As System.Data.SqlClient.SqlParameter()) As clsDrxAddressTypes
 		Try
 			GetDataRow = Nothing
 			Dim alstSqlParams As New List(Of String)
@@ -428,7 +428,7 @@ Partial Friend NotInheritable Class clsDbxAddressTypes
 	''' Like GetDataRow, but string values are matched with LIKE. Only the first match is returned,
 	''' and the order is not defined.
 	''' </summary>
-	Friend Overloads Shared Function GetDataRowLike(ByVal scConnection As System.Data.SqlClient.SqlConnection, ByVal ParamArray aspParams As System.Data.SqlClient.SqlParameter()) As clsDrxAddressTypes
+	Friend Shared Function GetDataRowLike(ByVal scConnection As System.Data.SqlClient.SqlConnection, ByVal ParamArray aspParams As System.Data.SqlClient.SqlParameter()) As clsDrxAddressTypes
 		Try
 			GetDataRowLike = Nothing
 			Dim alstSqlParams As New List(Of String)
@@ -482,7 +482,7 @@ Partial Friend NotInheritable Class clsDbxAddressTypes
 	''' <summary>
 	''' Looks up by ID on the caller's connection. Returns Nothing if the ID does not exist.
 	''' </summary>
-	Friend Overloads Shared Function GetDataRow(ByVal scConnection As System.Data.SqlClient.SqlConnection, ByVal lngAddressTypeID As Long) As clsDrxAddressTypes
+	Friend Shared Function GetDataRow(ByVal scConnection As System.Data.SqlClient.SqlConnection, ByVal lngAddressTypeID As Long) As clsDrxAddressTypes
 		Try
 			GetDataRow = Nothing
 			Dim strSqlQuery As String = "SELECT [AddressTypeID], [AddressTypeName], [AddressTypeShow] FROM [xAddressTypes] WHERE [AddressTypeID] = @AddressTypeID"
@@ -514,7 +514,7 @@ Partial Friend NotInheritable Class clsDbxAddressTypes
 	''' Reads the whole table on the caller's connection. The connection is left open or closed as
 	''' it was found.
 	''' </summary>
-	Friend Overloads Shared Function GetDataTable(ByVal scConnection As SqlClient.SqlConnection) As clsDtxAddressTypes
+	Friend Shared Function GetDataTable(ByVal scConnection As SqlClient.SqlConnection) As clsDtxAddressTypes
 		Try
 			Dim strSqlQuery As String = "SELECT [AddressTypeID], [AddressTypeName], [AddressTypeShow] FROM [xAddressTypes]"
 
@@ -536,7 +536,7 @@ Partial Friend NotInheritable Class clsDbxAddressTypes
 	''' <summary>
 	''' strOrderBy comes first here, unlike the other overloads, and must pass ValidatedOrderBy.
 	''' </summary>
-	Friend Overloads Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection) As clsDtxAddressTypes
+	Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection) As clsDtxAddressTypes
 		Try
 			Dim strSqlQuery As String = "SELECT [AddressTypeID], [AddressTypeName], [AddressTypeShow] FROM [xAddressTypes] ORDER BY " & ValidatedOrderBy(strOrderBy)
 

@@ -8,7 +8,7 @@ Partial Friend Class clsDbxAddresses
     ''' <param name="stTransaction">Optional SqlTransaction to use.</param>
     ''' <param name="aspParams">Array of SqlParameter specifying fields and values to include in WHERE clause.</param>
     ''' <returns>Retrieved rows as clsDtxAddresses.</returns>
-    Friend Overloads Shared Function _
+    Friend Shared Function _
       GetDataTable(ByVal scConnection As System.Data.SqlClient.SqlConnection, _
                    ByVal stTransaction As System.Data.SqlClient.SqlTransaction, _
                    ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter) _
@@ -82,7 +82,7 @@ Partial Friend Class clsDbxAddresses
     ''' <param name="stTransaction">Optional SqlTransaction to use.</param>
     ''' <param name="aspParams">Array of SqlParameter specifying fields and values to include in WHERE clause.</param>
     ''' <returns>Retrieved rows as clsDtxAddresses.</returns>
-    Friend Overloads Shared Function _
+    Friend Shared Function _
       GetDataTableSort(ByVal strOrderBy As String, _
                        ByVal scConnection As System.Data.SqlClient.SqlConnection, _
                        ByVal stTransaction As System.Data.SqlClient.SqlTransaction, _
@@ -141,7 +141,7 @@ Partial Friend Class clsDbxAddresses
     ''' <param name="aspParams">Array of SqlParameter specifying fields and values to include in WHERE clause.</param>
     ''' <returns>Retrieved rows as clsDtxAddresses.</returns>
     ''' <remarks>Comparison operator is LIKE for parameters with String values, = for all others.</remarks>
-    Friend Overloads Shared Function _
+    Friend Shared Function _
       GetDataTableLike(ByVal scConnection As System.Data.SqlClient.SqlConnection, _
                        ByVal stTransaction As System.Data.SqlClient.SqlTransaction, _
                        ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter) _
@@ -201,7 +201,7 @@ Partial Friend Class clsDbxAddresses
     ''' <param name="aspParams">Array of SqlParameter specifying fields and values to include in WHERE clause.</param>
     ''' <returns>Retrieved rows as clsDtxAddresses.</returns>
     ''' <remarks>Comparison operator is LIKE for parameters with String values, = for all others.</remarks>
-    Friend Overloads Shared Function _
+    Friend Shared Function _
       GetDataTableLikeSort(ByVal strOrderBy As String, _
                            ByVal scConnection As System.Data.SqlClient.SqlConnection, _
                            ByVal stTransaction As System.Data.SqlClient.SqlTransaction, _
@@ -259,7 +259,7 @@ Partial Friend Class clsDbxAddresses
     ''' <param name="stTransaction">Optional SqlTransaction to use.</param>
     ''' <param name="lngAddressID">Value of "AddressID" in WHERE clause.</param>
     ''' <returns>Retrieved rows as clsDtxAddresses.</returns>
-    Friend Overloads Shared Function _
+    Friend Shared Function _
       GetDataTable(ByVal scConnection As System.Data.SqlClient.SqlConnection, _
                    ByVal stTransaction As System.Data.SqlClient.SqlTransaction, _
                    ByVal lngAddressID As Long) _
@@ -298,7 +298,7 @@ Partial Friend Class clsDbxAddresses
     ''' <param name="stTransaction">Optional SqlTransaction to use.</param>
     ''' <param name="lngAddressID">Value of "AddressID" in WHERE clause.</param>
     ''' <returns>Retrieved rows as clsDtxAddresses.</returns>
-    Friend Overloads Shared Function _
+    Friend Shared Function _
       GetDataTableSort(ByVal strOrderBy As String, _
                        ByVal scConnection As System.Data.SqlClient.SqlConnection, _
                        ByVal stTransaction As System.Data.SqlClient.SqlTransaction, _
@@ -339,7 +339,7 @@ Partial Friend Class clsDbxAddresses
     ''' <param name="scConnection">SqlConnection to use.</param>
     ''' <param name="stTransaction">Optional SqlTransaction to use.</param>
     ''' <returns>Retrieved rows as clsDsxAddresses.</returns>
-    Friend Overloads Shared Function _
+    Friend Shared Function _
       GetDataSet(ByVal scConnection As System.Data.SqlClient.SqlConnection, _
                  ByVal stTransaction As System.Data.SqlClient.SqlTransaction) _
       As clsDsxAddresses
@@ -375,7 +375,7 @@ Partial Friend Class clsDbxAddresses
     ''' <param name="scConnection">SqlConnection to use.</param>
     ''' <param name="stTransaction">Optional SqlTransaction to use.</param>
     ''' <returns>Retrieved rows as clsDsxAddresses.</returns>
-    Friend Overloads Shared Function _
+    Friend Shared Function _
       GetDataSetSort(ByVal strOrderBy As String, _
                      ByVal scConnection As System.Data.SqlClient.SqlConnection, _
                      ByVal stTransaction As System.Data.SqlClient.SqlTransaction) _
@@ -414,7 +414,7 @@ Partial Friend Class clsDbxAddresses
     ''' <param name="stTransaction">Optional SqlTransaction to use.</param>
     ''' <param name="aspParams">Array of SqlParameter specifying fields and values to include in WHERE clause.</param>
     ''' <returns>Retrieved rows as clsDsxAddresses.</returns>
-    Friend Overloads Shared Function _
+    Friend Shared Function _
       GetDataSet(ByVal scConnection As System.Data.SqlClient.SqlConnection, _
                  ByVal stTransaction As System.Data.SqlClient.SqlTransaction, _
                  ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter) _
@@ -465,7 +465,7 @@ Partial Friend Class clsDbxAddresses
     ''' <param name="stTransaction">Optional SqlTransaction to use.</param>
     ''' <param name="aspParams">Array of SqlParameter specifying fields and values to include in WHERE clause.</param>
     ''' <returns>Retrieved rows as clsDsxAddresses.</returns>
-    Friend Overloads Shared Function _
+    Friend Shared Function _
       GetDataSetSort(ByVal strOrderBy As String, _
                      ByVal scConnection As System.Data.SqlClient.SqlConnection, _
                      ByVal stTransaction As System.Data.SqlClient.SqlTransaction, _
@@ -520,7 +520,7 @@ Partial Friend Class clsDbxAddresses
     ''' <param name="aspParams">Array of SqlParameter specifying fields and values to include in WHERE clause.</param>
     ''' <returns>Retrieved rows as clsDsxAddresses.</returns>
     ''' <remarks>Comparison operator is LIKE for parameters with String values, = for all others.</remarks>
-    Friend Overloads Shared Function _
+    Friend Shared Function _
       GetDataSetLike(ByVal scConnection As System.Data.SqlClient.SqlConnection, _
                      ByVal stTransaction As System.Data.SqlClient.SqlTransaction, _
                      ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter) _
@@ -573,7 +573,7 @@ Partial Friend Class clsDbxAddresses
     ''' <param name="aspParams">Array of SqlParameter specifying fields and values to include in WHERE clause.</param>
     ''' <returns>Retrieved rows as clsDsxAddresses.</returns>
     ''' <remarks>Comparison operator is LIKE for parameters with String values, = for all others.</remarks>
-    Friend Overloads Shared Function _
+    Friend Shared Function _
       GetDataSetLikeSort(ByVal strOrderBy As String, _
                          ByVal scConnection As System.Data.SqlClient.SqlConnection, _
                          ByVal stTransaction As System.Data.SqlClient.SqlTransaction, _
@@ -631,7 +631,7 @@ Partial Friend Class clsDbxAddresses
     ''' <param name="stTransaction">Optional SqlTransaction to use.</param>
     ''' <param name="lngAddressID">Value of "AddressID" in WHERE clause.</param>
     ''' <returns>Retrieved rows as clsDsxAddresses.</returns>
-    Friend Overloads Shared Function _
+    Friend Shared Function _
       GetDataSet(ByVal scConnection As System.Data.SqlClient.SqlConnection, _
                  ByVal stTransaction As System.Data.SqlClient.SqlTransaction, _
                  ByVal lngAddressID As Long) _

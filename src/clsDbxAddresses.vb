@@ -8,7 +8,7 @@ Partial Friend NotInheritable Class clsDbxAddresses
     ''' Inserts a record into the Addresses table.
     ''' </summary>
     ''' <returns>The primary key of the new record.</returns>
-    Friend Shared Overloads Function Insert( _
+    Friend Shared Function Insert( _
         ByVal strAddressLine1 As String, _
         ByVal strAddressLine2 As String, _
         ByVal lngSuburbID As Int64, _
@@ -63,7 +63,7 @@ Partial Friend NotInheritable Class clsDbxAddresses
     ''' <summary>
     ''' Inserts a record into the Addresses table.
     ''' </summary>
-    Friend Shared Overloads Sub Insert( _
+    Friend Shared Sub Insert( _
         ByVal lngAddressID As Int64, _
         ByVal strAddressLine1 As String, _
         ByVal strAddressLine2 As String, _
@@ -109,7 +109,7 @@ Partial Friend NotInheritable Class clsDbxAddresses
     ''' Inserts a record into the Addresses table.
     ''' </summary>
     ''' <returns>The primary key of the new record.</returns>
-    Friend Shared Overloads Function Insert( _
+    Friend Shared Function Insert( _
         ByVal scConnection As SqlConnection, _
         ByVal strAddressLine1 As String, _
         ByVal strAddressLine2 As String, _
@@ -153,7 +153,7 @@ Partial Friend NotInheritable Class clsDbxAddresses
     ''' <summary>
     ''' Inserts a record into the Addresses table.
     ''' </summary>
-    Friend Shared Overloads Sub Insert( _
+    Friend Shared Sub Insert( _
         ByVal scConnection As SqlConnection, _
         ByVal lngAddressID As Int64, _
         ByVal strAddressLine1 As String, _
@@ -194,7 +194,7 @@ Partial Friend NotInheritable Class clsDbxAddresses
     ''' Inserts a record into the Addresses table.
     ''' </summary>
     ''' <returns>The primary key of the new record.</returns>
-    Friend Shared Overloads Function Insert( _
+    Friend Shared Function Insert( _
         ByVal scConnection As SqlConnection, _
         ByVal stTransaction As SqlTransaction, _
         ByVal strAddressLine1 As String, _
@@ -239,7 +239,7 @@ Partial Friend NotInheritable Class clsDbxAddresses
     ''' <summary>
     ''' Inserts a record into the Addresses table.
     ''' </summary>
-    Friend Shared Overloads Sub Insert( _
+    Friend Shared Sub Insert( _
         ByVal scConnection As SqlConnection, _
         ByVal stTransaction As SqlTransaction, _
         ByVal lngAddressID As Int64, _
@@ -281,7 +281,7 @@ Partial Friend NotInheritable Class clsDbxAddresses
     ''' <summary>
     ''' Updates a record in the Addresses table.
     ''' </summary>
-    Friend Shared Overloads Sub Update( _
+    Friend Shared Sub Update( _
         ByVal lngAddressID As Int64, _
         ByVal strAddressLine1 As String, _
         ByVal strAddressLine2 As String, _
@@ -326,7 +326,7 @@ Partial Friend NotInheritable Class clsDbxAddresses
     ''' <summary>
     ''' Updates records in the Addresses table.
     ''' </summary>
-    Friend Shared Overloads Sub Update( _
+    Friend Shared Sub Update( _
         ByVal lngAddressID As Int64, _
         ByVal ParamArray aspParams() As SqlParameter)
 
@@ -376,7 +376,7 @@ Partial Friend NotInheritable Class clsDbxAddresses
     ''' <summary>
     ''' Updates a record in the Addresses table.
     ''' </summary>
-    Friend Shared Overloads Sub Update( _
+    Friend Shared Sub Update( _
         ByVal scConnection As SqlConnection, _
         ByVal lngAddressID As Int64, _
         ByVal strAddressLine1 As String, _
@@ -416,7 +416,7 @@ Partial Friend NotInheritable Class clsDbxAddresses
     ''' <summary>
     ''' Updates records in the Addresses table.
     ''' </summary>
-    Friend Shared Overloads Sub Update( _
+    Friend Shared Sub Update( _
         ByVal scConnection As SqlConnection, _
         ByVal lngAddressID As Int64, _
         ByVal ParamArray aspParams() As SqlParameter)
@@ -453,7 +453,7 @@ Partial Friend NotInheritable Class clsDbxAddresses
     ''' <summary>
     ''' Updates a record in the Addresses table.
     ''' </summary>
-    Friend Shared Overloads Sub Update( _
+    Friend Shared Sub Update( _
         ByVal scConnection As SqlConnection, _
         ByVal stTransaction As SqlTransaction, _
         ByVal lngAddressID As Int64, _
@@ -493,7 +493,7 @@ Partial Friend NotInheritable Class clsDbxAddresses
     ''' <summary>
     ''' Updates a record in the Addresses table.
     ''' </summary>
-    Friend Shared Overloads Sub Update( _
+    Friend Shared Sub Update( _
         ByVal scConnection As SqlConnection, _
         ByVal stTransaction As SqlTransaction, _
         ByVal lngAddressID As Int64, _

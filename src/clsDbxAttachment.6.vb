@@ -66,7 +66,7 @@ Partial Friend NotInheritable Class clsDbxAttachment
     ''' </summary>
     ''' <returns>An instance of clsDtxAttachment containing the data retrieved from the "xAttachment" table.</returns>
     ''' <exception cref="ApplicationException">Thrown when a data access error occurs.</exception>
-    Friend Overloads Shared Function GetDataTable( _
+    Friend Shared Function GetDataTable( _
         ByVal scConnection As SqlClient.SqlConnection, _
         ByVal stTransaction As SqlClient.SqlTransaction, _
         ByVal lngAttachmentID As Long) _
@@ -119,7 +119,7 @@ Partial Friend NotInheritable Class clsDbxAttachment
     ''' <param name="strOrderBy">A String specifying how to sort the returned records in SQL syntax.</param>
     ''' <returns>An instance of clsDtxAttachment containing the data retrieved from the "xAttachment" table.</returns>
     ''' <exception cref="ApplicationException">Thrown when a data access error occurs.</exception>
-    Friend Overloads Shared Function GetDataTableSort( _
+    Friend Shared Function GetDataTableSort( _
         ByVal strOrderBy As String, _
         ByVal scConnection As SqlClient.SqlConnection, _
         ByVal stTransaction As SqlClient.SqlTransaction, _
@@ -164,7 +164,7 @@ Partial Friend NotInheritable Class clsDbxAttachment
     ''' </summary>
     ''' <returns>An instance of clsDsxAttachment containing the data retrieved from the "xAttachment" table.</returns>
     ''' <exception cref="ApplicationException">Thrown when a data access error occurs.</exception>
-    Friend Overloads Shared Function GetDataSet( _
+    Friend Shared Function GetDataSet( _
        ByVal scConnection As SqlClient.SqlConnection, _
        ByVal stTransaction As SqlClient.SqlTransaction) _
         As clsDsxAttachment
@@ -211,7 +211,7 @@ Partial Friend NotInheritable Class clsDbxAttachment
     ''' <param name="strOrderBy">A String specifying how to sort the returned records in SQL syntax.</param>
     ''' <returns>An instance of clsDsxAttachment containing the data retrieved from the "xAttachment" table.</returns>
     ''' <exception cref="ApplicationException">Thrown when a data access error occurs.</exception>
-    Friend Overloads Shared Function GetDataSetSort( _
+    Friend Shared Function GetDataSetSort( _
         ByVal strOrderBy As String, _
         ByVal scConnection As SqlClient.SqlConnection, _
         ByVal stTransaction As SqlClient.SqlTransaction) _
@@ -258,7 +258,7 @@ Partial Friend NotInheritable Class clsDbxAttachment
     ''' retrieved from the table satisfying the search criteria specified in the SqlParameters.</param>
     ''' <returns>An instance of clsDsxAttachment containing the data retrieved from the "xAttachment" table.</returns>
     ''' <exception cref="ApplicationException">Thrown when a data access error occurs.</exception>
-    Friend Overloads Shared Function GetDataSet( _
+    Friend Shared Function GetDataSet( _
        ByVal scConnection As SqlClient.SqlConnection, _
        ByVal stTransaction As SqlClient.SqlTransaction, _
        ByVal ParamArray aspParams() As SqlClient.SqlParameter) _
@@ -338,7 +338,7 @@ Partial Friend NotInheritable Class clsDbxAttachment
     ''' <param name="strOrderBy">A String specifying how to sort the returned records in SQL syntax.</param>
     ''' <returns>An instance of clsDsxAttachment containing the data retrieved from the "xAttachment" table.</returns>
     ''' <exception cref="ApplicationException">Thrown when a data access error occurs.</exception>
-    Friend Overloads Shared Function GetDataSetSort( _
+    Friend Shared Function GetDataSetSort( _
         ByVal strOrderBy As String, _
         ByVal scConnection As SqlClient.SqlConnection, _
         ByVal stTransaction As SqlClient.SqlTransaction, _
@@ -412,7 +412,7 @@ Partial Friend NotInheritable Class clsDbxAttachment
     ''' <remarks>This function should only be used when String values are included in the aspParams SqlParameter
     ''' parameter and wildcard matching against those values is desired.  Any numeric, date, or other
     ''' non-String values will use exact matching.</remarks>
-    Friend Overloads Shared Function GetDataSetLike( _
+    Friend Shared Function GetDataSetLike( _
         ByVal scConnection As SqlClient.SqlConnection, _
         ByVal stTransaction As SqlClient.SqlTransaction, _
         ByVal ParamArray aspParams() As SqlClient.SqlParameter) _
@@ -488,7 +488,7 @@ Partial Friend NotInheritable Class clsDbxAttachment
     ''' <remarks>This function should only be used when String values are included in the aspParams SqlParameter
     ''' parameter and wildcard matching against those values is desired.  Any numeric, date, or other
     ''' non-String values will use exact matching.</remarks>
-    Friend Overloads Shared Function GetDataSetLikeSort( _
+    Friend Shared Function GetDataSetLikeSort( _
         ByVal strOrderBy As String, _
         ByVal scConnection As SqlClient.SqlConnection, _
         ByVal stTransaction As SqlClient.SqlTransaction, _
@@ -560,7 +560,7 @@ Partial Friend NotInheritable Class clsDbxAttachment
     ''' </summary>
     ''' <returns>An instance of clsDsxAttachment containing the data retrieved from the "xAttachment" table.</returns>
     ''' <exception cref="ApplicationException">Thrown when a data access error occurs.</exception>
-    Friend Overloads Shared Function GetDataSet( _
+    Friend Shared Function GetDataSet( _
         ByVal scConnection As SqlClient.SqlConnection, _
         ByVal stTransaction As SqlClient.SqlTransaction, _
         ByVal lngAttachmentID As Long) _
@@ -607,7 +607,7 @@ Partial Friend NotInheritable Class clsDbxAttachment
     ''' <param name="lngAttachmentID">A Long containing the AttachmentID to lookup in the xAttachment table.</param>
     ''' <returns>A clsDsxAttachment containing the record retrieved from the xAttachment table.</returns>
     ''' <exception cref="ApplicationException">Thrown when a data access error occurs.</exception>
-    Friend Overloads Shared Function GetRecord( _
+    Friend Shared Function GetRecord( _
         ByVal scConnection As SqlClient.SqlConnection, _
         ByVal stTransaction As SqlClient.SqlTransaction, _
         ByVal lngAttachmentID As Long) _
@@ -656,7 +656,7 @@ Partial Friend NotInheritable Class clsDbxAttachment
     ''' retrieved from the table satisfying the search criteria specified in the SqlParameters.</param>
     ''' <returns>A clsDsxAttachment containing the record retrieved from the xAttachment table.</returns>
     ''' <exception cref="ApplicationException">Thrown when a data access error occurs.</exception>
-    Friend Overloads Shared Function GetRecord( _
+    Friend Shared Function GetRecord( _
         ByVal scConnection As SqlClient.SqlConnection, _
         ByVal stTransaction As SqlClient.SqlTransaction, _
         ByVal ParamArray aspParams() As SqlClient.SqlParameter) _
@@ -719,7 +719,7 @@ Partial Friend NotInheritable Class clsDbxAttachment
     ''' retrieved from the table satisfying the search criteria specified in the SqlParameters.</param>
     ''' <returns>A clsDsxAttachment containing the record retrieved from the xAttachment table.</returns>
     ''' <exception cref="ApplicationException">Thrown when a data access error occurs.</exception>
-    Friend Overloads Shared Function GetRecordLike( _
+    Friend Shared Function GetRecordLike( _
         ByVal scConnection As SqlClient.SqlConnection, _
         ByVal stTransaction As SqlClient.SqlTransaction, _
         ByVal ParamArray aspParams() As SqlClient.SqlParameter) _

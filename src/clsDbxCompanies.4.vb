@@ -340,7 +340,7 @@ Partial Friend NotInheritable Class clsDbxCompanies
 	''' <param name="strOrderBy">An expression to use as the ORDER BY. Avoid SQL Injection!</param>
 	''' <param name="scConnection">A pre-loaded sqlConnection object that is valid and connected.</param>
 	''' <returns>A filled clsDtxCompanies</returns>
-	Friend Overloads Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection) As clsDbxCompanies.clsDtxCompanies
+	Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection) As clsDbxCompanies.clsDtxCompanies
 		Try
 			' The sort text never reaches SQL as given: BuildOrderBy rebuilds it from the known
 			' column names or throws. An empty or Nothing strOrderBy fails there and comes back
@@ -409,7 +409,7 @@ Partial Friend NotInheritable Class clsDbxCompanies
 	''' <param name="scConnection">A pre-loaded sqlConnection object that is valid and connected.</param>
 	''' <param name="aspParams">Optional list of SQL parameters - used in WHERE clause. NOTE: Must start with @ and match columns to be used.</param>
 	''' <returns>Filled clsDtxCompanies, or throws an exception.</returns>
-	Friend Overloads Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDbxCompanies.clsDtxCompanies
+	Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDbxCompanies.clsDtxCompanies
 		Try
 			Dim alstrWhere As New List(Of String)
 			Dim strSQL As String = "SELECT [CompanyID], [CompanyCode], [CompanyName], [CompanyABN], [CompanyDate], [CompanyIsActive], [CompanyNote], [CompanyTypeID], [CompanyWebsite], [CompanyPricingLevel] FROM [xCompanies]"
@@ -498,7 +498,7 @@ Partial Friend NotInheritable Class clsDbxCompanies
 	''' NOTE: Must start with @ and match columns to be used.</param>
 	''' <returns>Filled clsDtxCompanies, or throws an exception.</returns>
 	''' <remarks>Uses LIKE for strings rather than equals. Make sure to pass in wildcards.</remarks>
-	Friend Overloads Shared Function GetDataTableLikeSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDbxCompanies.clsDtxCompanies
+	Friend Shared Function GetDataTableLikeSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDbxCompanies.clsDtxCompanies
 		Try
 			Dim alstrWhere As New List(Of String)
 			Dim strSQL As String = "SELECT [CompanyID], [CompanyCode], [CompanyName], [CompanyABN], [CompanyDate], [CompanyIsActive], [CompanyNote], [CompanyTypeID], [CompanyWebsite], [CompanyPricingLevel] FROM [xCompanies]"

@@ -565,17 +565,5 @@ Partial Friend NotInheritable Class clsDbxCompanyTypes
         Return dsxCompanyTypes
     End Function
 
-    ''' <summary>
-    ''' Rejects a sort order that holds anything but column names, brackets, commas, dots, spaces and sort keywords
-    ''' </summary>
-    Private Shared Sub CheckOrderBy(ByVal strOrderBy As String)
-        ' Only the characters are checked, not whether the names are real columns. Word
-        ' characters, whitespace, square brackets, commas and dots pass, so "[CompanyTypeName]
-        ' DESC, [CompanyTypeID]" is accepted. "CompanyTypeName;" fails on the semicolon, and any
-        ' parenthesis or quote fails too. Nothing and the empty string both pass, because the
-        ' pattern allows zero characters. An unknown column name passes here and fails only when
-        ' the query runs.
-        If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],.]*$") Then Throw New ApplicationException("Invalid sort order: " & strOrderBy)
-    End Sub
 
 End Class

@@ -1,5 +1,5 @@
 Imports System.Data.SqlClient
-Partial Friend Module clsDbxCompanyTypes
+Partial Friend NotInheritable Class clsDbxCompanyTypes
 #Region "  GetRecord  "
   ''' <summary>
   ''' Gets a single records from xCompanyTypes for the given CompanyTypeID and 
@@ -9,7 +9,7 @@ Partial Friend Module clsDbxCompanyTypes
   ''' <param name="lngCompanyTypeID">Valud for "CompanyTypeID".</param>
   ''' <returns>If found returns one record in clsDsxCompanyTypes dataset.</returns>
   ''' <remarks>The clsDsxCompanyTypes dataset will contain no, or one, record.</remarks>
-  Friend Function GetRecord(ByVal scConnection As System.Data.SqlClient.SqlConnection _
+  Friend Shared Function GetRecord(ByVal scConnection As System.Data.SqlClient.SqlConnection _
                             , ByVal lngCompanyTypeID As Long _
                             ) As clsDsxCompanyTypes
     Try
@@ -52,7 +52,7 @@ Partial Friend Module clsDbxCompanyTypes
   ''' <param name="aspParams">Paramters to use in the WHERE part of the SQL statement.</param>
   ''' <returns>clsDsxCompanyTypes filled with, if any, records.</returns>
   ''' <remarks>The clsDsxCompanyTypes dataset will contain no, one, or more records.</remarks>
-  Friend Function GetRecord(ByVal scConnection As System.Data.SqlClient.SqlConnection _
+  Friend Shared Function GetRecord(ByVal scConnection As System.Data.SqlClient.SqlConnection _
                             , ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter _
                             ) As clsDsxCompanyTypes
     Try
@@ -101,7 +101,7 @@ Partial Friend Module clsDbxCompanyTypes
   ''' <param name="aspParams">Paramters to use in the WHERE part of the SQL statement.</param>
   ''' <returns>clsDsxCompanyTypes filled with, if any, records.</returns>
   ''' <remarks>The clsDsxCompanyTypes dataset will contain no, one, or more records.</remarks>
-  Friend Function GetRecordLike(ByVal scConnection As System.Data.SqlClient.SqlConnection _
+  Friend Shared Function GetRecordLike(ByVal scConnection As System.Data.SqlClient.SqlConnection _
                             , ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter _
                             ) As clsDsxCompanyTypes
     Try
@@ -147,7 +147,7 @@ Partial Friend Module clsDbxCompanyTypes
 #End Region
 
 #Region "  GetDataRow  "
-  Friend Function GetDataRow(ByVal scConnection As System.Data.SqlClient.SqlConnection _
+  Friend Shared Function GetDataRow(ByVal scConnection As System.Data.SqlClient.SqlConnection _
                               , ByVal stTransaction As SqlTransaction _
                               ) As clsDbxCompanyTypes.clsDrxCompanyTypes
     Dim drxReturn As clsDbxCompanyTypes.clsDrxCompanyTypes = Nothing
@@ -178,7 +178,7 @@ Partial Friend Module clsDbxCompanyTypes
     End Try
     Return drxReturn
   End Function
-  Friend Function GetDataRow(ByVal scConnection As System.Data.SqlClient.SqlConnection _
+  Friend Shared Function GetDataRow(ByVal scConnection As System.Data.SqlClient.SqlConnection _
                               , ByVal stTransaction As SqlTransaction _
                               , ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter _
                               ) As clsDbxCompanyTypes.clsDrxCompanyTypes
@@ -218,7 +218,7 @@ Partial Friend Module clsDbxCompanyTypes
     End Try
     Return drxReturn
   End Function
-  Friend Function GetDataRowLike(ByVal scConnection As System.Data.SqlClient.SqlConnection _
+  Friend Shared Function GetDataRowLike(ByVal scConnection As System.Data.SqlClient.SqlConnection _
                               , ByVal stTransaction As SqlTransaction _
                               , ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter _
                               ) As clsDbxCompanyTypes.clsDrxCompanyTypes
@@ -264,7 +264,7 @@ Partial Friend Module clsDbxCompanyTypes
     End Try
     Return drxReturn
   End Function
-  Friend Function GetDataRow(ByVal scConnection As System.Data.SqlClient.SqlConnection _
+  Friend Shared Function GetDataRow(ByVal scConnection As System.Data.SqlClient.SqlConnection _
                               , ByVal stTransaction As SqlTransaction _
                               , ByVal lngCompanyTypeID As Long _
                               ) As clsDbxCompanyTypes.clsDrxCompanyTypes
@@ -299,7 +299,7 @@ Partial Friend Module clsDbxCompanyTypes
 #End Region
 
 #Region "  GetDataTable  "
-  Friend Function GetDataTable(ByVal scConnection As System.Data.SqlClient.SqlConnection _
+  Friend Shared Function GetDataTable(ByVal scConnection As System.Data.SqlClient.SqlConnection _
                                 , ByVal stTransaction As SqlTransaction _
                                 ) As clsDbxCompanyTypes.clsDtxCompanyTypes
     Try
@@ -323,7 +323,7 @@ Partial Friend Module clsDbxCompanyTypes
       Throw New System.ApplicationException("clsDbxCompanyTypes.GetDataTable: Error retrieving data from table ""xCompanyTypes"": " & Exception.Message, Exception)
     End Try
   End Function
-  Friend Function GetDataTableSort(ByVal strOrderBy As String _
+  Friend Shared Function GetDataTableSort(ByVal strOrderBy As String _
                                 , ByVal scConnection As System.Data.SqlClient.SqlConnection _
                                 , ByVal stTransaction As SqlTransaction _
                                 ) As clsDbxCompanyTypes.clsDtxCompanyTypes
@@ -349,7 +349,7 @@ Partial Friend Module clsDbxCompanyTypes
       Throw New System.ApplicationException("clsDbxCompanyTypes.GetDataTable: Error retrieving data from table ""xCompanyTypes"": " & Exception.Message, Exception)
     End Try
   End Function
-  Friend Function GetDataTable(ByVal scConnection As System.Data.SqlClient.SqlConnection _
+  Friend Shared Function GetDataTable(ByVal scConnection As System.Data.SqlClient.SqlConnection _
                                 , ByVal stTransaction As SqlTransaction _
                                 , ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter _
                                 ) As clsDbxCompanyTypes.clsDtxCompanyTypes
@@ -384,7 +384,7 @@ Partial Friend Module clsDbxCompanyTypes
       Throw New System.ApplicationException("clsDbxCompanyTypes.GetDataTable: Error retrieving data from table ""xCompanyTypes"": " & Exception.Message, Exception)
     End Try
   End Function
-  Friend Function GetDataTableSort(ByVal strOrderBy As String _
+  Friend Shared Function GetDataTableSort(ByVal strOrderBy As String _
                                 , ByVal scConnection As System.Data.SqlClient.SqlConnection _
                                 , ByVal stTransaction As SqlTransaction _
                                 , ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter _
@@ -423,7 +423,7 @@ Partial Friend Module clsDbxCompanyTypes
       Throw New System.ApplicationException("clsDbxCompanyTypes.GetDataTable: Error retrieving data from table ""xCompanyTypes"": " & Exception.Message, Exception)
     End Try
   End Function
-  Friend Function GetDataTableLike(ByVal scConnection As System.Data.SqlClient.SqlConnection _
+  Friend Shared Function GetDataTableLike(ByVal scConnection As System.Data.SqlClient.SqlConnection _
                                 , ByVal stTransaction As SqlTransaction _
                                 , ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter _
                                 ) As clsDbxCompanyTypes.clsDtxCompanyTypes
@@ -471,7 +471,7 @@ Partial Friend Module clsDbxCompanyTypes
   ''' ApplicationException. For example, "companytypename desc, [CompanyTypeID]" gives
   ''' "[CompanyTypeName] DESC, [CompanyTypeID]".
   ''' </summary>
-  Private Function BuildOrderBy(ByVal strOrderBy As String) As String
+  Private Shared Function BuildOrderBy(ByVal strOrderBy As String) As String
     Dim astrColumns() As String = {"CompanyTypeID", "CompanyTypeName", "CompanyTypeShow"}
     Dim lstOrderBy As New List(Of String)
     ' An empty string, a trailing comma or two commas in a row each give an empty part, and the
@@ -510,4 +510,4 @@ Partial Friend Module clsDbxCompanyTypes
   End Function
 #End Region
 
-End Module
+End Class

@@ -484,25 +484,6 @@ Partial Friend NotInheritable Class clsDbxCompanyTypes
 
 	#End Region
 
-		' Accepts only column names (optionally bracketed or qualified) with an optional ASC/DESC, separated by commas.
-		Private Shared Function ValidateOrderBy(strOrderBy As String) As String
-			' A name is either bracketed (letters, digits, underscore, space) or bare (it must
-			' start with a letter or underscore). For example, "[Company Type Name] DESC,
-			' CompanyTypeID" and "xCompanyTypes.CompanyTypeID ASC" pass, while "1" or
-			' "CompanyTypeID;" fail.
-			Dim strName As String = "(\[[A-Za-z0-9_ ]+\]|[A-Za-z_][A-Za-z0-9_]*)"
-			Dim strColumn As String = strName & "(\." & strName & ")*"
-			Dim strTerm As String = strColumn & "(\s+(ASC|DESC))?"
-			Dim strPattern As String = "^\s*" & strTerm & "(\s*,\s*" & strTerm & ")*\s*$"
-			' Nothing, an empty string and a string of only spaces all fail, because at least one
-			' term is required. Inside the Get methods this exception is wrapped again by their
-			' outer catch.
-			If strOrderBy Is Nothing OrElse Not Regex.IsMatch(strOrderBy, strPattern, RegexOptions.IgnoreCase) Then
-				Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
-			End If
-			' The text passes through unchanged, so its case and spacing reach the SQL as given.
-			Return strOrderBy
-		End Function
 
 #End Region
 

@@ -7,7 +7,7 @@ Partial Friend NotInheritable Class clsDbxContacts
     '''</summary>
     '''<param name="lngContactID">Long parameter</param>
     '''<param name="aspParams">Parameter(s) to update (must have corresponding column names)</param>
-    Friend Overloads Shared Sub Update(ByVal lngContactID As Long, ByVal ParamArray aspParams() As SqlParameter)
+    Friend Shared Sub Update(ByVal lngContactID As Long, ByVal ParamArray aspParams() As SqlParameter)
         Dim alstFields As New List(Of String)()
         Try
             For Each spAdd As SqlParameter In aspParams
@@ -59,7 +59,7 @@ Partial Friend NotInheritable Class clsDbxContacts
     '''</summary>
     '''<param name="scConnection">SqlConnection parameter</param>
     '''<param name="lngContactID">Long parameter</param>
-    Friend Overloads Shared Sub Update(ByVal scConnection As SqlConnection, ByVal lngContactID As Long, ByVal strContactCode As String, ByVal strContactPosition As String, ByVal strContactFirstName As String, ByVal strContactLastName As String, ByVal strContactInitials As String, ByVal strContactPhone1 As String, ByVal strContactPhone2 As String, ByVal strContactMobile As String, ByVal strContactFax As String, ByVal strContactEmail As String, ByVal strContactNote As String, ByVal blnContactIsActive As Boolean, ByVal lngSalutationID As Long, ByVal lngCompanyID As Long, ByVal lngDepartmentID As Long, ByVal abytContactPicture() As Byte)
+    Friend Shared Sub Update(ByVal scConnection As SqlConnection, ByVal lngContactID As Long, ByVal strContactCode As String, ByVal strContactPosition As String, ByVal strContactFirstName As String, ByVal strContactLastName As String, ByVal strContactInitials As String, ByVal strContactPhone1 As String, ByVal strContactPhone2 As String, ByVal strContactMobile As String, ByVal strContactFax As String, ByVal strContactEmail As String, ByVal strContactNote As String, ByVal blnContactIsActive As Boolean, ByVal lngSalutationID As Long, ByVal lngCompanyID As Long, ByVal lngDepartmentID As Long, ByVal abytContactPicture() As Byte)
         Try
             ' Every column is overwritten, so callers must pass the current values of fields they
             ' do not mean to change. The ParamArray overloads touch only the named columns.
@@ -107,7 +107,7 @@ Partial Friend NotInheritable Class clsDbxContacts
     '''<param name="scConnection">SqlConnection parameter</param>
     '''<param name="lngContactID">Long parameter</param>
     '''<param name="aspParams">Parameter(s) to update (must have corresponding column names)</param>
-    Friend Overloads Shared Sub Update(ByVal scConnection As SqlConnection, ByVal lngContactID As Long, ByVal ParamArray aspParams() As SqlParameter)
+    Friend Shared Sub Update(ByVal scConnection As SqlConnection, ByVal lngContactID As Long, ByVal ParamArray aspParams() As SqlParameter)
         Dim alstFields As New List(Of String)()
         Try
             For Each spAdd As SqlParameter In aspParams
@@ -137,7 +137,7 @@ Partial Friend NotInheritable Class clsDbxContacts
     '''<param name="scConnection">SqlConnection parameter</param>
     '''<param name="stTransaction">SqlTransaction parameter</param>
     '''<param name="lngContactID">Long parameter</param>
-    Friend Overloads Shared Sub Update(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal lngContactID As Long, ByVal strContactCode As String, ByVal strContactPosition As String, ByVal strContactFirstName As String, ByVal strContactLastName As String, ByVal strContactInitials As String, ByVal strContactPhone1 As String, ByVal strContactPhone2 As String, ByVal strContactMobile As String, ByVal strContactFax As String, ByVal strContactEmail As String, ByVal strContactNote As String, ByVal blnContactIsActive As Boolean, ByVal lngSalutationID As Long, ByVal lngCompanyID As Long, ByVal lngDepartmentID As Long, ByVal abytContactPicture() As Byte)
+    Friend Shared Sub Update(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal lngContactID As Long, ByVal strContactCode As String, ByVal strContactPosition As String, ByVal strContactFirstName As String, ByVal strContactLastName As String, ByVal strContactInitials As String, ByVal strContactPhone1 As String, ByVal strContactPhone2 As String, ByVal strContactMobile As String, ByVal strContactFax As String, ByVal strContactEmail As String, ByVal strContactNote As String, ByVal blnContactIsActive As Boolean, ByVal lngSalutationID As Long, ByVal lngCompanyID As Long, ByVal lngDepartmentID As Long, ByVal abytContactPicture() As Byte)
         Try
             Dim strQuery As String = "UPDATE [xContacts] SET [ContactCode] = @ContactCode, [ContactPosition] = @ContactPosition, [ContactFirstName] = @ContactFirstName, [ContactLastName] = @ContactLastName, [ContactInitials] = @ContactInitials, [ContactPhone1] = @ContactPhone1, [ContactPhone2] = @ContactPhone2, [ContactMobile] = @ContactMobile, [ContactFax] = @ContactFax, [ContactEmail] = @ContactEmail, [ContactNote] = @ContactNote, [ContactIsActive] = @ContactIsActive, [SalutationID] = @SalutationID, [CompanyID] = @CompanyID, [DepartmentID] = @DepartmentID, [ContactPicture] = @ContactPicture WHERE [ContactID] = @ContactID"
 
@@ -181,7 +181,7 @@ Partial Friend NotInheritable Class clsDbxContacts
     '''<param name="stTransaction">SqlTransaction parameter</param>
     '''<param name="lngContactID">Long parameter</param>
     '''<param name="aspParams">Parameter(s) to update (must have corresponding column names)</param>
-    Friend Overloads Shared Sub Update(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal lngContactID As Long, ByVal ParamArray aspParams() As SqlParameter)
+    Friend Shared Sub Update(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal lngContactID As Long, ByVal ParamArray aspParams() As SqlParameter)
         Dim alstFields As New List(Of String)()
         Try
             For Each spAdd As SqlParameter In aspParams
@@ -210,7 +210,7 @@ Partial Friend NotInheritable Class clsDbxContacts
     '''<summary>
     '''Receive DataRow instance in the database (table: xContacts)
     '''</summary>
-    Friend Overloads Shared Function GetDataRow() As clsDrxContacts
+    Friend Shared Function GetDataRow() As clsDrxContacts
         Dim drReturn As clsDrxContacts = Nothing
         Try
             ' There is no WHERE and no ORDER BY, so the whole table is read and only its first row
@@ -248,7 +248,7 @@ Partial Friend NotInheritable Class clsDbxContacts
     '''Receive DataRow instance in the database (table: xContacts)
     '''</summary>
     '''<param name="aspParams">Parameter(s) specifying retrieved row (must have corresponding column names)</param>
-    Friend Overloads Shared Function GetDataRow(ByVal ParamArray aspParams() As SqlParameter) As clsDrxContacts
+    Friend Shared Function GetDataRow(ByVal ParamArray aspParams() As SqlParameter) As clsDrxContacts
         Dim drReturn As clsDrxContacts = Nothing
         Try
             Dim alstFields As New List(Of String)()
@@ -303,7 +303,7 @@ Partial Friend NotInheritable Class clsDbxContacts
     '''</summary>
     '''<param name="aspParams">Parameter(s) specifying retrieved row (must have corresponding column names)</param>
     '''<remarks>Uses LIKE operator for string parameters</remarks>
-    Friend Overloads Shared Function GetDataRowLike(ByVal ParamArray aspParams() As SqlParameter) As clsDrxContacts
+    Friend Shared Function GetDataRowLike(ByVal ParamArray aspParams() As SqlParameter) As clsDrxContacts
         Dim drReturn As clsDrxContacts = Nothing
         Try
             Dim alstFields As New List(Of String)()
@@ -361,7 +361,7 @@ Partial Friend NotInheritable Class clsDbxContacts
     '''Receive DataRow instance in the database (table: xContacts)
     '''</summary>
     '''<param name="lngContactID">Long parameter</param>
-    Friend Overloads Shared Function GetDataRow(ByVal lngContactID As Long) As clsDrxContacts
+    Friend Shared Function GetDataRow(ByVal lngContactID As Long) As clsDrxContacts
         Dim drReturn As clsDrxContacts = Nothing
         Try
             Dim strQuery As String = "SELECT [ContactID], [ContactCode], [ContactPosition], [ContactFirstName], [ContactLastName], [ContactInitials], [ContactPhone1], [ContactPhone2], [ContactMobile], [ContactFax], [ContactEmail], [ContactNote], [ContactIsActive], [SalutationID], [CompanyID], [DepartmentID], [ContactPicture] FROM [xContacts] WHERE [ContactID] = @ContactID"
@@ -398,7 +398,7 @@ Partial Friend NotInheritable Class clsDbxContacts
     '''<summary>
     '''Receive DataTable instance in the database (table: xContacts)
     '''</summary>
-    Friend Overloads Shared Function GetDataTable() As clsDtxContacts
+    Friend Shared Function GetDataTable() As clsDtxContacts
         ' Every path either assigns this or throws, so a successful call never returns Nothing. An
         ' empty table comes back with no rows.
         Dim dtReturn As clsDtxContacts
@@ -432,7 +432,7 @@ Partial Friend NotInheritable Class clsDbxContacts
     '''Receive DataTable instance in the database (table: xContacts)
     '''</summary>
     '''<param name="strOrderBy">Sort order</param>
-    Friend Overloads Shared Function GetDataTableSort(ByVal strOrderBy As String) As clsDtxContacts
+    Friend Shared Function GetDataTableSort(ByVal strOrderBy As String) As clsDtxContacts
         ' Every path either assigns this or throws, so a successful call never returns Nothing.
         Dim dtReturn As clsDtxContacts
         Try

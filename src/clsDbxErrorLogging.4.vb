@@ -8,20 +8,6 @@ Imports System.Text.RegularExpressions
 Partial Friend NotInheritable Class clsDbxErrorLogging
 
 
-    ''' <summary>
-    ''' ORDER BY cannot take parameters, so the sort text is appended to the SQL as given and must
-    ''' match this pattern. The pattern allows names of word characters, dots and square brackets,
-    ''' each with an optional ASC or DESC, separated by commas. "LogDate DESC, [LogId]" passes;
-    ''' Nothing, an empty string, quotes, semicolons, parentheses and dashes fail.
-    ''' </summary>
-    Private Shared Function CheckOrderBy(ByVal strOrderBy As String) As String
-        If strOrderBy Is Nothing OrElse Not Regex.IsMatch(strOrderBy, "^\s*[\w\.\[\]]+(\s+(ASC|DESC))?(\s*,\s*[\w\.\[\]]+(\s+(ASC|DESC))?)*\s*$", RegexOptions.IgnoreCase) Then
-            ' Every caller runs this inside its Try, so the caller receives this exception wrapped
-            ' in its own ApplicationException.
-            Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
-        End If
-        Return strOrderBy
-    End Function
 
 #Region "SELECT"
 

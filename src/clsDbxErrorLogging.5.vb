@@ -15,7 +15,7 @@ Partial Friend NotInheritable Class clsDbxErrorLogging
     '  Table Load
     '###################################################################
 
-    Friend Overloads Shared Function GetRecord(
+    Friend Shared Function GetRecord(
             ByVal scConnection As SqlConnection,
             ByVal lngLogId As Long
             ) As clsDsxErrorLogging
@@ -64,7 +64,7 @@ Partial Friend NotInheritable Class clsDbxErrorLogging
     ''' Exact-match search: each parameter is an equality filter on the column of the same name.
     ''' Returns a new dataset, empty when nothing matches.
     ''' </summary>
-    Friend Overloads Shared Function GetRecord(
+    Friend Shared Function GetRecord(
             ByVal scConnection As SqlConnection,
             ByVal ParamArray aspParams As SqlParameter()
             ) As clsDsxErrorLogging
@@ -118,7 +118,7 @@ Partial Friend NotInheritable Class clsDbxErrorLogging
     ''' Same as the parameter overload of GetRecord, except that String values are matched with
     ''' LIKE.
     ''' </summary>
-    Friend Overloads Shared Function GetRecordLike(
+    Friend Shared Function GetRecordLike(
             ByVal scConnection As SqlConnection,
             ByVal ParamArray aspParams As SqlParameter()
             ) As clsDsxErrorLogging
@@ -170,7 +170,7 @@ Partial Friend NotInheritable Class clsDbxErrorLogging
     ''' <summary>
     ''' Returns the first row of the whole table as a typed row, or Nothing when the table is empty.
     ''' </summary>
-    Friend Overloads Shared Function GetDataRow(
+    Friend Shared Function GetDataRow(
             ByVal scConnection As SqlConnection,
             ByVal stTransaction As SqlTransaction
             ) As clsDbxErrorLogging.clsDrxErrorLogging
@@ -218,7 +218,7 @@ Partial Friend NotInheritable Class clsDbxErrorLogging
     ''' Returns the first row matching all equality filters, or Nothing. When several rows match,
     ''' which one comes first is not fixed.
     ''' </summary>
-    Friend Overloads Shared Function GetDataRow(
+    Friend Shared Function GetDataRow(
             ByVal scConnection As SqlConnection,
             ByVal stTransaction As SqlTransaction,
             ByVal ParamArray aspParams As SqlParameter()
@@ -270,7 +270,7 @@ Partial Friend NotInheritable Class clsDbxErrorLogging
     ''' Same as the parameter overload of GetDataRow, except that String values are matched with
     ''' LIKE.
     ''' </summary>
-    Friend Overloads Shared Function GetDataRowLike(
+    Friend Shared Function GetDataRowLike(
             ByVal scConnection As SqlConnection,
             ByVal stTransaction As SqlTransaction,
             ByVal ParamArray aspParams As SqlParameter()
@@ -327,7 +327,7 @@ Partial Friend NotInheritable Class clsDbxErrorLogging
     ''' Fetches one entry by LogId inside the given transaction, or Nothing when the id does not
     ''' exist.
     ''' </summary>
-    Friend Overloads Shared Function GetDataRow(
+    Friend Shared Function GetDataRow(
             ByVal scConnection As SqlConnection,
             ByVal stTransaction As SqlTransaction,
             ByVal lngLogId As Long
@@ -371,7 +371,7 @@ Partial Friend NotInheritable Class clsDbxErrorLogging
     ''' <summary>
     ''' The whole table in a new typed table, in no fixed order.
     ''' </summary>
-    Friend Overloads Shared Function GetDataTable(
+    Friend Shared Function GetDataTable(
             ByVal scConnection As SqlConnection,
             ByVal stTransaction As SqlTransaction
             ) As clsDbxErrorLogging.clsDtxErrorLogging
@@ -407,7 +407,7 @@ Partial Friend NotInheritable Class clsDbxErrorLogging
     ''' The whole table sorted by strOrderBy, which is appended as SQL text only after the pattern
     ''' check.
     ''' </summary>
-    Friend Overloads Shared Function GetDataTableSort(
+    Friend Shared Function GetDataTableSort(
             ByVal strOrderBy As String,
             ByVal scConnection As SqlConnection,
             ByVal stTransaction As SqlTransaction
@@ -450,7 +450,7 @@ Partial Friend NotInheritable Class clsDbxErrorLogging
     ''' All rows matching every equality filter, in no fixed order; every row when no parameters are
     ''' given.
     ''' </summary>
-    Friend Overloads Shared Function GetDataTable(
+    Friend Shared Function GetDataTable(
             ByVal scConnection As SqlConnection,
             ByVal stTransaction As SqlTransaction,
             ByVal ParamArray aspParams As SqlParameter()
@@ -495,7 +495,7 @@ Partial Friend NotInheritable Class clsDbxErrorLogging
     ''' <summary>
     ''' Equality filters as in GetDataTable, followed by the checked sort expression.
     ''' </summary>
-    Friend Overloads Shared Function GetDataTableSort(
+    Friend Shared Function GetDataTableSort(
             ByVal strOrderBy As String,
             ByVal scConnection As SqlConnection,
             ByVal stTransaction As SqlTransaction,
@@ -545,7 +545,7 @@ Partial Friend NotInheritable Class clsDbxErrorLogging
     ''' <summary>
     ''' All rows matching every filter, with LIKE for String values and "=" for the rest.
     ''' </summary>
-    Friend Overloads Shared Function GetDataTableLike(
+    Friend Shared Function GetDataTableLike(
             ByVal scConnection As SqlConnection,
             ByVal stTransaction As SqlTransaction,
             ByVal ParamArray aspParams As SqlParameter()
@@ -594,7 +594,7 @@ Partial Friend NotInheritable Class clsDbxErrorLogging
     ''' <summary>
     ''' LIKE filters as in GetDataTableLike, followed by the checked sort expression.
     ''' </summary>
-    Friend Overloads Shared Function GetDataTableLikeSort(
+    Friend Shared Function GetDataTableLikeSort(
             ByVal strOrderBy As String,
             ByVal scConnection As SqlConnection,
             ByVal stTransaction As SqlTransaction,

@@ -5,21 +5,6 @@ Imports System.Text.RegularExpressions
 Partial Friend NotInheritable Class clsDbxFormMenu
 #Region "SELECT"
 	''' <summary>
-	''' Rejects an ORDER BY clause holding anything other than column names, brackets, commas, dots and spaces.
-	''' </summary>
-	Private Shared Sub CheckOrderByClause(ByVal strOrderBy As String)
-		' Nothing and the empty string both pass this check because the pattern uses "*". Word
-		' characters, spaces, commas, brackets and dots pass, so "[FormMenuOrder],
-		' [FormMenuChildOrder] DESC" is accepted. Any other character is rejected, so
-		' "FormMenuOrder -- x" fails on the dashes and "ISNULL(FormMenuOrder, 0)" fails on the
-		' parentheses.
-		If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\s,\[\]\.]*$") Then
-			' Callers inside a Try block catch this, so it reaches their own callers as the
-			' InnerException of an ApplicationException.
-			Throw New ArgumentException("Invalid ORDER BY clause: " & strOrderBy)
-		End If
-	End Sub
-	''' <summary>
 	''' Gets the first <see cref="clsDrxFormMenu"/> in the table.
 	''' </summary>
 	''' <param name="scConnection">The SqlConnection object that has a valid connection string.</param>

@@ -407,7 +407,7 @@ Partial Friend NotInheritable Class clsDbxFormMenu
     ''' has selected from a list, or when checking to see if a single record exists
     ''' in the database. 
     ''' </remarks>
-    Friend Overloads Shared Function GetDataRow(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As clsDbxFormMenu.clsDrxFormMenu
+    Friend Shared Function GetDataRow(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As clsDbxFormMenu.clsDrxFormMenu
 		Dim drxFormMenu As clsDbxFormMenu.clsDrxFormMenu = Nothing
 
 		Try
@@ -457,7 +457,7 @@ Partial Friend NotInheritable Class clsDbxFormMenu
     ''' has selected from a list, or when checking to see if a single record exists
     ''' in the database. 
     ''' </remarks>
-    Friend Overloads Shared Function GetDataRow(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDbxFormMenu.clsDrxFormMenu
+    Friend Shared Function GetDataRow(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDbxFormMenu.clsDrxFormMenu
 		Dim drxFormMenu As clsDbxFormMenu.clsDrxFormMenu = Nothing
 
 		Try

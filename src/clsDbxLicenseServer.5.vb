@@ -9,7 +9,7 @@ Partial Friend NotInheritable Class clsDbxLicenseServer
     ''' <param name="scConnection"> SqlConnection. </param>
     ''' <param name="aspParams">   are SqlParameter(s) representing search criteria values to select on. </param>
     ''' <returns>clsDsxLicenseServer</returns>
-    Friend Overloads Shared Function GetRecordLike( _
+    Friend Shared Function GetRecordLike( _
       ByVal scConnection As SqlConnection, _
       ByVal ParamArray aspParams() As SqlParameter) As clsDsxLicenseServer
 
@@ -101,7 +101,7 @@ Partial Friend NotInheritable Class clsDbxLicenseServer
     ''' <param name="scConnection">   Open SqlConnection. </param>
     ''' <param name="stTransaction">  Established SqlTransaction. </param>
     ''' <returns>Typed DataRow; otherwise, Nothing if the table is empty.</returns>
-    Friend Overloads Shared Function GetDataRow( _
+    Friend Shared Function GetDataRow( _
       ByVal scConnection As SqlConnection, _
       ByVal stTransaction As SqlTransaction) _
       As clsDbxLicenseServer.clsDrxLicenseServer
@@ -158,7 +158,7 @@ Partial Friend NotInheritable Class clsDbxLicenseServer
     ''' <param name="stTransaction">  Established SqlTransaction. </param>
     ''' <param name="aspParams">      SqlParameter array with values to use as filter criteria. </param>
     ''' <returns>Typed DataRow; otherwise, Nothing if no row matches.</returns>
-    Friend Overloads Shared Function GetDataRow( _
+    Friend Shared Function GetDataRow( _
       ByVal scConnection As SqlConnection, _
       ByVal stTransaction As SqlTransaction, _
       ByVal ParamArray aspParams() As SqlParameter) _
@@ -230,7 +230,7 @@ Partial Friend NotInheritable Class clsDbxLicenseServer
     ''' <param name="stTransaction"> SqlTransaction. </param>
     ''' <param name="aspParams">   <c>SqlParameter</c> array representing values to search on. </param>
     ''' <returns>clsDrxLicenseServer; otherwise, <c>Nothing</c> if no row matches.</returns>
-    Friend Overloads Shared Function GetDataRowLike( _
+    Friend Shared Function GetDataRowLike( _
       ByVal scConnection As SqlConnection, _
       ByVal stTransaction As SqlTransaction, _
       ByVal ParamArray aspParams() As SqlParameter) As clsDbxLicenseServer.clsDrxLicenseServer
@@ -305,7 +305,7 @@ Partial Friend NotInheritable Class clsDbxLicenseServer
     ''' <param name="stTransaction">  Established SqlTransaction. </param>
     ''' <param name="strLicenseServerKey">  License Server Key. </param>
     ''' <returns>Typed DataRow; otherwise, Nothing if no row matches.</returns>
-    Friend Overloads Shared Function GetDataRow( _
+    Friend Shared Function GetDataRow( _
       ByVal scConnection As SqlConnection, _
       ByVal stTransaction As SqlTransaction, _
       ByVal strLicenseServerKey As System.String) _
@@ -365,7 +365,7 @@ Partial Friend NotInheritable Class clsDbxLicenseServer
     ''' <param name="scConnection">   Open SqlConnection. </param>
     ''' <param name="stTransaction">  Established SqlTransaction. </param>
     ''' <returns>Typed DataTable.</returns>
-    Friend Overloads Shared Function GetDataTable( _
+    Friend Shared Function GetDataTable( _
       ByVal scConnection As SqlConnection, _
       ByVal stTransaction As SqlTransaction) _
       As clsDbxLicenseServer.clsDtxLicenseServer
@@ -412,7 +412,7 @@ Partial Friend NotInheritable Class clsDbxLicenseServer
     ''' <param name="scConnection">   Open SqlConnection. </param>
     ''' <param name="stTransaction">  Established SqlTransaction. </param>
     ''' <returns>Typed DataTable.</returns>
-    Friend Overloads Shared Function GetDataTableSort( _
+    Friend Shared Function GetDataTableSort( _
       ByVal strOrderBy As String, _
       ByVal scConnection As SqlConnection, _
       ByVal stTransaction As SqlTransaction) _
@@ -462,7 +462,7 @@ Partial Friend NotInheritable Class clsDbxLicenseServer
     ''' <param name="stTransaction">  Established SqlTransaction. </param>
     ''' <param name="aspParams">      SqlParameter array with values to use as filter criteria. </param>
     ''' <returns>Typed DataTable.</returns>
-    Friend Overloads Shared Function GetDataTable( _
+    Friend Shared Function GetDataTable( _
       ByVal scConnection As SqlConnection, _
       ByVal stTransaction As SqlTransaction, _
       ByVal ParamArray aspParams() As SqlParameter) _
@@ -527,7 +527,7 @@ Partial Friend NotInheritable Class clsDbxLicenseServer
     ''' <param name="stTransaction">  Established SqlTransaction. </param>
     ''' <param name="aspParams">      SqlParameter array with values to use as filter criteria. </param>
     ''' <returns>Typed DataTable.</returns>
-    Friend Overloads Shared Function GetDataTableSort( _
+    Friend Shared Function GetDataTableSort( _
       ByVal strOrderBy As String, _
       ByVal scConnection As SqlConnection, _
       ByVal stTransaction As SqlTransaction, _
@@ -592,7 +592,7 @@ Partial Friend NotInheritable Class clsDbxLicenseServer
     ''' <param name="stTransaction">  Established SqlTransaction. </param>
     ''' <param name="aspParams">      SqlParameter array with values to use as filter criteria. </param>
     ''' <returns>Typed DataTable.</returns>
-    Friend Overloads Shared Function GetDataTableLike( _
+    Friend Shared Function GetDataTableLike( _
       ByVal scConnection As SqlConnection, _
       ByVal stTransaction As SqlTransaction, _
       ByVal ParamArray aspParams() As SqlParameter) _
@@ -659,7 +659,7 @@ Partial Friend NotInheritable Class clsDbxLicenseServer
     ''' <param name="stTransaction">  Established SqlTransaction. </param>
     ''' <param name="aspParams">      SqlParameter array with values to use as filter criteria. </param>
     ''' <returns>Typed DataTable.</returns>
-    Friend Overloads Shared Function GetDataTableLikeSort( _
+    Friend Shared Function GetDataTableLikeSort( _
       ByVal strOrderBy As String, _
       ByVal scConnection As SqlConnection, _
       ByVal stTransaction As SqlTransaction, _
@@ -728,7 +728,7 @@ Partial Friend NotInheritable Class clsDbxLicenseServer
     ''' <param name="stTransaction">  Established SqlTransaction. </param>
     ''' <param name="strLicenseServerKey">  License Server Key.  </param>
     ''' <returns>Typed DataTable.</returns>
-    Friend Overloads Shared Function GetDataTable( _
+    Friend Shared Function GetDataTable( _
       ByVal scConnection As SqlConnection, _
       ByVal stTransaction As SqlTransaction, _
       ByVal strLicenseServerKey As System.String) _
@@ -781,7 +781,7 @@ Partial Friend NotInheritable Class clsDbxLicenseServer
     ''' <param name="stTransaction">  Established SqlTransaction. </param>
     ''' <param name="strLicenseServerKey">  License Server Key.  </param>
     ''' <returns>Typed DataTable.</returns>
-    Friend Overloads Shared Function GetDataTableSort( _
+    Friend Shared Function GetDataTableSort( _
       ByVal strOrderBy As String, _
       ByVal scConnection As SqlConnection, _
       ByVal stTransaction As SqlTransaction, _

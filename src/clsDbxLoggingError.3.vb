@@ -18,7 +18,7 @@ Partial Friend NotInheritable Class clsDbxLoggingError
     ''' 	Thrown when a data-related error occurs.
     '''	</exception>
     ''' ----------------------------------------------------------------------------
-    Friend Overloads Shared Function GetDataTableLikeSort( _
+    Friend Shared Function GetDataTableLikeSort( _
         ByVal strOrderBy As String, _
         ByVal ParamArray aspParams() As SqlParameter) _
         As clsDtxLoggingError
@@ -107,7 +107,7 @@ Partial Friend NotInheritable Class clsDbxLoggingError
     ''' Returns a typed table holding the row or rows whose LoggingErrorID equals the given Guid,
     ''' with no ORDER BY.
     ''' </summary>
-    Friend Overloads Shared Function GetDataTable( _
+    Friend Shared Function GetDataTable( _
         ByVal guidLoggingErrorID As Guid _
         ) As clsDtxLoggingError
 
@@ -152,7 +152,7 @@ Partial Friend NotInheritable Class clsDbxLoggingError
     ''' Same as GetDataTable(Guid), but with the caller's sort expression appended after the ID
     ''' filter.
     ''' </summary>
-    Friend Overloads Shared Function GetDataTableSort( _
+    Friend Shared Function GetDataTableSort( _
         ByVal strOrderBy As String, _
         ByVal guidLoggingErrorID As Guid _
         ) As clsDtxLoggingError
@@ -207,7 +207,7 @@ Partial Friend NotInheritable Class clsDbxLoggingError
     ''' 	Thrown when a data-related error occurs.
     '''	</exception>
     ''' ----------------------------------------------------------------------------
-    Friend Overloads Shared Function GetDataSet() _
+    Friend Shared Function GetDataSet() _
         As clsDsxLoggingError
 
         ' No WHERE clause, so this reads the whole table.
@@ -248,7 +248,7 @@ Partial Friend NotInheritable Class clsDbxLoggingError
     ''' <summary>
     ''' Returns every row of the table, ordered by the checked sort expression.
     ''' </summary>
-    Friend Overloads Shared Function GetDataSetSort( _
+    Friend Shared Function GetDataSetSort( _
         ByVal strOrderBy As String) _
         As clsDsxLoggingError
 
@@ -291,7 +291,7 @@ Partial Friend NotInheritable Class clsDbxLoggingError
     ''' Returns rows matching all the given parameters, always by "=" even for string values, so '%'
     ''' and '_' in a value are matched literally. Use GetDataSetLike for wildcard matching.
     ''' </summary>
-    Friend Overloads Shared Function GetDataSet( _
+    Friend Shared Function GetDataSet( _
         ByVal ParamArray aspParams() As SqlParameter) _
         As clsDsxLoggingError
 
@@ -346,7 +346,7 @@ Partial Friend NotInheritable Class clsDbxLoggingError
     ''' Same equality filtering as GetDataSet(ParamArray), with the checked sort expression appended
     ''' after the WHERE clause.
     ''' </summary>
-    Friend Overloads Shared Function GetDataSetSort( _
+    Friend Shared Function GetDataSetSort( _
         ByVal strOrderBy As String, _
         ByVal ParamArray aspParams() As SqlParameter) _
         As clsDsxLoggingError
@@ -405,7 +405,7 @@ Partial Friend NotInheritable Class clsDbxLoggingError
     ''' Returns rows matching all the given parameters. String values are compared with LIKE and all
     ''' other values with "=", with no ORDER BY.
     ''' </summary>
-    Friend Overloads Shared Function GetDataSetLike( _
+    Friend Shared Function GetDataSetLike( _
         ByVal ParamArray aspParams() As SqlParameter) _
         As clsDsxLoggingError
 
@@ -463,7 +463,7 @@ Partial Friend NotInheritable Class clsDbxLoggingError
     ''' Same mixed LIKE and "=" filtering as GetDataSetLike, followed by the checked sort
     ''' expression.
     ''' </summary>
-    Friend Overloads Shared Function GetDataSetLikeSort( _
+    Friend Shared Function GetDataSetLikeSort( _
         ByVal strOrderBy As String, _
         ByVal ParamArray aspParams() As SqlParameter) _
         As clsDsxLoggingError
@@ -526,7 +526,7 @@ Partial Friend NotInheritable Class clsDbxLoggingError
     ''' <summary>
     ''' Returns a data set whose "xLoggingError" table holds the rows with the given LoggingErrorID.
     ''' </summary>
-    Friend Overloads Shared Function GetDataSet( _
+    Friend Shared Function GetDataSet( _
         ByVal guidLoggingErrorID As Guid _
         ) As clsDsxLoggingError
 
@@ -568,7 +568,7 @@ Partial Friend NotInheritable Class clsDbxLoggingError
     ''' <summary>
     ''' Same as GetDataSet(Guid), with the checked sort expression appended after the ID filter.
     ''' </summary>
-    Friend Overloads Shared Function GetDataSetSort( _
+    Friend Shared Function GetDataSetSort( _
         ByVal strOrderBy As String, _
         ByVal guidLoggingErrorID As Guid _
         ) As clsDsxLoggingError
@@ -622,7 +622,7 @@ Partial Friend NotInheritable Class clsDbxLoggingError
     ''' 	Thrown when a data-related error occurs.
     '''	</exception>
     ''' ----------------------------------------------------------------------------
-    Friend Overloads Shared Function GetRecord( _
+    Friend Shared Function GetRecord( _
         ByVal guidLoggingErrorID As Guid _
         ) As clsDsxLoggingError
 
@@ -671,7 +671,7 @@ Partial Friend NotInheritable Class clsDbxLoggingError
     ''' 	Thrown when a data-related error occurs.
     '''	</exception>
     ''' ----------------------------------------------------------------------------
-    Friend Overloads Shared Function GetRecord( _
+    Friend Shared Function GetRecord( _
         ByVal ParamArray aspParams() As SqlParameter) _
         As clsDsxLoggingError
 

@@ -1,10 +1,10 @@
-Partial Friend Module clsDbxLoggingError
+Partial Friend NotInheritable Class clsDbxLoggingError
 #Region "Public Read-only Methods"
     ''' <summary>
     ''' Filters the log using LIKE for string values and '=' for all others. It opens its own
     ''' connection from the global connection string and returns the rows in a new data set.
     ''' </summary>
-    Friend Function GetRecordLike(ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDsxLoggingError
+    Friend Shared Function GetRecordLike(ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDsxLoggingError
         Dim dtDataTable As clsDsxLoggingError
         Try
             Dim lstrFilters As New List(Of String)
@@ -65,7 +65,7 @@ Partial Friend Module clsDbxLoggingError
     ''' opens a closed connection for the fill and closes it again, and it leaves an already open
     ''' connection open.
     ''' </summary>
-    Friend Function GetDataRow(ByVal scConnection As SqlClient.SqlConnection) As clsDbxLoggingError.clsDrxLoggingError
+    Friend Shared Function GetDataRow(ByVal scConnection As SqlClient.SqlConnection) As clsDbxLoggingError.clsDrxLoggingError
         Dim drRow As clsDbxLoggingError.clsDrxLoggingError = Nothing
         Try
             Dim strSQL As String = "SELECT [LoggingErrorID], [LoggingErrorDate], [LoggingErrorMessage], [LoggingErrorFunction], [LoggingErrorMachine] FROM [xLoggingError]"
@@ -94,7 +94,7 @@ Partial Friend Module clsDbxLoggingError
     ''' Exact-match lookup in which string values are compared with '=' too, so wildcards in them
     ''' are taken literally. Returns the first matching row or Nothing.
     ''' </summary>
-    Friend Function GetDataRow(ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDbxLoggingError.clsDrxLoggingError
+    Friend Shared Function GetDataRow(ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDbxLoggingError.clsDrxLoggingError
         Dim drRow As clsDbxLoggingError.clsDrxLoggingError = Nothing
         Try
             Dim lstrFilters As New List(Of String)
@@ -132,7 +132,7 @@ Partial Friend Module clsDbxLoggingError
     ''' Same as the exact-match lookup, except that string values use LIKE. Returns the first
     ''' matching row or Nothing.
     ''' </summary>
-    Friend Function GetDataRowLike(ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDbxLoggingError.clsDrxLoggingError
+    Friend Shared Function GetDataRowLike(ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDbxLoggingError.clsDrxLoggingError
         Dim drRow As clsDbxLoggingError.clsDrxLoggingError = Nothing
         Try
             Dim lstrFilters As New List(Of String)
@@ -172,7 +172,7 @@ Partial Friend Module clsDbxLoggingError
     ''' <summary>
     ''' Looks up one entry by its identifier and returns Nothing when no row has it.
     ''' </summary>
-    Friend Function GetDataRow(ByVal scConnection As SqlClient.SqlConnection, ByVal guidLoggingErrorID As Guid) As clsDbxLoggingError.clsDrxLoggingError
+    Friend Shared Function GetDataRow(ByVal scConnection As SqlClient.SqlConnection, ByVal guidLoggingErrorID As Guid) As clsDbxLoggingError.clsDrxLoggingError
         Dim drRow As clsDbxLoggingError.clsDrxLoggingError = Nothing
         Try
                 Dim strSQL As String = "SELECT [LoggingErrorID], [LoggingErrorDate], [LoggingErrorMessage], [LoggingErrorFunction], [LoggingErrorMachine] FROM [xLoggingError] WHERE [LoggingErrorID] = @LoggingErrorID"
@@ -201,7 +201,7 @@ Partial Friend Module clsDbxLoggingError
     ''' <summary>
     ''' Returns every log entry in a new typed table. The caller owns the returned table.
     ''' </summary>
-    Friend Function GetDataTable(ByVal scConnection As SqlClient.SqlConnection) As clsDbxLoggingError.clsDtxLoggingError
+    Friend Shared Function GetDataTable(ByVal scConnection As SqlClient.SqlConnection) As clsDbxLoggingError.clsDtxLoggingError
         Try
             Dim strSQL As String = "SELECT [LoggingErrorID], [LoggingErrorDate], [LoggingErrorMessage], [LoggingErrorFunction], [LoggingErrorMachine] FROM [xLoggingError]"
             Using scCommand As New SqlClient.SqlCommand(strSQL, scConnection)
@@ -223,7 +223,7 @@ Partial Friend Module clsDbxLoggingError
     ''' <summary>
     ''' Returns every log entry, sorted by the caller's ORDER BY text.
     ''' </summary>
-    Friend Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection) As clsDbxLoggingError.clsDtxLoggingError
+    Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection) As clsDbxLoggingError.clsDtxLoggingError
         Try
             ' The sort text is appended verbatim and must be a valid ORDER BY list, such as
             ' "[LoggingErrorDate] DESC". An empty string makes the statement fail, and the error
@@ -247,7 +247,7 @@ Partial Friend Module clsDbxLoggingError
     ''' Returns every row where each parameter's column equals its value. With no parameters it
     ''' returns all rows.
     ''' </summary>
-    Friend Function GetDataTable(ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDbxLoggingError.clsDtxLoggingError
+    Friend Shared Function GetDataTable(ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDbxLoggingError.clsDtxLoggingError
         Try
             Dim lstrFilters As New List(Of String)
             Dim strSQL As String = "SELECT [LoggingErrorID], [LoggingErrorDate], [LoggingErrorMessage], [LoggingErrorFunction], [LoggingErrorMachine] FROM [xLoggingError]"
@@ -277,7 +277,7 @@ Partial Friend Module clsDbxLoggingError
     ''' <summary>
     ''' Exact-match filter as above, with the results sorted by the caller's ORDER BY text.
     ''' </summary>
-    Friend Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDbxLoggingError.clsDtxLoggingError
+    Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDbxLoggingError.clsDtxLoggingError
         Try
             Dim lstrFilters As New List(Of String)
             Dim strSQL As String = "SELECT [LoggingErrorID], [LoggingErrorDate], [LoggingErrorMessage], [LoggingErrorFunction], [LoggingErrorMachine] FROM [xLoggingError]"
@@ -311,7 +311,7 @@ Partial Friend Module clsDbxLoggingError
     ''' <summary>
     ''' Returns every row matching all filters, using LIKE for string values and '=' for others.
     ''' </summary>
-    Friend Function GetDataTableLike(ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDbxLoggingError.clsDtxLoggingError
+    Friend Shared Function GetDataTableLike(ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDbxLoggingError.clsDtxLoggingError
         Try
             Dim lstrFilters As New List(Of String)
             Dim strSQL As String = "SELECT [LoggingErrorID], [LoggingErrorDate], [LoggingErrorMessage], [LoggingErrorFunction], [LoggingErrorMachine] FROM [xLoggingError]"
@@ -345,7 +345,7 @@ Partial Friend Module clsDbxLoggingError
     ''' <summary>
     ''' Pattern filter as above, with the results sorted by the caller's ORDER BY text.
     ''' </summary>
-    Friend Function GetDataTableLikeSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDbxLoggingError.clsDtxLoggingError
+    Friend Shared Function GetDataTableLikeSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDbxLoggingError.clsDtxLoggingError
         Try
             Dim lstrFilters As New List(Of String)
             Dim strSQL As String = "SELECT [LoggingErrorID], [LoggingErrorDate], [LoggingErrorMessage], [LoggingErrorFunction], [LoggingErrorMachine] FROM [xLoggingError]"
@@ -382,7 +382,7 @@ Partial Friend Module clsDbxLoggingError
     ''' <summary>
     ''' Returns a table holding the rows with this identifier. The table is empty when none match.
     ''' </summary>
-    Friend Function GetDataTable(ByVal scConnection As SqlClient.SqlConnection, ByVal guidLoggingErrorID As Guid) As clsDbxLoggingError.clsDtxLoggingError
+    Friend Shared Function GetDataTable(ByVal scConnection As SqlClient.SqlConnection, ByVal guidLoggingErrorID As Guid) As clsDbxLoggingError.clsDtxLoggingError
         Try
                 Dim strSQL As String = "SELECT [LoggingErrorID], [LoggingErrorDate], [LoggingErrorMessage], [LoggingErrorFunction], [LoggingErrorMachine] FROM [xLoggingError] WHERE [LoggingErrorID] = @LoggingErrorID"
                 Using scCommand As New SqlClient.SqlCommand(strSQL, scConnection)
@@ -404,7 +404,7 @@ Partial Friend Module clsDbxLoggingError
     ''' <summary>
     ''' Identifier lookup as above, with the caller's ORDER BY text applied after the WHERE clause.
     ''' </summary>
-    Friend Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal guidLoggingErrorID As Guid) As clsDbxLoggingError.clsDtxLoggingError
+    Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal guidLoggingErrorID As Guid) As clsDbxLoggingError.clsDtxLoggingError
         Try
                 Dim strSQL As String = "SELECT [LoggingErrorID], [LoggingErrorDate], [LoggingErrorMessage], [LoggingErrorFunction], [LoggingErrorMachine] FROM [xLoggingError] WHERE [LoggingErrorID] = @LoggingErrorID" & " ORDER BY " & strOrderBy
                 Using scCommand As New SqlClient.SqlCommand(strSQL, scConnection)
@@ -424,4 +424,4 @@ Partial Friend Module clsDbxLoggingError
         End Try
     End Function
 #End Region
-End Module
+End Class

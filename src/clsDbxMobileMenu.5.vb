@@ -639,51 +639,6 @@ Partial Friend NotInheritable Class clsDbxMobileMenu
     ''' </summary>
     Private Shared ReadOnly astrSortColumns() As String = {"MobileMenuID", "PrivilegeID", "MobileMenuViewJob", "MobileMenuNewJob", "MobileMenuReceive", "MobileMenuRemove", "MobileMenuCheckIn", "MobileMenuCheckOut", "MobileMenuMove", "MobileMenuStocktake", "MobileMenuAdmin"}
 
-    ''' <summary>
-    ''' Validates a comma-separated sort list and returns it unchanged. Each term must be a column
-    ''' from astrSortColumns, optionally in square brackets. It may be followed by ASC or DESC in
-    ''' any letter case. Example: "[PrivilegeID] desc, MobileMenuID" passes and is used verbatim.
-    ''' Any other text throws, so only listed column names and direction words ever reach the ORDER
-    ''' BY clause.
-    ''' </summary>
-    Private Shared Function CheckOrderBy(ByVal strOrderBy As String) As String
-        ' A Nothing argument fails here with NullReferenceException, which the calling method's
-        ' Try wraps.
-        For Each strTerm As String In strOrderBy.Split(","c)
-            Dim astrParts() As String = strTerm.Trim().Split(New Char() {" "c, ControlChars.Tab, ControlChars.Cr, ControlChars.Lf}, StringSplitOptions.RemoveEmptyEntries)
-            ' Zero parts comes from an empty string, a blank term as in "a,,b", or a trailing
-            ' comma. Three or more parts means extra words after the direction. Both cases are
-            ' rejected.
-            If astrParts.Length = 0 OrElse astrParts.Length > 2 Then
-                Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
-            End If
-
-            Dim strColumn As String = astrParts(0)
-            ' The length check keeps a lone "[" from being stripped. "[]" becomes empty and then
-            ' fails the column lookup.
-            If strColumn.Length > 1 AndAlso strColumn.StartsWith("[") AndAlso strColumn.EndsWith("]") Then
-                strColumn = strColumn.Substring(1, strColumn.Length - 2)
-            End If
-
-            Dim strName As String = strColumn
-            ' The match ignores case, so "privilegeid" is accepted and passed to SQL Server as
-            ' written.
-            If Not Array.Exists(astrSortColumns, Function(c As String) String.Equals(c, strName, StringComparison.OrdinalIgnoreCase)) Then
-                Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
-            End If
-
-            ' A second word is accepted only if it is ASC or DESC. Any other word, such as NULLS
-            ' or COLLATE, is rejected.
-            If astrParts.Length = 2 AndAlso Not (String.Equals(astrParts(1), "ASC", StringComparison.OrdinalIgnoreCase) OrElse String.Equals(astrParts(1), "DESC", StringComparison.OrdinalIgnoreCase)) Then
-                Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
-            End If
-        Next strTerm
-
-        ' The caller's text is returned, not a rebuilt string, so brackets, spacing and letter
-        ' case stay as given. This is acceptable only because every term has passed the checks
-        ' above.
-        Return strOrderBy
-    End Function
 #End Region
 
 End Class

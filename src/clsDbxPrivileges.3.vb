@@ -8,7 +8,7 @@ Partial Friend NotInheritable Class clsDbxPrivileges
     ''' <summary>
     ''' Returns every row of xPrivileges, sorted by strOrderBy.
     ''' </summary>
-    Friend Overloads Shared Function GetDataSetSort(ByVal strOrderBy As String) As clsDsxPrivileges
+    Friend Shared Function GetDataSetSort(ByVal strOrderBy As String) As clsDsxPrivileges
 
         Try
 
@@ -46,7 +46,7 @@ Partial Friend NotInheritable Class clsDbxPrivileges
     ''' <summary>
     ''' Returns the rows where every given column equals its parameter value.
     ''' </summary>
-    Friend Overloads Shared Function GetDataSet(ByVal ParamArray aspParams() As SqlParameter) As clsDsxPrivileges
+    Friend Shared Function GetDataSet(ByVal ParamArray aspParams() As SqlParameter) As clsDsxPrivileges
 
         Try
             Dim listParameters As New List(Of String)
@@ -93,7 +93,7 @@ Partial Friend NotInheritable Class clsDbxPrivileges
     ''' <summary>
     ''' Same exact-match filter as GetDataSet(ParamArray), with a sort added.
     ''' </summary>
-    Friend Overloads Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlParameter) As clsDsxPrivileges
+    Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlParameter) As clsDsxPrivileges
 
         Try
             Dim listParameters As New List(Of String)
@@ -133,7 +133,7 @@ Partial Friend NotInheritable Class clsDbxPrivileges
     ''' <summary>
     ''' Same as GetDataSet(ParamArray), except that string values are matched with LIKE.
     ''' </summary>
-    Friend Overloads Shared Function GetDataSetLike(ByVal ParamArray aspParams() As SqlParameter) As clsDsxPrivileges
+    Friend Shared Function GetDataSetLike(ByVal ParamArray aspParams() As SqlParameter) As clsDsxPrivileges
 
         Try
             Dim listParameters As New List(Of String)
@@ -177,7 +177,7 @@ Partial Friend NotInheritable Class clsDbxPrivileges
     ''' <summary>
     ''' Same as GetDataSetLike, with a sort added.
     ''' </summary>
-    Friend Overloads Shared Function GetDataSetLikeSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlParameter) As clsDsxPrivileges
+    Friend Shared Function GetDataSetLikeSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlParameter) As clsDsxPrivileges
 
         Try
             Dim listParameters As New List(Of String)
@@ -243,7 +243,7 @@ Partial Friend NotInheritable Class clsDbxPrivileges
     '''         create edit sent orders and purchases
     '''''' </summary>
     ''' <returns>A filled clsDsxPrivileges</returns>
-    Friend Overloads Shared Function GetDataSet(ByVal lngPrivilegeID As Long) As clsDsxPrivileges
+    Friend Shared Function GetDataSet(ByVal lngPrivilegeID As Long) As clsDsxPrivileges
 
         Try
             Dim strSQL As String = "SELECT [PrivilegeID], [PrivilegeLevel], [PrivilegeDescription], [PrivilegeIsActive] FROM [xPrivileges]" & _
@@ -298,7 +298,7 @@ Partial Friend NotInheritable Class clsDbxPrivileges
     ''' An SQL Order By clause.
     ''' </param>
     ''' <returns>A filled clsDsxPrivileges</returns>
-    Friend Overloads Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal lngPrivilegeID As Long) As clsDsxPrivileges
+    Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal lngPrivilegeID As Long) As clsDsxPrivileges
 
         Try
             Dim strSQL As String = "SELECT [PrivilegeID], [PrivilegeLevel], [PrivilegeDescription], [PrivilegeIsActive] FROM [xPrivileges]" & _
@@ -348,7 +348,7 @@ Partial Friend NotInheritable Class clsDbxPrivileges
     ''' 
     ''' </summary>
     ''' <returns>Returns a filled DRX</returns>
-    Friend Overloads Shared Function GetRecord(ByVal lngPrivilegeID As Long) As clsDsxPrivileges
+    Friend Shared Function GetRecord(ByVal lngPrivilegeID As Long) As clsDsxPrivileges
 
         Try
             Dim strSQL As String = "SELECT [PrivilegeID], [PrivilegeLevel], [PrivilegeDescription], [PrivilegeIsActive] FROM [xPrivileges]" & _
@@ -378,7 +378,7 @@ Partial Friend NotInheritable Class clsDbxPrivileges
     ''' <summary>
     ''' Same exact-match filter as GetDataSet(ParamArray). It returns a data set, not a single row.
     ''' </summary>
-    Friend Overloads Shared Function GetRecord(ByVal ParamArray aspParams() As SqlParameter) As clsDsxPrivileges
+    Friend Shared Function GetRecord(ByVal ParamArray aspParams() As SqlParameter) As clsDsxPrivileges
 
         Try
             Dim listParameters As New List(Of String)
@@ -414,7 +414,7 @@ Partial Friend NotInheritable Class clsDbxPrivileges
     ''' <summary>
     ''' Same LIKE filter as GetDataSetLike.
     ''' </summary>
-    Friend Overloads Shared Function GetRecordLike(ByVal ParamArray aspParams() As SqlParameter) As clsDsxPrivileges
+    Friend Shared Function GetRecordLike(ByVal ParamArray aspParams() As SqlParameter) As clsDsxPrivileges
 
         Try
             Dim listParameters As New List(Of String)
@@ -457,7 +457,7 @@ Partial Friend NotInheritable Class clsDbxPrivileges
     ''' Uses the caller's connection and does not open or close it here. SqlDataAdapter.Fill opens a
     ''' closed connection and closes it again afterwards, and leaves an already open one open.
     ''' </summary>
-    Friend Overloads Shared Function GetDataRow(ByVal scConnection As SqlConnection) As clsDrxPrivileges
+    Friend Shared Function GetDataRow(ByVal scConnection As SqlConnection) As clsDrxPrivileges
 
         Try
             Dim strSQL As String = "SELECT [PrivilegeID], [PrivilegeLevel], [PrivilegeDescription], [PrivilegeIsActive] FROM [xPrivileges]"
@@ -491,7 +491,7 @@ Partial Friend NotInheritable Class clsDbxPrivileges
     ''' Exact-match filter on the caller's connection. It returns only the first matching row, or
     ''' Nothing.
     ''' </summary>
-    Friend Overloads Shared Function GetDataRow(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDrxPrivileges
+    Friend Shared Function GetDataRow(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDrxPrivileges
 
         Try
             Dim listParameters As New List(Of String)

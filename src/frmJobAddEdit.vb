@@ -88,7 +88,7 @@ Partial Public Class frmJobAddEdit
     ''' ClsDsiTask resolves to the field. Reaching the type itself, for example for a Shared member,
     ''' needs the namespace-qualified name, as this declaration uses.
     ''' </summary>
-    Friend WithEvents ClsDsiTask As CyrofenInventoryBusinessFramework.clsDsiTask
+    Friend WithEvents ClsDsiTask As clsDsiTask
 
     ''' <summary>
     ''' These are plain fields, not WithEvents, so they raise no events. They keep their values

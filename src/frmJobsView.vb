@@ -324,7 +324,7 @@ Public Class frmJobsView
 
                         ' Reset to zero so no earlier job's ID is left in the shared value when
                         ' adding.
-                        g_lngJobID = Nothing
+                        gJobID = Nothing
                         Dim frmAddEdit As New frmJobAddEdit
                         frmAddEdit.ShowDialog()
 
@@ -332,7 +332,7 @@ Public Class frmJobsView
                         If dg.Rows.Count > 0 Then
                             ' Cells(0) of the active row is taken as the job ID, so the job query
                             ' must keep JobID as its first column.
-                            g_lngJobID = CType(dg.ActiveRow.Cells(0).Value, Long)
+                            gJobID = CType(dg.ActiveRow.Cells(0).Value, Long)
                             Dim frmAddEdit As New frmJobAddEdit()
                             frmAddEdit.ShowDialog()
                         Else
@@ -341,9 +341,9 @@ Public Class frmJobsView
 
                     Case "Copy"
 
-                        g_lngJobID = CType(dg.ActiveRow.Cells(0).Value, Long)
+                        gJobID = CType(dg.ActiveRow.Cells(0).Value, Long)
                         ' The returned ID replaces the source ID, so the dialog opens on the copy.
-                        g_lngJobID = clsDbiJob.Copy(g_lngJobID)
+                        gJobID = clsDbiJob.Copy(gJobID)
 
 
                         Dim frmAddEdit As New frmJobAddEdit()
@@ -356,23 +356,23 @@ Public Class frmJobsView
                         ' or unknown name uses the generic report.
                         strCompanyName = clsDatabaseFunctions.ConfigurationGetValue("Registered Company")
                         If String.IsNullOrEmpty(strCompanyName) Then
-                            g_strRptFileName = "\Reports\rptJobDetailsGeneric.rpt"
+                            gRptFileName = "\Reports\rptJobDetailsGeneric.rpt"
                         Else
                             Select Case strCompanyName
                                 Case "Talvomex Plumbing"
-                                    g_strRptFileName = "\Reports\rptJobDetails_Talvomex.rpt"
+                                    gRptFileName = "\Reports\rptJobDetails_Talvomex.rpt"
                                 Case "Pelvoro Belnorel"
-                                    g_strRptFileName = "\Reports\rpt_GJ_JobDetails.rpt"
+                                    gRptFileName = "\Reports\rpt_GJ_JobDetails.rpt"
 
                                 Case Else
-                                    g_strRptFileName = "\Reports\rptJobDetailsGeneric.rpt"
+                                    gRptFileName = "\Reports\rptJobDetailsGeneric.rpt"
                             End Select
                         End If
 
 
                         If dg.Rows.Count > 0 Then
 
-                            g_lngJobID = CType(dg.ActiveRow.Cells(0).Value, Long)
+                            gJobID = CType(dg.ActiveRow.Cells(0).Value, Long)
 
                             Dim frm As New frmReportsViewer
                             frm.ShowDialog()
@@ -416,18 +416,18 @@ Public Class frmJobsView
                                             ' advance the progress count.
                                             If Not String.IsNullOrEmpty(strCustomerName) Then
 
-                                                g_lngJobID = dsInvoice.Tables(0).Rows(i).Item("JobID")
+                                                gJobID = dsInvoice.Tables(0).Rows(i).Item("JobID")
 
-                                                If clsDatabaseFunctions.MYOBCheckJobItems(g_lngJobID) Then
+                                                If clsDatabaseFunctions.MYOBCheckJobItems(gJobID) Then
                                                     ' The job is marked as invoiced only after
                                                     ' CreateInvoice returns; if it throws, the job stays
                                                     ' unmarked and the outer Catch ends the whole run,
                                                     ' leaving later jobs for the next run.
                                                     objMYOBInterface.CreateInvoice(strCustomerName, strContactName, True)
 
-                                                    clsDatabaseFunctions.JobMYOBInvoiceCreated(g_lngJobID)
+                                                    clsDatabaseFunctions.JobMYOBInvoiceCreated(gJobID)
 
-                                                    clsDbxLoggingError.Insert(Now, g_lngJobID & " " & strCustomerName, "Create MYOB Invoices", g_strMachine)
+                                                    clsDbxLoggingError.Insert(Now, gJobID & " " & strCustomerName, "Create MYOB Invoices", g_strMachine)
 
 
                                                 End If

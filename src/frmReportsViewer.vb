@@ -102,7 +102,7 @@ Public Class frmReportsViewer
                         ' not a date.
                         crtxtdate.Text = "Date : " & Format(gFromDate, "dd/MM/yyyy") & " - " & Format(gToDate, "dd/MM/yyyy")
 
-                        dsTemp = CyrofenInventoryBusinessFramework.clsDbiSerialStocktake.GetReportDataset
+                        dsTemp = clsDbiSerialStocktake.GetReportDataset
 
                     Case "\Reports\rptItemAllocation.rpt"
 
@@ -229,8 +229,8 @@ Public Class frmReportsViewer
                             For i = 0 To dsTemp.Tables(0).Rows.Count - 1
 
                                 ' calculate budget time
-                                Dim decBudgetOnsite As Decimal = CyrofenInventoryBusinessFramework.clsDbiTask.GetBugetTimeMinutes(sebis, dsTemp.Tables(0).Rows(i).Item("JobID"), "Recertification")
-                                Dim decBudgetTravel As Decimal = CyrofenInventoryBusinessFramework.clsDbiTask.GetBugetTimeMinutes(sebis, dsTemp.Tables(0).Rows(i).Item("JobID"), "Travel")
+                                Dim decBudgetOnsite As Decimal = clsDbiTask.GetBugetTimeMinutes(sebis, dsTemp.Tables(0).Rows(i).Item("JobID"), "Recertification")
+                                Dim decBudgetTravel As Decimal = clsDbiTask.GetBugetTimeMinutes(sebis, dsTemp.Tables(0).Rows(i).Item("JobID"), "Travel")
 
                                 ' BudgetTotal and the three Actual columns receive "h:mm" text.
                                 ' BudgetTravel and BudgetOnsite receive the raw minute count. For
@@ -241,8 +241,8 @@ Public Class frmReportsViewer
                                 dsTemp.Tables(0).Rows(i).Item("BudgetOnsite") = decBudgetOnsite
 
                                 ' calculate actual time
-                                Dim decActualOnsite As Decimal = CyrofenInventoryBusinessFramework.clsDbiTimeSheet.GetActualTime(sebis, dsTemp.Tables(0).Rows(i).Item("JobID"), "Recertification", ApplicationVariables.gFromDate, ApplicationVariables.gToDate)
-                                Dim decActualTravel As Decimal = CyrofenInventoryBusinessFramework.clsDbiTimeSheet.GetActualTime(sebis, dsTemp.Tables(0).Rows(i).Item("JobID"), "Travel", ApplicationVariables.gFromDate, ApplicationVariables.gToDate)
+                                Dim decActualOnsite As Decimal = clsDbiTimeSheet.GetActualTime(sebis, dsTemp.Tables(0).Rows(i).Item("JobID"), "Recertification", ApplicationVariables.gFromDate, ApplicationVariables.gToDate)
+                                Dim decActualTravel As Decimal = clsDbiTimeSheet.GetActualTime(sebis, dsTemp.Tables(0).Rows(i).Item("JobID"), "Travel", ApplicationVariables.gFromDate, ApplicationVariables.gToDate)
 
                                 dsTemp.Tables(0).Rows(i).Item("ActualTotal") = ConvertMinutesToHoursMinutes(decActualOnsite + decActualTravel)
                                 dsTemp.Tables(0).Rows(i).Item("ActualTravel") = ConvertMinutesToHoursMinutes(decActualTravel)
@@ -342,34 +342,34 @@ Public Class frmReportsViewer
 
                     Case "\Reports\rpt_SM_TaskSheet.rpt"
 
-                        dsTemp = CyrofenInventoryBusinessFramework.clsDbiJob.CreateJobReport(ApplicationVariables.gJobID)
+                        dsTemp = clsDbiJob.CreateJobReport(ApplicationVariables.gJobID)
 
                     Case "\Reports\rpt_SM_JobSheet.rpt"
 
                         Dim strLabourItemNO As String
-                        strLabourItemNO = CyrofenInventoryBusinessFramework.clsDbxConfigurations.GetValue("LabourItemNo")
+                        strLabourItemNO = clsDbxConfigurations.GetValue("LabourItemNo")
 
                         Dim decTotalActualTime, decCalcActualTime, decLabourCost As Decimal
                         Dim decTotalMaterialActual, decTotalMaterialBudget As Decimal
-                        decLabourCost = CDec(CyrofenInventoryBusinessFramework.clsDbiItem.GetCost(strLabourItemNO, -1))
-                        Dim dsTasks As DataSet = CyrofenInventoryBusinessFramework.clsDbiTask.GetTasksID(ApplicationVariables.gJobID)
+                        decLabourCost = CDec(clsDbiItem.GetCost(strLabourItemNO, -1))
+                        Dim dsTasks As DataSet = clsDbiTask.GetTasksID(ApplicationVariables.gJobID)
                         Dim taskID As Guid
 
                         For i = 0 To dsTasks.Tables(0).Rows.Count - 1
                             ' The same task list is walked twice: here for time and material
                             ' totals, and again below for the material value at the pricing level.
                             taskID = IIf(dsTasks.Tables(0).Rows(i).Item("iTaskID") Is Nothing, Nothing, dsTasks.Tables(0).Rows(i).Item("iTaskID"))
-                            decCalcActualTime = CyrofenInventoryBusinessFramework.clsDbiTask.GetFixCost(taskID, decLabourCost)
+                            decCalcActualTime = clsDbiTask.GetFixCost(taskID, decLabourCost)
                             ' GetFixCost returning -1 is treated as "no value", and the task's
                             ' timesheet total is used instead. Any other result, including 0, is
                             ' used as returned.
                             If decCalcActualTime = -1 Then
-                                decCalcActualTime = CyrofenInventoryBusinessFramework.clsDbiTimeSheet.CalculateTotalTime(taskID)
+                                decCalcActualTime = clsDbiTimeSheet.CalculateTotalTime(taskID)
                             End If
 
                             decTotalActualTime = decTotalActualTime + decCalcActualTime
-                            decTotalMaterialBudget = decTotalMaterialBudget + CyrofenInventoryBusinessFramework.clsDbiTask.GetMaterialCost(taskID, -1, False)
-                            decTotalMaterialActual = decTotalMaterialActual + CyrofenInventoryBusinessFramework.clsDbiTask.GetMaterialCost(taskID, -1, True)
+                            decTotalMaterialBudget = decTotalMaterialBudget + clsDbiTask.GetMaterialCost(taskID, -1, False)
+                            decTotalMaterialActual = decTotalMaterialActual + clsDbiTask.GetMaterialCost(taskID, -1, True)
                         Next
 
                         ' set actual time
@@ -391,7 +391,7 @@ Public Class frmReportsViewer
                         crtxtMaterialActual.Text = FormatCurrency(decTotalMaterialActual)
 
                         Dim customerType As Long
-                        customerType = CyrofenInventoryBusinessFramework.clsDbxCompanyTypes.GetID("Customer")
+                        customerType = clsDbxCompanyTypes.GetID("Customer")
 
                         Dim customerID As Long
 
@@ -402,21 +402,21 @@ Public Class frmReportsViewer
 
                         pDataset(0) = New SqlClient.SqlParameter("@JobID", ApplicationVariables.gJobID)
 
-                        Dim dsJob As DataSet = CyrofenInventoryBusinessFramework.clsDbiJob.GetDataSet(pDataset)
+                        Dim dsJob As DataSet = clsDbiJob.GetDataSet(pDataset)
 
                         ' Rows(0) throws when no job row comes back for gJobID, and the outer
                         ' Catch then shows "Report Error". The customer is found by the job's
                         ' customer name text, within the "Customer" company type.
-                        customerID = CyrofenInventoryBusinessFramework.clsDbxCompanies.GetID(dsJob.Tables(0).Rows(0)("JobCustomerName"), customerType)
-                        intPricingLevel = CyrofenInventoryBusinessFramework.clsDbxCompanies.GetPriceLevel(customerID)
+                        customerID = clsDbxCompanies.GetID(dsJob.Tables(0).Rows(0)("JobCustomerName"), customerType)
+                        intPricingLevel = clsDbxCompanies.GetPriceLevel(customerID)
 
                         intPricingLevel = -1
 
                         ' Keep UpdatePickedQty ahead of the GetCost and GetMaterialCost calls
                         ' below, so they read whatever state it leaves. It runs every time this
                         ' report opens.
-                        CyrofenInventoryBusinessFramework.clsDbilnkTaskItems.UpdatePickedQty(ApplicationVariables.gJobID)
-                        Dim decMaterialCost As Decimal = CDec(CyrofenInventoryBusinessFramework.clsDbiItem.GetCost(strLabourItemNO, intPricingLevel))
+                        clsDbilnkTaskItems.UpdatePickedQty(ApplicationVariables.gJobID)
+                        Dim decMaterialCost As Decimal = CDec(clsDbiItem.GetCost(strLabourItemNO, intPricingLevel))
                         ' decTotalActualTime is the minute total from the first loop, the same
                         ' figure shown above in hours. For example, 120 minutes times a labour
                         ' price of 2.5 gives 300.
@@ -427,7 +427,7 @@ Public Class frmReportsViewer
 
                         For i = 0 To dsTasks.Tables(0).Rows.Count - 1
                             taskID = IIf(dsTasks.Tables(0).Rows(i).Item("iTaskID") Is Nothing, Nothing, dsTasks.Tables(0).Rows(i).Item("iTaskID"))
-                            decCalcMaterialValue = CDec(CyrofenInventoryBusinessFramework.clsDbiTask.GetMaterialCost(taskID, intPricingLevel, True))
+                            decCalcMaterialValue = CDec(clsDbiTask.GetMaterialCost(taskID, intPricingLevel, True))
                             decNetTotal = decNetTotal + decCalcMaterialValue
                         Next
 
@@ -450,9 +450,9 @@ Public Class frmReportsViewer
                         ' CorrectInstalledItem runs before CreateJobReport, so the report data is
                         ' read after it. Keep that order. Both calls also run every time this
                         ' report opens.
-                        CyrofenInventoryBusinessFramework.clsDbilnkTaskItems.CorrectInstalledItem(ApplicationVariables.gJobID)
+                        clsDbilnkTaskItems.CorrectInstalledItem(ApplicationVariables.gJobID)
 
-                        dsTemp = CyrofenInventoryBusinessFramework.clsDbiJob.CreateJobReport(ApplicationVariables.gJobID)
+                        dsTemp = clsDbiJob.CreateJobReport(ApplicationVariables.gJobID)
 
                     Case "\Reports\rptJobDetailsGeneric.rpt"
 
@@ -668,7 +668,7 @@ Public Class frmReportsViewer
 
                         ' Site and location go to GetDataSet as names, not IDs. When no location
                         ' was chosen, an empty name is passed.
-                        dsTemp = CyrofenInventoryBusinessFramework.clsDbiInventory.GetDataSet(strSiteName, strLocationName, g_strQuantityQuery)
+                        dsTemp = clsDbiInventory.GetDataSet(strSiteName, strLocationName, g_strQuantityQuery)
 
                     Case "\Reports\rpt_GJ_Inventory.rpt"
 
@@ -713,7 +713,7 @@ Public Class frmReportsViewer
                         crtxtLocation.Text = strLocationName
 
                         strItemNumber = gItemNo
-                        dsTemp = CyrofenInventoryBusinessFramework.clsDbiInventory.GetDataSetItemReport(strItemNumber, strSiteName, strLocationName)
+                        dsTemp = clsDbiInventory.GetDataSetItemReport(strItemNumber, strSiteName, strLocationName)
 
                     Case "\Reports\rpt_GJ_InventoryItem.rpt"
 
@@ -1177,7 +1177,7 @@ Public Class frmReportsViewer
 
         strJobNo = clsDbiJob.GetNumber(gJobID)
         strJobDes = clsDbiJob.GetDescription(gJobID)
-        strNote = CyrofenInventoryBusinessFramework.clsDbiRequestPicking.GetNote(gJobID, 1)
+        strNote = clsDbiRequestPicking.GetNote(gJobID, 1)
 
 
         dsTaskItems = clsDbilnkTaskItems.GetTaskItemPickListDataset(gJobID, True)
@@ -1207,7 +1207,7 @@ Public Class frmReportsViewer
         For i = 0 To dsTaskItems.Tables(0).Rows.Count - 1
 
             ' get picked quantity
-            CyrofenInventoryBusinessFramework.clsDbiJobItem.GetQuantity(ApplicationVariables.gJobID, dsTaskItems.Tables(0).Rows(i).Item("ItemID"), intQty)
+            clsDbiJobItem.GetQuantity(ApplicationVariables.gJobID, dsTaskItems.Tables(0).Rows(i).Item("ItemID"), intQty)
 
             newRow = dtPicking.NewRow
             newRow("ItemNo") = dsTaskItems.Tables(0).Rows(i).Item("ItemNo")

@@ -12,7 +12,7 @@ Public Class frmTestView
         Try
             Dim ds As DataSet
             ' Reads the current gJobID, so it must be set before this form loads.
-            ds = CyrofenInventoryBusinessFramework.clsDbiJob.CreateJobReport(gJobID)
+            ds = clsDbiJob.CreateJobReport(gJobID)
             dg.DataSource = ds
             dg.DataBind()
         Catch ex As Exception

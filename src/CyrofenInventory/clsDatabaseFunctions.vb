@@ -3,7 +3,6 @@ Imports CyrofenInventory.StringFunctions
 Imports CyrofenInventory.clsGeneralMethods
 Imports System.Data.SqlClient
 
-Namespace CyrofenInventory
 Partial Public Class clsDatabaseFunctions
 
 
@@ -585,4 +584,3 @@ Partial Public Class clsDatabaseFunctions
 #End Region
 
 End Class
-End Namespace
