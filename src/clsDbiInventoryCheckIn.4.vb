@@ -26,11 +26,8 @@ Partial Friend NotInheritable Class clsDbiInventoryCheckIn
 		Dim strSQL As String
 		' A new connection is opened and closed on each call. For many lookups in a row, the
 		' GetDataRow overload that takes an open connection reuses one connection.
-		Dim scConnection As SqlConnection
-		Dim scCommand As SqlCommand
 		' Rows are filled under the name "iInventoryCheckIn". This must match the typed dataset's
 		' table name, otherwise the rows go into a new untyped table.
-		Dim sdaAdapter As SqlDataAdapter
 
 		' ThreadAbortException passes through unchanged. Any other failure is wrapped in an
 		' ApplicationException whose message starts with the method name and whose InnerException
@@ -125,12 +122,9 @@ Partial Friend NotInheritable Class clsDbiInventoryCheckIn
 		' the values travel as parameters.
 		Dim strSQL As String
 		' A new connection is opened and closed on every call.
-		Dim scConnection As SqlConnection
 		' The SqlParameter objects passed in are added to this command's collection. Pass new
 		' parameter objects on each call, because an object already held by one collection cannot
 		' be added to another.
-		Dim scCommand As SqlCommand
-		Dim sdaAdapter As SqlDataAdapter
 
 		' The name check throws inside this block before any connection is opened. A bad name
 		' therefore reaches the caller wrapped in the same ApplicationException as a database
@@ -259,11 +253,8 @@ Partial Friend NotInheritable Class clsDbiInventoryCheckIn
 		' Every string is treated as a pattern, so '%', '_' and '[' in the search text act as
 		' wildcards. A string with no wildcard characters behaves as an exact match.
 		Dim strSQL As String
-		Dim scConnection As SqlConnection
 		' New SqlParameter objects are needed on each call, since they are added to this command's
 		' collection.
-		Dim scCommand As SqlCommand
-		Dim sdaAdapter As SqlDataAdapter
 
 		' A missing '@' is thrown inside this block and reaches the caller wrapped in an
 		' ApplicationException.
@@ -369,12 +360,9 @@ Partial Friend NotInheritable Class clsDbiInventoryCheckIn
 		Dim strSQL As String
 		' The caller owns scConnection and this method never disposes it. If it is passed closed,
 		' Fill opens it and closes it again.
-		Dim scCommand As SqlCommand
-		Dim sdaAdapter As SqlDataAdapter
 		' Only Rows(0) is kept, and an empty table gives Nothing. The DirectCast relies on
 		' clsDtiInventoryCheckIn producing clsDriInventoryCheckIn rows. Any other row type throws
 		' InvalidCastException, which is wrapped like any other error.
-		Dim dtiInventoryCheckIn As clsDtiInventoryCheckIn
 
 		' ThreadAbortException is rethrown unchanged. Every other failure becomes an
 		' ApplicationException with the original as InnerException.
@@ -464,11 +452,8 @@ Partial Friend NotInheritable Class clsDbiInventoryCheckIn
 		Dim strSQL As String
 		' The parameter objects are added to this command's collection, so create new ones for
 		' each call. scConnection is not closed here.
-		Dim scCommand As SqlCommand
-		Dim sdaAdapter As SqlDataAdapter
 		' The result is Nothing when no row matches. Callers must test for Nothing rather than
 		' expect an exception.
-		Dim dtiInventoryCheckIn As clsDtiInventoryCheckIn
 
 		' The name check below throws inside this block, so the caller sees it wrapped in an
 		' ApplicationException.
@@ -596,10 +581,7 @@ Partial Friend NotInheritable Class clsDbiInventoryCheckIn
 		Dim strSQL As String
 		' New SqlParameter objects are needed on each call. The connection belongs to the caller
 		' and stays open.
-		Dim scCommand As SqlCommand
-		Dim sdaAdapter As SqlDataAdapter
 		' Nothing is returned when no row matches the patterns.
-		Dim dtiInventoryCheckIn As clsDtiInventoryCheckIn
 
 		' Errors from the name check and from the server both leave as an ApplicationException.
 		Try
@@ -711,10 +693,7 @@ Partial Friend NotInheritable Class clsDbiInventoryCheckIn
 		Dim strSQL As String
 		' Sharing one open connection across a loop avoids opening one per lookup. If scConnection
 		' is passed closed, Fill opens it and closes it again, so its state is left as found.
-		Dim scCommand As SqlCommand
-		Dim sdaAdapter As SqlDataAdapter
 		' The result is Nothing when no row has the key.
-		Dim dtiInventoryCheckIn As clsDtiInventoryCheckIn
 
 		' ThreadAbortException passes through. Anything else is wrapped in an ApplicationException
 		' naming GetDataRow.
@@ -790,10 +769,8 @@ Partial Friend NotInheritable Class clsDbiInventoryCheckIn
 		Dim dtiInventoryCheckIn As clsDtiInventoryCheckIn
 		' Every row is returned. No ORDER BY is sent; use GetDataTableSort for a guaranteed order.
 		Dim strSQL As String
-		Dim scCommand As SqlCommand
 		' An empty table yields an empty clsDtiInventoryCheckIn, never Nothing. The caller's
 		' connection is not closed here.
-		Dim sdaAdapter As SqlDataAdapter
 
 		' Failures reach the caller as an ApplicationException with the original as
 		' InnerException.
@@ -857,10 +834,8 @@ Partial Friend NotInheritable Class clsDbiInventoryCheckIn
 		' parameters. ValidateOrderBy limits it to column names and ASC/DESC, so it must run
 		' before the concatenation.
 		Dim strSQL As String
-		Dim scCommand As SqlCommand
 		' If scConnection is passed closed, Fill opens and closes it. Otherwise it stays open for
 		' the caller.
-		Dim sdaAdapter As SqlDataAdapter
 
 		' An invalid sort is thrown inside this block before any query is sent, and arrives
 		' wrapped in a second ApplicationException. A name that fits the pattern but is not a
@@ -946,9 +921,7 @@ Partial Friend NotInheritable Class clsDbiInventoryCheckIn
 		Dim spParam As SqlParameter
 		Dim strSQL As String
 		' Parameter objects are added to this command's collection, so pass new ones each call.
-		Dim scCommand As SqlCommand
 		' An empty result is an empty table, not Nothing.
-		Dim sdaAdapter As SqlDataAdapter
 
 		' The name check throws inside this block and arrives wrapped in an ApplicationException.
 		Try
@@ -1053,10 +1026,8 @@ Partial Friend NotInheritable Class clsDbiInventoryCheckIn
 		' Parameter names are checked before the sort text, so a bad name is reported first.
 		' ValidateOrderBy must stay ahead of the line that appends strOrderBy.
 		Dim strSQL As String
-		Dim scCommand As SqlCommand
 		' New parameter objects are needed for each call, since they join this command's
 		' collection.
-		Dim sdaAdapter As SqlDataAdapter
 
 		' Both validation failures are thrown inside this block and leave wrapped in an
 		' ApplicationException.
@@ -1181,8 +1152,6 @@ Partial Friend NotInheritable Class clsDbiInventoryCheckIn
 		' String values are patterns, so '%', '_' and '[' in user text act as wildcards.
 		Dim strSQL As String
 		' Parameter objects join this command's collection, so create new ones each call.
-		Dim scCommand As SqlCommand
-		Dim sdaAdapter As SqlDataAdapter
 
 		' Failures, including a missing '@', reach the caller as an ApplicationException.
 		Try

@@ -179,7 +179,7 @@ Partial Friend NotInheritable Class clsDbiItemJob
 	''' <summary>
 	''' Returns every row of iItemJob in the typed dataset.
 	''' </summary>
-	Friend Shared Function GetDataSet(ByVal scConnection As SqlClient.SqlConnection) As clsDbiItemJob.clsDsiItemJob
+	Friend Shared Function GetDataSet(ByVal scConnection As SqlClient.SqlConnection) As clsDsiItemJob
 		Try
 			' Setup the command
 			Dim strSQL As String = "SELECT [ItemJobID], [InventoryRemoveID], [JobID], [InventoryRemoveQuantity], [InventoryRemoveJobNo], [SerialNumber], [ItemID], [InventoryID] FROM [iItemJob]"
@@ -209,7 +209,7 @@ Partial Friend NotInheritable Class clsDbiItemJob
 	''' <summary>
 	''' Returns every row of iItemJob ordered by strOrderBy.
 	''' </summary>
-	Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection) As clsDbiItemJob.clsDsiItemJob
+	Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection) As clsDsiItemJob
 		Try
 			' Setup the command
 			EnsureSafeOrderBy(strOrderBy)
@@ -237,7 +237,7 @@ Partial Friend NotInheritable Class clsDbiItemJob
 	''' <summary>
 	''' Returns rows matching every parameter by equality, in the typed dataset.
 	''' </summary>
-	Friend Shared Function GetDataSet(ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDbiItemJob.clsDsiItemJob
+	Friend Shared Function GetDataSet(ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDsiItemJob
 		Try
 			Dim astrCriteria As New List(Of String)
 			Dim strSQL As String = "SELECT [ItemJobID], [InventoryRemoveID], [JobID], [InventoryRemoveQuantity], [InventoryRemoveJobNo], [SerialNumber], [ItemID], [InventoryID] FROM [iItemJob]"
@@ -278,7 +278,7 @@ Partial Friend NotInheritable Class clsDbiItemJob
 	''' <summary>
 	''' Equality filtering as in GetDataSet, sorted by strOrderBy.
 	''' </summary>
-	Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDbiItemJob.clsDsiItemJob
+	Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDsiItemJob
 		Try
 			Dim astrCriteria As New List(Of String)
 			Dim strSQL As String = "SELECT [ItemJobID], [InventoryRemoveID], [JobID], [InventoryRemoveQuantity], [InventoryRemoveJobNo], [SerialNumber], [ItemID], [InventoryID] FROM [iItemJob]"
@@ -322,7 +322,7 @@ Partial Friend NotInheritable Class clsDbiItemJob
 	''' <summary>
 	''' Dataset form of GetDataTableLike: LIKE for string values, "=" otherwise.
 	''' </summary>
-	Friend Shared Function GetDataSetLike(ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDbiItemJob.clsDsiItemJob
+	Friend Shared Function GetDataSetLike(ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDsiItemJob
 		Try
 			Dim astrCriteria As New List(Of String)
 			Dim strSQL As String = "SELECT [ItemJobID], [InventoryRemoveID], [JobID], [InventoryRemoveQuantity], [InventoryRemoveJobNo], [SerialNumber], [ItemID], [InventoryID] FROM [iItemJob]"
@@ -365,7 +365,7 @@ Partial Friend NotInheritable Class clsDbiItemJob
 	''' <summary>
 	''' Dataset form of GetDataTableLikeSort.
 	''' </summary>
-	Friend Shared Function GetDataSetLikeSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDbiItemJob.clsDsiItemJob
+	Friend Shared Function GetDataSetLikeSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDsiItemJob
 		Try
 			Dim astrCriteria As New List(Of String)
 			Dim strSQL As String = "SELECT [ItemJobID], [InventoryRemoveID], [JobID], [InventoryRemoveQuantity], [InventoryRemoveJobNo], [SerialNumber], [ItemID], [InventoryID] FROM [iItemJob]"
@@ -412,7 +412,7 @@ Partial Friend NotInheritable Class clsDbiItemJob
 	''' <summary>
 	''' Returns the row whose ItemJobID matches in the typed dataset, or an empty iItemJob table.
 	''' </summary>
-	Friend Shared Function GetDataSet(ByVal scConnection As SqlClient.SqlConnection, ByVal guidItemJobID As Guid) As clsDbiItemJob.clsDsiItemJob
+	Friend Shared Function GetDataSet(ByVal scConnection As SqlClient.SqlConnection, ByVal guidItemJobID As Guid) As clsDsiItemJob
 		Try
 			' Setup the command
 			Dim strSQL As String = "SELECT [ItemJobID], [InventoryRemoveID], [JobID], [InventoryRemoveQuantity], [InventoryRemoveJobNo], [SerialNumber], [ItemID], [InventoryID] FROM [iItemJob] WHERE [ItemJobID] = @ItemJobID"
@@ -441,7 +441,7 @@ Partial Friend NotInheritable Class clsDbiItemJob
 	''' <summary>
 	''' Dataset lookup by ItemJobID with a sort order.
 	''' </summary>
-	Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal guidItemJobID As Guid) As clsDbiItemJob.clsDsiItemJob
+	Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal guidItemJobID As Guid) As clsDsiItemJob
 		Try
 			' Setup the command
 			EnsureSafeOrderBy(strOrderBy)
@@ -471,7 +471,7 @@ Partial Friend NotInheritable Class clsDbiItemJob
 	''' <summary>
 	''' Fetches the record by ItemJobID. A missing key gives an empty table, not Nothing.
 	''' </summary>
-	Friend Shared Function GetRecord(ByVal scConnection As SqlClient.SqlConnection, ByVal guidItemJobID As Guid) As clsDbiItemJob.clsDsiItemJob
+	Friend Shared Function GetRecord(ByVal scConnection As SqlClient.SqlConnection, ByVal guidItemJobID As Guid) As clsDsiItemJob
 		Try
 			' Setup the command
 			Dim strSQL As String = "SELECT [ItemJobID], [InventoryRemoveID], [JobID], [InventoryRemoveQuantity], [InventoryRemoveJobNo], [SerialNumber], [ItemID], [InventoryID] FROM [iItemJob] WHERE [ItemJobID] = @ItemJobID"
@@ -501,7 +501,7 @@ Partial Friend NotInheritable Class clsDbiItemJob
 	''' Fetches records matching every parameter by equality. More than one row can come back if the
 	''' criteria are not unique.
 	''' </summary>
-	Friend Shared Function GetRecord(ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDbiItemJob.clsDsiItemJob
+	Friend Shared Function GetRecord(ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDsiItemJob
 		Try
 			Dim astrCriteria As New List(Of String)
 			Dim strSQL As String = "SELECT [ItemJobID], [InventoryRemoveID], [JobID], [InventoryRemoveQuantity], [InventoryRemoveJobNo], [SerialNumber], [ItemID], [InventoryID] FROM [iItemJob]"

@@ -1,0 +1,442 @@
+Partial Friend NotInheritable Class clsDbiTempItem
+
+    '''<summary>
+    '''Represents the strongly named DataTable class.
+    '''</summary>
+    Friend Class clsDtiTempItem
+        Inherits Global.System.Data.TypedTableBase(Of clsDriTempItem)
+
+        Private m_dcTempItemID As Global.System.Data.DataColumn
+        Private m_dcQuantitySelected As Global.System.Data.DataColumn
+        Private m_dcInventoryItemTrackingID As Global.System.Data.DataColumn
+
+        Public Sub New()
+            MyBase.New()
+            Me.TableName = "iTempItem"
+            Me.BeginInit()
+            Me.InitClass()
+            Me.EndInit()
+        End Sub
+
+        Friend Sub New(ByVal table As Global.System.Data.DataTable)
+            MyBase.New()
+            Me.TableName = table.TableName
+            If (table.CaseSensitive <> table.DataSet.CaseSensitive) Then
+                Me.CaseSensitive = table.CaseSensitive
+            End If
+            If (table.Locale.ToString <> table.DataSet.Locale.ToString) Then
+                Me.Locale = table.Locale
+            End If
+            If (table.Namespace <> table.DataSet.Namespace) Then
+                Me.Namespace = table.Namespace
+            End If
+            Me.Prefix = table.Prefix
+            Me.MinimumCapacity = table.MinimumCapacity
+        End Sub
+
+        Protected Sub New(ByVal info As Global.System.Runtime.Serialization.SerializationInfo, ByVal context As Global.System.Runtime.Serialization.StreamingContext)
+            MyBase.New(info, context)
+            Me.InitVars()
+        End Sub
+
+        Public ReadOnly Property TempItemIDColumn() As Global.System.Data.DataColumn
+            Get
+                Return Me.m_dcTempItemID
+            End Get
+        End Property
+
+        Public ReadOnly Property QuantitySelectedColumn() As Global.System.Data.DataColumn
+            Get
+                Return Me.m_dcQuantitySelected
+            End Get
+        End Property
+
+        Public ReadOnly Property InventoryItemTrackingIDColumn() As Global.System.Data.DataColumn
+            Get
+                Return Me.m_dcInventoryItemTrackingID
+            End Get
+        End Property
+
+        Public ReadOnly Property Count() As Integer
+            Get
+                Return Me.Rows.Count
+            End Get
+        End Property
+
+        Default Public ReadOnly Property Item(ByVal index As Integer) As clsDriTempItem
+            Get
+                Return CType(Me.Rows(index), clsDriTempItem)
+            End Get
+        End Property
+
+        Public Event iTempItemRowChanging As iTempItemRowChangeEventHandler
+
+        Public Event iTempItemRowChanged As iTempItemRowChangeEventHandler
+
+        Public Event iTempItemRowDeleting As iTempItemRowChangeEventHandler
+
+        Public Event iTempItemRowDeleted As iTempItemRowChangeEventHandler
+
+        Public Overrides Function Clone() As Global.System.Data.DataTable
+            Dim cln As clsDtiTempItem = CType(MyBase.Clone, clsDtiTempItem)
+            cln.InitVars()
+            Return cln
+        End Function
+
+        Protected Overrides Function CreateInstance() As Global.System.Data.DataTable
+            Return New clsDtiTempItem
+        End Function
+
+        Friend Sub InitVars()
+            Me.m_dcTempItemID = MyBase.Columns("TempItemID")
+            Me.m_dcQuantitySelected = MyBase.Columns("QuantitySelected")
+            Me.m_dcInventoryItemTrackingID = MyBase.Columns("InventoryItemTrackingID")
+        End Sub
+
+        Private Sub InitClass()
+            Me.m_dcTempItemID = New Global.System.Data.DataColumn("TempItemID", GetType(Long), Nothing, Global.System.Data.MappingType.Element)
+            Me.m_dcTempItemID.AllowDBNull = False
+            MyBase.Columns.Add(Me.m_dcTempItemID)
+
+            Me.m_dcQuantitySelected = New Global.System.Data.DataColumn("QuantitySelected", GetType(Integer), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.m_dcQuantitySelected)
+
+            Me.m_dcInventoryItemTrackingID = New Global.System.Data.DataColumn("InventoryItemTrackingID", GetType(Long), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.m_dcInventoryItemTrackingID)
+        End Sub
+
+        Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
+            Return New clsDriTempItem(builder)
+        End Function
+
+        Protected Overrides Function GetRowType() As Global.System.Type
+            Return GetType(clsDriTempItem)
+        End Function
+
+        Protected Overrides Sub OnRowChanged(ByVal e As Global.System.Data.DataRowChangeEventArgs)
+            MyBase.OnRowChanged(e)
+            RaiseEvent iTempItemRowChanged(Me, New clsDtiTempItemRowChangeEventArgs(CType(e.Row, clsDriTempItem), e.Action))
+        End Sub
+
+        Protected Overrides Sub OnRowChanging(ByVal e As Global.System.Data.DataRowChangeEventArgs)
+            MyBase.OnRowChanging(e)
+            RaiseEvent iTempItemRowChanging(Me, New clsDtiTempItemRowChangeEventArgs(CType(e.Row, clsDriTempItem), e.Action))
+        End Sub
+
+        Protected Overrides Sub OnRowDeleted(ByVal e As Global.System.Data.DataRowChangeEventArgs)
+            MyBase.OnRowDeleted(e)
+            RaiseEvent iTempItemRowDeleted(Me, New clsDtiTempItemRowChangeEventArgs(CType(e.Row, clsDriTempItem), e.Action))
+        End Sub
+
+        Protected Overrides Sub OnRowDeleting(ByVal e As Global.System.Data.DataRowChangeEventArgs)
+            MyBase.OnRowDeleting(e)
+            RaiseEvent iTempItemRowDeleting(Me, New clsDtiTempItemRowChangeEventArgs(CType(e.Row, clsDriTempItem), e.Action))
+        End Sub
+
+        Public Delegate Sub iTempItemRowChangeEventHandler(ByVal sender As Object, ByVal e As clsDtiTempItemRowChangeEventArgs)
+
+    End Class
+
+    '''<summary>
+    '''Represents strongly named DataRow class.
+    '''</summary>
+    Friend Class clsDriTempItem
+        Inherits Global.System.Data.DataRow
+
+        Private m_dtiTempItem As clsDtiTempItem
+
+        Friend Sub New(ByVal rb As Global.System.Data.DataRowBuilder)
+            MyBase.New(rb)
+            Me.m_dtiTempItem = CType(Me.Table, clsDtiTempItem)
+        End Sub
+
+        Public Property TempItemID() As Long
+            Get
+                Return CType(Me(Me.m_dtiTempItem.TempItemIDColumn), Long)
+            End Get
+            Set(value As Long)
+                Me(Me.m_dtiTempItem.TempItemIDColumn) = value
+            End Set
+        End Property
+
+        Public Property QuantitySelected() As Integer
+            Get
+                Return CType(Me(Me.m_dtiTempItem.QuantitySelectedColumn), Integer)
+            End Get
+            Set(value As Integer)
+                Me(Me.m_dtiTempItem.QuantitySelectedColumn) = value
+            End Set
+        End Property
+
+        Public Property InventoryItemTrackingID() As Long
+            Get
+                Return CType(Me(Me.m_dtiTempItem.InventoryItemTrackingIDColumn), Long)
+            End Get
+            Set(value As Long)
+                Me(Me.m_dtiTempItem.InventoryItemTrackingIDColumn) = value
+            End Set
+        End Property
+
+    End Class
+
+    '''<summary>
+    '''Row event argument class
+    '''</summary>
+    Friend Class clsDtiTempItemRowChangeEventArgs
+        Inherits Global.System.EventArgs
+
+        Private eventRow As clsDriTempItem
+        Private eventAction As Global.System.Data.DataRowAction
+
+        Public Sub New(ByVal row As clsDriTempItem, ByVal action As Global.System.Data.DataRowAction)
+            MyBase.New()
+            Me.eventRow = row
+            Me.eventAction = action
+        End Sub
+
+        Public ReadOnly Property Row() As clsDriTempItem
+            Get
+                Return Me.eventRow
+            End Get
+        End Property
+
+        Public ReadOnly Property Action() As Global.System.Data.DataRowAction
+            Get
+                Return Me.eventAction
+            End Get
+        End Property
+
+    End Class
+
+End Class
+
+''' <summary>
+'''Represents a strongly typed in-memory cache of data.
+'''</summary>
+Friend Class clsDsiTempItem
+    Inherits Global.System.Data.DataSet
+
+    Private dtiTempItem As clsDbiTempItem.clsDtiTempItem
+
+    Private _schemaSerializationMode As Global.System.Data.SchemaSerializationMode = Global.System.Data.SchemaSerializationMode.IncludeSchema
+
+    <Global.System.Diagnostics.DebuggerStepThrough()> _
+    Public Sub New()
+        MyBase.New()
+        Me.BeginInit()
+        Me.InitClass()
+        Dim schemaChangedHandler As Global.System.ComponentModel.CollectionChangeEventHandler = AddressOf Me.SchemaChanged
+        AddHandler MyBase.Tables.CollectionChanged, schemaChangedHandler
+        AddHandler MyBase.Relations.CollectionChanged, schemaChangedHandler
+        Me.EndInit()
+    End Sub
+
+    <Global.System.Diagnostics.DebuggerStepThrough()> _
+    Protected Sub New(ByVal info As Global.System.Runtime.Serialization.SerializationInfo, ByVal context As Global.System.Runtime.Serialization.StreamingContext)
+        MyBase.New(info, context, False)
+        If (Me.IsBinarySerialized(info, context) = True) Then
+            Me.InitVars(False)
+            Dim schemaChangedHandler1 As Global.System.ComponentModel.CollectionChangeEventHandler = AddressOf Me.SchemaChanged
+            AddHandler Me.Tables.CollectionChanged, schemaChangedHandler1
+            AddHandler Me.Relations.CollectionChanged, schemaChangedHandler1
+            Return
+        End If
+        Dim strSchema As String = CType(info.GetValue("XmlSchema", GetType(String)), String)
+        If (Me.DetermineSchemaSerializationMode(info, context) = Global.System.Data.SchemaSerializationMode.IncludeSchema) Then
+            Dim ds As Global.System.Data.DataSet = New Global.System.Data.DataSet
+            ds.ReadXmlSchema(New Global.System.Xml.XmlTextReader(New Global.System.IO.StringReader(strSchema)))
+            If (Not (ds.Tables("iTempItem")) Is Nothing) Then
+                MyBase.Tables.Add(New clsDbiTempItem.clsDtiTempItem(ds.Tables("iTempItem")))
+            End If
+            Me.DataSetName = ds.DataSetName
+            Me.Prefix = ds.Prefix
+            Me.Namespace = ds.Namespace
+            Me.Locale = ds.Locale
+            Me.CaseSensitive = ds.CaseSensitive
+            Me.EnforceConstraints = ds.EnforceConstraints
+            Me.Merge(ds, False, Global.System.Data.MissingSchemaAction.Add)
+            Me.InitVars()
+        Else
+            Me.ReadXmlSchema(New Global.System.Xml.XmlTextReader(New Global.System.IO.StringReader(strSchema)))
+        End If
+        Me.GetSerializationData(info, context)
+        Dim schemaChangedHandler As Global.System.ComponentModel.CollectionChangeEventHandler = AddressOf Me.SchemaChanged
+        AddHandler MyBase.Tables.CollectionChanged, schemaChangedHandler
+        AddHandler Me.Relations.CollectionChanged, schemaChangedHandler
+    End Sub
+
+    <Global.System.ComponentModel.DesignerSerializationVisibility(Global.System.ComponentModel.DesignerSerializationVisibility.Content), _
+     Global.System.ComponentModel.Browsable(False)> _
+    Public ReadOnly Property iTempItem() As clsDbiTempItem.clsDtiTempItem
+        Get
+            Return Me.dtiTempItem
+        End Get
+    End Property
+
+    <Global.System.ComponentModel.DesignerSerializationVisibility(Global.System.ComponentModel.DesignerSerializationVisibility.Visible), _
+     Global.System.ComponentModel.Browsable(True)> _
+    Public Overrides Property SchemaSerializationMode() As Global.System.Data.SchemaSerializationMode
+        Get
+            Return Me._schemaSerializationMode
+        End Get
+        Set(value As Global.System.Data.SchemaSerializationMode)
+            Me._schemaSerializationMode = value
+        End Set
+    End Property
+
+    <Global.System.ComponentModel.DesignerSerializationVisibility(Global.System.ComponentModel.DesignerSerializationVisibility.Hidden)> _
+    Public Shadows ReadOnly Property Tables() As Global.System.Data.DataTableCollection
+        Get
+            Return MyBase.Tables
+        End Get
+    End Property
+
+    <Global.System.ComponentModel.DesignerSerializationVisibility(Global.System.ComponentModel.DesignerSerializationVisibility.Hidden)> _
+    Public Shadows ReadOnly Property Relations() As Global.System.Data.DataRelationCollection
+        Get
+            Return MyBase.Relations
+        End Get
+    End Property
+
+    <Global.System.Diagnostics.DebuggerStepThrough()> _
+    Protected Overrides Sub InitializeDerivedDataSet()
+        Me.BeginInit()
+        Me.InitClass()
+        Me.EndInit()
+    End Sub
+
+    <Global.System.Diagnostics.DebuggerStepThrough()> _
+    Public Overrides Function Clone() As Global.System.Data.DataSet
+        Dim cln As clsDsiTempItem = CType(MyBase.Clone, clsDsiTempItem)
+        cln.InitVars()
+        cln.SchemaSerializationMode = Me.SchemaSerializationMode
+        Return cln
+    End Function
+
+    <Global.System.Diagnostics.DebuggerStepThrough()> _
+    Protected Overrides Function ShouldSerializeTables() As Boolean
+        Return False
+    End Function
+
+    <Global.System.Diagnostics.DebuggerStepThrough()> _
+    Protected Overrides Function ShouldSerializeRelations() As Boolean
+        Return False
+    End Function
+
+    <Global.System.Diagnostics.DebuggerStepThrough()> _
+    Protected Overrides Sub ReadXmlSerializable(ByVal reader As Global.System.Xml.XmlReader)
+        If (Me.DetermineSchemaSerializationMode(reader) = Global.System.Data.SchemaSerializationMode.IncludeSchema) Then
+            Me.Reset()
+            Dim ds As Global.System.Data.DataSet = New Global.System.Data.DataSet
+            ds.ReadXml(reader)
+            If (Not (ds.Tables("iTempItem")) Is Nothing) Then
+                MyBase.Tables.Add(New clsDbiTempItem.clsDtiTempItem(ds.Tables("iTempItem")))
+            End If
+            Me.DataSetName = ds.DataSetName
+            Me.Prefix = ds.Prefix
+            Me.Namespace = ds.Namespace
+            Me.Locale = ds.Locale
+            Me.CaseSensitive = ds.CaseSensitive
+            Me.EnforceConstraints = ds.EnforceConstraints
+            Me.Merge(ds, False, Global.System.Data.MissingSchemaAction.Add)
+            Me.InitVars()
+        Else
+            Me.ReadXml(reader)
+            Me.InitVars()
+        End If
+    End Sub
+
+    <Global.System.Diagnostics.DebuggerStepThrough()> _
+    Protected Overrides Function GetSchemaSerializable() As Global.System.Xml.Schema.XmlSchema
+        Dim stream As Global.System.IO.MemoryStream = New Global.System.IO.MemoryStream
+        Me.WriteXmlSchema(New Global.System.Xml.XmlTextWriter(stream, Nothing))
+        stream.Position = 0
+        Return Global.System.Xml.Schema.XmlSchema.Read(New Global.System.Xml.XmlTextReader(stream), Nothing)
+    End Function
+
+    <Global.System.Diagnostics.DebuggerStepThrough()> _
+    Friend Overloads Sub InitVars()
+        Me.InitVars(True)
+    End Sub
+
+    <Global.System.Diagnostics.DebuggerStepThrough()> _
+    Friend Overloads Sub InitVars(ByVal initTable As Boolean)
+        Me.dtiTempItem = CType(MyBase.Tables("iTempItem"), clsDbiTempItem.clsDtiTempItem)
+        If (initTable = True) Then
+            If (Not (Me.dtiTempItem) Is Nothing) Then
+                Me.dtiTempItem.InitVars()
+            End If
+        End If
+    End Sub
+
+    <Global.System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitClass()
+        Me.DataSetName = "iTempItem"
+        Me.Prefix = ""
+        Me.Namespace = "http://tempuri.org/iTempItem.xsd"
+        Me.EnforceConstraints = True
+        Me.SchemaSerializationMode = Global.System.Data.SchemaSerializationMode.IncludeSchema
+        Me.dtiTempItem = New clsDbiTempItem.clsDtiTempItem
+        MyBase.Tables.Add(Me.dtiTempItem)
+    End Sub
+
+    <Global.System.Diagnostics.DebuggerStepThrough()> _
+    Private Function ShouldSerializeiTempItem() As Boolean
+        Return False
+    End Function
+
+    <Global.System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub SchemaChanged(ByVal sender As Object, ByVal e As Global.System.ComponentModel.CollectionChangeEventArgs)
+        If (e.Action = Global.System.ComponentModel.CollectionChangeAction.Remove) Then
+            Me.InitVars()
+        End If
+    End Sub
+
+    <Global.System.Diagnostics.DebuggerStepThrough()> _
+    Public Shared Function GetTypedDataSetSchema(ByVal xs As Global.System.Xml.Schema.XmlSchemaSet) As Global.System.Xml.Schema.XmlSchemaComplexType
+        Dim ds As clsDsiTempItem = New clsDsiTempItem
+        Dim type As Global.System.Xml.Schema.XmlSchemaComplexType = New Global.System.Xml.Schema.XmlSchemaComplexType
+        Dim sequence As Global.System.Xml.Schema.XmlSchemaSequence = New Global.System.Xml.Schema.XmlSchemaSequence
+        Dim any As Global.System.Xml.Schema.XmlSchemaAny = New Global.System.Xml.Schema.XmlSchemaAny
+        any.Namespace = ds.Namespace
+        sequence.Items.Add(any)
+        type.Particle = sequence
+        Dim dsSchema As Global.System.Xml.Schema.XmlSchema = ds.GetSchemaSerializable
+        If xs.Contains(dsSchema.TargetNamespace) Then
+            Dim s1 As Global.System.IO.MemoryStream = New Global.System.IO.MemoryStream
+            Dim s2 As Global.System.IO.MemoryStream = New Global.System.IO.MemoryStream
+            Try
+                Dim schema As Global.System.Xml.Schema.XmlSchema = Nothing
+                dsSchema.Write(s1)
+                Dim schemas As Global.System.Collections.IEnumerator = xs.Schemas(dsSchema.TargetNamespace).GetEnumerator
+                Do While schemas.MoveNext
+                    schema = CType(schemas.Current, Global.System.Xml.Schema.XmlSchema)
+                    s2.SetLength(0)
+                    schema.Write(s2)
+                    If (s1.Length = s2.Length) Then
+                        s1.Position = 0
+                        s2.Position = 0
+                        Do While ((s1.Position <> s1.Length) _
+                                    AndAlso (s1.ReadByte = s2.ReadByte))
+                        Loop
+                        If (s1.Position = s1.Length) Then
+                            Return type
+                        End If
+                    End If
+                Loop
+            Finally
+                If (Not (s1) Is Nothing) Then
+                    s1.Close()
+                End If
+                If (Not (s2) Is Nothing) Then
+                    s2.Close()
+                End If
+            End Try
+        End If
+        xs.Add(dsSchema)
+        Return type
+    End Function
+
+    Public Delegate Sub iTempItemRowChangeEventHandler(ByVal sender As Object, ByVal e As clsDbiTempItem.clsDtiTempItemRowChangeEventArgs)
+
+End Class
