@@ -4,7 +4,7 @@
 ''' </summary>
 Public Module ApplicationVariables
 
-    Public gConnectionString As String
+    Public Property gConnectionString As String
     Public gApplicationFolderName As String = "CyrofenInventoryManager"
     Public g_strMachine As String = Environment.MachineName
 
