@@ -195,7 +195,8 @@ CREATE TABLE [iInventoryReceive] (
     [InventoryReceivePONumber] NVARCHAR(255) NULL,
     [InventoryReceiveSupplier] NVARCHAR(255) NULL,
     [InventoryReceiveCustomer] NVARCHAR(255) NULL,
-    [InventoryReceiveNote] NVARCHAR(MAX) NULL
+    [InventoryReceiveNote] NVARCHAR(MAX) NULL,
+    [InventoryReceiveIsPrinted] BIT NULL
 )
 GO
 

@@ -212,7 +212,7 @@ INNER JOIN xCompanies ON xContacts.CompanyID = xCompanies.CompanyID
 LEFT JOIN xCompanyTypes ON xCompanies.CompanyTypeID = xCompanyTypes.CompanyTypeID
 GO
 
--- Employees: the contacts of the internal company. Filters: ContactFirstName, ContactLastName.
+-- Employees: the contacts of the Employee companies (the staff). Filters: ContactFirstName, ContactLastName.
 -- Column 0 is the key.
 CREATE VIEW [vwEmployeeFilterByName] AS
 SELECT xContacts.ContactID, xContacts.ContactFirstName, xContacts.ContactLastName, xContacts.ContactCode,
@@ -220,7 +220,7 @@ SELECT xContacts.ContactID, xContacts.ContactFirstName, xContacts.ContactLastNam
 FROM xContacts
 INNER JOIN xCompanies ON xContacts.CompanyID = xCompanies.CompanyID
 INNER JOIN xCompanyTypes ON xCompanies.CompanyTypeID = xCompanyTypes.CompanyTypeID
-WHERE xCompanyTypes.CompanyTypeName = 'Internal'
+WHERE xCompanyTypes.CompanyTypeName = 'Employee'
 GO
 
 -- Filters: LicenseKey, LicenseValue.

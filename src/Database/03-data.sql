@@ -1,4 +1,5 @@
--- The rows the program needs before its first screen: the internal company with its first user
+-- The rows the program needs before its first screen: the internal company, the staff (an Employee
+-- company) with the first user
 -- (admin / admin) and privilege, the lookups the code finds by name, the records the xDefaults keys
 -- point at (read by frmMainParent.SetDefaultValues), and the privilege's menus. A fresh database
 -- numbers each identity from 1, so the IDs below are those of the rows inserted here.
@@ -7,10 +8,13 @@ INSERT INTO [xCompanyTypes] ([CompanyTypeName], [CompanyTypeShow]) VALUES (N'Int
 INSERT INTO [xCompanyTypes] ([CompanyTypeName], [CompanyTypeShow]) VALUES (N'Customer', 1);
 INSERT INTO [xCompanyTypes] ([CompanyTypeName], [CompanyTypeShow]) VALUES (N'Supplier', 1);
 INSERT INTO [xCompanyTypes] ([CompanyTypeName], [CompanyTypeShow]) VALUES (N'Manufacturer', 1);
+INSERT INTO [xCompanyTypes] ([CompanyTypeName], [CompanyTypeShow]) VALUES (N'Employee', 1);
 GO
 
 INSERT INTO [xCompanies] ([CompanyCode], [CompanyName], [CompanyABN], [CompanyDate], [CompanyIsActive], [CompanyNote], [CompanyTypeID], [CompanyWebsite])
 VALUES (N'INTERNAL', N'Internal Company', N'', GETDATE(), 1, N'', 1, N'');
+INSERT INTO [xCompanies] ([CompanyCode], [CompanyName], [CompanyABN], [CompanyDate], [CompanyIsActive], [CompanyNote], [CompanyTypeID], [CompanyWebsite])
+VALUES (N'STAFF', N'Staff', N'', GETDATE(), 1, N'', 5, N'');
 GO
 
 INSERT INTO [xSalutation] ([SalutationName]) VALUES (N'Mr');
@@ -19,7 +23,7 @@ INSERT INTO [xPrivileges] ([PrivilegeLevel], [PrivilegeDescription], [PrivilegeI
 GO
 
 INSERT INTO [xContacts] ([ContactCode], [ContactPosition], [ContactFirstName], [ContactLastName], [ContactInitials], [ContactIsActive], [SalutationID], [CompanyID], [DepartmentID])
-VALUES (N'ADMIN', N'Administrator', N'Admin', N'User', N'AU', 1, 1, 1, 1);
+VALUES (N'ADMIN', N'Administrator', N'Admin', N'User', N'AU', 1, 1, 2, 1);
 GO
 
 INSERT INTO [xUsers] ([UserName], [UserPassword], [UserIsActive], [PrivilegeID], [ContactID]) VALUES (N'admin', N'admin', 1, 1, 1);

@@ -1,0 +1,42 @@
+Partial Friend NotInheritable Class clsDbxUsers
+
+    Private Shared Function BizScalar(ByVal strSQL As String, ByVal ParamArray aobjParams() As Object) As Object
+        Using cnn As New SqlClient.SqlConnection(gConnectionString)
+            Dim cmd As New SqlClient.SqlCommand(strSQL, cnn)
+            For i As Integer = 0 To aobjParams.Length - 2 Step 2
+                cmd.Parameters.AddWithValue(CStr(aobjParams(i)), aobjParams(i + 1))
+            Next
+            cnn.Open()
+            BizScalar = cmd.ExecuteScalar()
+            cnn.Close()
+        End Using
+        If BizScalar Is DBNull.Value Then BizScalar = Nothing
+    End Function
+
+    ''' <summary>
+    ''' The user's privilege, or 0 when the user is unknown.
+    ''' </summary>
+    Friend Shared Function GetPrivilegeID(ByVal lngUserID As Long) As Long
+        Dim objValue As Object = BizScalar("SELECT PrivilegeID FROM xUsers WHERE (UserID = @UserID)", "@UserID", lngUserID)
+        If objValue Is Nothing Then Return 0
+        Return CLng(objValue)
+    End Function
+
+    ''' <summary>
+    ''' The user's name, or "" when the user is unknown.
+    ''' </summary>
+    Friend Shared Function GetName(ByVal lngUserID As Long) As String
+        Dim objValue As Object = BizScalar("SELECT UserName FROM xUsers WHERE (UserID = @UserID)", "@UserID", lngUserID)
+        If objValue Is Nothing Then Return ""
+        Return CStr(objValue)
+    End Function
+
+    ''' <summary>
+    ''' True when a user with this name and password exists.
+    ''' </summary>
+    Friend Shared Function CheckUserNameAndPassword(ByVal strUserName As String, ByVal strPassword As String) As Boolean
+        Return BizScalar("SELECT UserID FROM xUsers WHERE (UserName = @UserName) AND (UserPassword = @UserPassword)", _
+            "@UserName", strUserName, "@UserPassword", strPassword) IsNot Nothing
+    End Function
+
+End Class
