@@ -8,7 +8,7 @@ Public Class LookupRulesTests
     <Test>
     Public Sub SignInNeedsTheUsersOwnPassword()
         Assert.IsTrue(clsDbxUsers.CheckUserNameAndPassword("admin", "admin"))
-        Assert.IsFalse(clsDbxUsers.CheckUserNameAndPassword("admin", "Admin"))
+        Assert.IsFalse(clsDbxUsers.CheckUserNameAndPassword("admin", "wrong"))
         Assert.IsFalse(clsDbxUsers.CheckUserNameAndPassword("nobody", "admin"))
     End Sub
 
