@@ -594,7 +594,7 @@ Partial Public Class clsDatabaseFunctions
                     ' current culture. A value that does not parse throws and ends the loop, and
                     ' the rows imported before it are still returned.
                     dteOccurs = CDate(row("MaintenanceOccursDescription"))
-                    lngResult = DateTime.Compare(dteOccurs, DateTime.Now)
+                    lngResult = Date.Compare(dteOccurs, Date.Now)
                     ' Compare gives zero or less when the scheduled time is at or before now, so
                     ' only due or overdue rows are kept. Now carries the time of day, so a date of
                     ' today at 00:00 counts as due all day.

@@ -35,7 +35,7 @@ Partial Friend NotInheritable Class clsDbiStockTakeLevel
 
       Dim strSQL As String = "INSERT INTO [iStockTakeLevel] ([InventoryID], [StockTakeLevelPrevious], [StockTakeLevelCurrent], [StockTakeLevelDateStamp]) VALUES (@InventoryID, @StockTakeLevelPrevious, @StockTakeLevelCurrent, @StockTakeLevelDateStamp)"
 
-      Using scConnection As New SqlConnection(ApplicationVariables.gConnectionString())
+      Using scConnection As New SqlConnection(ApplicationVariables.gConnectionString)
         scConnection.Open()
 
         ' create a command object and assign the text to it
@@ -112,7 +112,7 @@ Partial Friend NotInheritable Class clsDbiStockTakeLevel
 
       Dim strSQL As String = "INSERT INTO [iStockTakeLevel] ([StockTakeLevelID], [InventoryID], [StockTakeLevelPrevious], [StockTakeLevelCurrent], [StockTakeLevelDateStamp]) VALUES (@StockTakeLevelID, @InventoryID, @StockTakeLevelPrevious, @StockTakeLevelCurrent, @StockTakeLevelDateStamp)"
 
-      Using scConnection As New SqlConnection(ApplicationVariables.gConnectionString())
+      Using scConnection As New SqlConnection(ApplicationVariables.gConnectionString)
         scConnection.Open()
 
         ' create a command object and assign the text to it
@@ -448,7 +448,7 @@ Partial Friend NotInheritable Class clsDbiStockTakeLevel
 
       Dim strSQL As String = "UPDATE [iStockTakeLevel] SET [InventoryID] = @InventoryID, [StockTakeLevelPrevious] = @StockTakeLevelPrevious, [StockTakeLevelCurrent] = @StockTakeLevelCurrent, [StockTakeLevelDateStamp] = @StockTakeLevelDateStamp WHERE [StockTakeLevelID] = @StockTakeLevelID"
 
-      Using scConnection As New SqlConnection(ApplicationVariables.gConnectionString())
+      Using scConnection As New SqlConnection(ApplicationVariables.gConnectionString)
         scConnection.Open()
 
         ' create a command object and assign the text to it
@@ -523,7 +523,7 @@ Partial Friend NotInheritable Class clsDbiStockTakeLevel
            String.Join(", ", astrAssignments.ToArray()) & _
            " WHERE [StockTakeLevelID] = @StockTakeLevelID"
 
-      Using scConnection As New SqlConnection(ApplicationVariables.gConnectionString())
+      Using scConnection As New SqlConnection(ApplicationVariables.gConnectionString)
         scConnection.Open()
 
         ' create a command object and assign the text to it
@@ -844,7 +844,7 @@ Partial Friend NotInheritable Class clsDbiStockTakeLevel
       Const strSQL As String = _
         "SELECT [StockTakeLevelID], [InventoryID], [StockTakeLevelPrevious], [StockTakeLevelCurrent], [StockTakeLevelDateStamp] FROM [iStockTakeLevel]"
 
-      Using scConnection As New SqlConnection(ApplicationVariables.gConnectionString())
+      Using scConnection As New SqlConnection(ApplicationVariables.gConnectionString)
         scConnection.Open()
 
         ' create a command object and assign the text to it

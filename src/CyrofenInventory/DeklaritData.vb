@@ -45,7 +45,7 @@ Namespace CyrofenInventory
     End Class
 
     ''' <summary>
-    ''' The DataSet of one table or view. Fill and Update of its adapter work on Tables(0).
+    ''' The DataSet of one table. Fill and Update of its adapter work on Tables(0).
     ''' </summary>
     Public Class DeklaritDataSet
         Inherits DataSet
@@ -57,6 +57,18 @@ Namespace CyrofenInventory
     End Class
 
     ''' <summary>
+    ''' The DataSet of a view: one empty table named after the view (the class name without
+    ''' "DataSet"), there before Fill, as some callers set its DefaultView first.
+    ''' </summary>
+    Public Class DeklaritViewDataSet
+        Inherits DataSet
+
+        Public Sub New()
+            Tables.Add(Me.GetType().Name.Replace("DataSet", ""))
+        End Sub
+    End Class
+
+    ''' <summary>
     ''' A row of a typed entity table; its properties read and write the column of their name.
     ''' </summary>
     Public Class DeklaritRow
@@ -65,18 +77,22 @@ Namespace CyrofenInventory
         Protected Friend Sub New(ByVal rb As DataRowBuilder)
             MyBase.New(rb)
         End Sub
+
+        ''' <summary>Nothing is stored as DBNull.</summary>
+        Protected Sub SetField(ByVal strColumn As String, ByVal value As Object)
+            Me(strColumn) = If(value, DBNull.Value)
+        End Sub
     End Class
 
     ''' <summary>
     ''' The typed table of an entity whose rows the callers add or change: the columns come from
-    ''' the database the first time, and Add...Row takes the values in column order, the identity
-    ''' column left out.
+    ''' the database, and Add...Row takes the values of the columns its entity names, in that
+    ''' order (the generated order, which is not always the table's).
     ''' </summary>
     Public Class DeklaritDataTable(Of TRow As DataRow)
         Inherits TypedTableBase(Of TRow)
 
-        ''' <param name="strIdentity">The identity column, if the table has one.</param>
-        Public Sub New(ByVal strTableName As String, Optional ByVal strIdentity As String = Nothing)
+        Public Sub New(ByVal strTableName As String)
             MyBase.New()
             TableName = strTableName
             Using scConnection As New SqlConnection(gConnectionString)
@@ -84,7 +100,6 @@ Namespace CyrofenInventory
                     sda.Fill(Me)
                 End Using
             End Using
-            If strIdentity IsNot Nothing Then Columns(strIdentity).AutoIncrement = True
         End Sub
 
         Default Public ReadOnly Property Item(ByVal index As Integer) As TRow
@@ -93,14 +108,12 @@ Namespace CyrofenInventory
             End Get
         End Property
 
-        Protected Function AddRowOf(ByVal values() As Object) As TRow
+        ''' <param name="strColumns">Comma-separated columns the values go into.</param>
+        Protected Function AddRowOf(ByVal strColumns As String, ByVal values() As Object) As TRow
             Dim row As TRow = CType(NewRow(), TRow)
-            Dim i As Integer = 0
-            For Each dc As DataColumn In Columns
-                If Not dc.AutoIncrement Then
-                    row(dc) = If(values(i) Is Nothing, DBNull.Value, values(i))
-                    i += 1
-                End If
+            Dim astrColumns() As String = strColumns.Split(","c)
+            For i As Integer = 0 To values.Length - 1
+                row(astrColumns(i)) = If(values(i), DBNull.Value)
             Next
             Rows.Add(row)
             Return row
@@ -129,7 +142,9 @@ Namespace CyrofenInventory
         ''' <param name="strFilter">The WHERE conditions Fill's values go into, @p0, @p1 ... in order,
         ''' for example "CompanyCode = @p0". Several forms are separated by "|", chosen by the count
         ''' of values.</param>
-        ''' <param name="strKeys">Comma-separated key columns that Update's UPDATE and DELETE find a row by.</param>
+        ''' <param name="strKeys">Comma-separated key columns that Update's UPDATE and DELETE find a
+        ''' row by. A single key that an added row leaves empty is the identity, read back after the
+        ''' INSERT.</param>
         Public Sub New(ByVal strSource As String, ByVal strFilter As String, Optional ByVal strKeys As String = Nothing)
             m_strSource = strSource
             m_astrFilter = strFilter.Split("|"c)
@@ -153,7 +168,7 @@ Namespace CyrofenInventory
             Dim scConnection As SqlConnection = Nothing
             Using scCommand As SqlCommand = NewCommand(strSql, scConnection)
                 For i As Integer = 0 To avalues.Length - 1
-                    scCommand.Parameters.AddWithValue("@p" & i, avalues(i))
+                    scCommand.Parameters.AddWithValue("@p" & i, If(avalues(i), DBNull.Value))
                 Next
                 Using sda As New SqlDataAdapter(scCommand)
                     Fill = sda.Fill(ds, TableOf(ds).TableName)
@@ -167,6 +182,10 @@ Namespace CyrofenInventory
             Return ds.Tables(0)
         End Function
 
+        ''' <summary>
+        ''' An INSERT names only the columns that hold a value, so the others take their defaults;
+        ''' an UPDATE sets every column but the keys.
+        ''' </summary>
         Public Function Update(ByVal ds As DataSet) As Integer
             Dim dt As DataTable = TableOf(ds)
             Dim count As Integer = 0
@@ -176,31 +195,30 @@ Namespace CyrofenInventory
                     If scConnection IsNot Nothing Then scConnection.Open()
                     Dim astrSet As New List(Of String)
                     Dim astrWhere As New List(Of String)
-                    Dim identity As DataColumn = Nothing
                     For Each dc As DataColumn In dt.Columns
-                        If dc.AutoIncrement Then identity = dc
-                        If row.RowState <> DataRowState.Added AndAlso Array.IndexOf(m_astrKeys, dc.ColumnName) >= 0 Then
+                        Dim blnKey As Boolean = m_astrKeys IsNot Nothing AndAlso Array.Exists(m_astrKeys, Function(k) String.Equals(k, dc.ColumnName, StringComparison.OrdinalIgnoreCase))
+                        If row.RowState <> DataRowState.Added AndAlso blnKey Then
                             astrWhere.Add("[" & dc.ColumnName & "] = @k" & dc.Ordinal)
                             scCommand.Parameters.AddWithValue("@k" & dc.Ordinal, row(dc, DataRowVersion.Original))
                         End If
-                        If row.RowState <> DataRowState.Deleted AndAlso Not dc.AutoIncrement Then
-                            astrSet.Add("[" & dc.ColumnName & "]")
+                        If (row.RowState = DataRowState.Added AndAlso Not row.IsNull(dc)) OrElse _
+                           (row.RowState = DataRowState.Modified AndAlso Not blnKey) Then
+                            astrSet.Add(dc.ColumnName)
                             scCommand.Parameters.AddWithValue("@v" & dc.Ordinal, row(dc))
                         End If
                     Next
                     Select Case row.RowState
                         Case DataRowState.Added
-                            scCommand.CommandText = "INSERT INTO [" & m_strSource & "] (" & String.Join(", ", astrSet) & ") VALUES (" & _
-                                String.Join(", ", astrSet.ConvertAll(Function(s) "@v" & dt.Columns(s.Trim("["c, "]"c)).Ordinal)) & ")"
+                            scCommand.CommandText = "INSERT INTO [" & m_strSource & "] ([" & String.Join("], [", astrSet) & "]) VALUES (" & _
+                                String.Join(", ", astrSet.ConvertAll(Function(s) "@v" & dt.Columns(s).Ordinal)) & ")"
                             count += scCommand.ExecuteNonQuery()
-                            If identity IsNot Nothing Then
+                            If m_astrKeys IsNot Nothing AndAlso m_astrKeys.Length = 1 AndAlso row.IsNull(m_astrKeys(0)) Then
                                 scCommand.CommandText = "SELECT @@IDENTITY"
-                                identity.ReadOnly = False
-                                row(identity) = scCommand.ExecuteScalar()
+                                row(m_astrKeys(0)) = scCommand.ExecuteScalar()
                             End If
                         Case DataRowState.Modified
                             scCommand.CommandText = "UPDATE [" & m_strSource & "] SET " & _
-                                String.Join(", ", astrSet.ConvertAll(Function(s) s & " = @v" & dt.Columns(s.Trim("["c, "]"c)).Ordinal)) & _
+                                String.Join(", ", astrSet.ConvertAll(Function(s) "[" & s & "] = @v" & dt.Columns(s).Ordinal)) & _
                                 " WHERE " & String.Join(" AND ", astrWhere)
                             count += scCommand.ExecuteNonQuery()
                         Case DataRowState.Deleted

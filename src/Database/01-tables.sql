@@ -448,7 +448,7 @@ CREATE TABLE [iLocation] (
     [LocationID] BIGINT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     [SiteID] BIGINT NULL,
     [LocationName] NVARCHAR(255) NULL,
-    [LocationIsActive] BIT NULL
+    [LocationIsActive] BIT NULL DEFAULT 1
 )
 GO
 
@@ -1054,7 +1054,7 @@ CREATE TABLE [xPrivileges] (
     [PrivilegeID] BIGINT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     [PrivilegeLevel] INT NULL,
     [PrivilegeDescription] NVARCHAR(255) NULL,
-    [PrivilegeIsActive] BIT NULL
+    [PrivilegeIsActive] BIT NULL DEFAULT 1
 )
 GO
 
