@@ -15,7 +15,7 @@ Module mdlConfig
                 System.IO.File.Copy(strSettingsFileName, Application.StartupPath & "\" & System.IO.Path.GetFileName(strSettingsFileName), True)
                 str = GetNodeValueFromXML("configuration/appSettings", strSettingsFileName)
             End If
-            If Not ConnectToDatabase(str) Or str.Length = 0 Then
+            If str.Length = 0 OrElse Not ConnectToDatabase(str) Then
                 blnSuccessful = False
             Else
                 gConnectionString = str
