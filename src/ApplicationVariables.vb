@@ -14,6 +14,7 @@ Public Module ApplicationVariables
     Public gTaxID, gAssemblyKitID, gPOItemID, gPrivilegeID, gSalutationID, gID, gDefaultID, gEmployeeID As Long
     Public gCustomerID, gCompanyTypeID, gJobItemID As Long
     Public g_lngPrivilegeID, g_lngLocationID, g_lngSiteID, g_lngContactID, g_lngCardRecordID As Long
+    Public tempInventoryID, tempInventoryItemTrackingID As Long ' the tracking row frmMoveInventory hands to frmMoveQuantity
 
     Public gRptFileName, gItemNo, gContact, gCategory, gCategoryNo, gInactive, gDescription, gItemAltNo, gType As String
     Public gCompanyType, gPurchaseOrderNumber, gPoNumber, gFullName, gConfigurationKey, gScanner As String
@@ -32,5 +33,15 @@ Public Module ApplicationVariables
     Public g_blnPicking, g_blnShowExit, g_blnMyobEnable, g_blnCheckOutDate, gpCenterCon As Boolean
     Public g_guidRequestPickingKey, g_guidJobTaskID As Guid
     Public g_bytItemPicture As Byte()
+
+    ' The handheld, reached through ActiveSync.
+    Public x_rapi As New OpenNETCF.Desktop.Communication.RAPI
+    Public x_Activesync As OpenNETCF.Desktop.Communication.ActiveSync
+    Public synchronised As connStatus
+    Public Enum connStatus
+        Connected
+        NewConnection
+        JustDisconnected
+    End Enum
 
 End Module

@@ -17,8 +17,9 @@ Public Class mdlGeneralBartender
         Dim strDataPath As String = clsAppconfigSettings.ReadSetting(If(blnJobLabel, "csvJobLabelPath", "csvLabelPath"))
         If String.IsNullOrEmpty(strDataPath) Then strDataPath = If(blnJobLabel, "c:\Labels\csvJobLabel.csv", "c:\labels\csvLabel.csv")
 
-        ' /F label file, /D data file, /P print, /X close BarTender when done.
-        m_prcBartender = Process.Start(New ProcessStartInfo(g_strBartenderExecutable, "/F=""" & strLabelPath & """ /D=""" & strDataPath & """ /P /X") With {.UseShellExecute = False})
+        ' /F label file, /D data file, /P print, /X close BarTender when done. A relative BartenderPath is in the
+        ' program's folder.
+        m_prcBartender = Process.Start(New ProcessStartInfo(IO.Path.Combine(Application.StartupPath, g_strBartenderExecutable), "/F=""" & strLabelPath & """ /D=""" & strDataPath & """ /P /X") With {.UseShellExecute = False})
     End Sub
 
     ''' <summary>
@@ -28,7 +29,11 @@ Public Class mdlGeneralBartender
         If m_prcBartender IsNot Nothing AndAlso Not m_prcBartender.WaitForExit(30000) Then m_prcBartender.Kill()
     End Sub
 
+    ''' <summary>
+    ''' A relative path found in the program's folder is taken from there; otherwise the user is asked.
+    ''' </summary>
     Public Function FindBartenderPath(ByVal strPath As String) As String
+        If Not String.IsNullOrEmpty(strPath) AndAlso IO.File.Exists(IO.Path.Combine(Application.StartupPath, strPath)) Then Return IO.Path.Combine(Application.StartupPath, strPath)
         Return FindFile("Select BarTender", strPath, "BarTender (bartend.exe)|bartend.exe|Programs (*.exe)|*.exe", "BartenderPath")
     End Function
 
