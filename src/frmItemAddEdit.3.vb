@@ -68,7 +68,8 @@ Partial Public Class frmItemAddEdit
                                     Dim myAnswer As DialogResult
                                     myAnswer = MessageBox.Show("No default location set. Set default location to auto insert inventory. " & "Do you want to set default location?", "Insert Inventory", MessageBoxButtons.YesNo, MessageBoxIcon.Information)
                                     If myAnswer = System.Windows.Forms.DialogResult.Yes Then
-                                        Dim frmDefault1 As New frmDefault()
+                                        gDefaultID = 0
+                                        Dim frmDefault1 As New frmDefaultEdit()
                                         frmDefault1.ShowDialog()
                                     End If
                                 End If

@@ -255,7 +255,11 @@ Public Class frmItemsView
     End Sub
 
     Private Sub dg_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles dg.DoubleClick
-
+        If dg.ActiveRow Is Nothing Then Exit Sub
+        gItemID = CLng(dg.ActiveRow.Cells(0).Value)
+        Dim frm As New frmItemAddEdit
+        frm.ShowDialog()
+        PopulateDG(txtItemNo.Text, cmbCategory.Text, cmbItemType.Text, txtAltNo.Text, txtDescription.Text, txtCategoryNo.Text, chkInactive.Checked)
     End Sub
 
     Private Sub dg_InitializeLayout(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs) Handles dg.InitializeLayout

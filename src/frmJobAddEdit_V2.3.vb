@@ -276,7 +276,7 @@ Partial Public Class frmJobAddEdit_V2
                             InvoiceText = Replace(InvoiceText, vbCrLf, ":")
                             InvoiceText = Replace(InvoiceText, vbCr, ":")
 
-                            Dim InvoiceForm As New frmJobInvoice(txtCustomer.Text, txtQuotePrice.Value, txtOrderNumber.Text, InvoiceText, txtJobNumber.Text)
+                            Dim InvoiceForm As New frmPartialInvoice(txtCustomer.Text, txtQuotePrice.Value, txtJobNumber.Text, InvoiceText)
                             InvoiceForm.ShowDialog()
                         Else
                             Save()
@@ -295,7 +295,7 @@ Partial Public Class frmJobAddEdit_V2
                         m_guidCopyTaskID = clsDbiTask.Copy(ApplicationVariables.g_guidJobTaskID, ApplicationVariables.gJobID)
                         PopulatedgTasks()
                     Case "Request Pick"
-                        Dim objfrmJobRequestPickView As New frmJobRequestPickView
+                        Dim objfrmJobRequestPickView As New frmJobRequestPick(Nothing)
                         objfrmJobRequestPickView.ShowDialog()
                     Case "Pick List"
                         Dim objfrmJobPickList As New frmJobPickList(False)

@@ -108,7 +108,7 @@ Public Class frmJobRequestPickWarning
     End Sub
 
 
-    Private Sub btnSearch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnSearch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSearch.Click
         PopulateDG()
     End Sub
 
@@ -131,7 +131,7 @@ Public Class frmJobRequestPickWarning
                     ' A job number of SALE, in any letter case, opens the remove-items screen
                     ' instead of the job pick list.
                     If UCase(ApplicationVariables.g_strJobNumber) = "SALE" Then
-                        Dim frm As frmRemoveItems = New frmRemoveItems()
+                        Dim frm As frmUserRemoveItems = New frmUserRemoveItems()
                         frm.ShowDialog()
                     Else
                         Dim frm As frmJobPickList = New frmJobPickList(True)

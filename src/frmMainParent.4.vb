@@ -40,8 +40,28 @@ Partial Public Class frmMainParent
 
 
     Public Sub SetPrivilegeView()
+        Try
+            Dim strFormMenuChild As String
+            Dim strFormMenuParent As String
+            Dim dtsTemplate As DataSet
+            g_lngPrivilegeID = clsDbxUsers.GetPrivilegeID(gUserID)
+            ' The rows of xFormMenu for this form and the user's privilege show or hide the
+            ' explorer-bar groups (by key) and their items (by key).
+            dtsTemplate = clsDbxFormMenu.GetDataSet(New SqlParameter("@FormMenuName", CStr(Me.Name)), _
+                                                    New SqlParameter("@PrivilegeID", g_lngPrivilegeID), _
+                                                    New SqlParameter("@FormMenuIsActive", True))
+            For intX As Integer = 0 To dtsTemplate.Tables(0).Rows.Count - 1
+                strFormMenuParent = CStr(dtsTemplate.Tables(0).Rows(intX).Item("FormMenuParent"))
+                strFormMenuChild = CStr(dtsTemplate.Tables(0).Rows(intX).Item("FormMenuChild"))
+                UltraExplorerBar1.Groups(strFormMenuParent).Enabled = CBool(dtsTemplate.Tables(0).Rows(intX).Item("FormMenuParentEnable"))
+                UltraExplorerBar1.Groups(strFormMenuParent).Visible = CBool(dtsTemplate.Tables(0).Rows(intX).Item("FormMenuParentVisible"))
+                If Not String.IsNullOrEmpty(strFormMenuChild) Then
+                    UltraExplorerBar1.Groups(strFormMenuParent).Items(strFormMenuChild).Visible = CBool(dtsTemplate.Tables(0).Rows(intX).Item("FormMenuChildVisible"))
+                End If
+            Next
+        Catch ex As Exception
 
-
+        End Try
     End Sub
 
     ' This procedure is called when the form loads. It simply reads 
@@ -156,13 +176,14 @@ Partial Public Class frmMainParent
 
     Public Sub LoadInitialForm()
 
-        ' Create a new MDI child form. 
+        ' Create a new child form. 
         frm = New frmInventoryView(Me)
 
-        ' Set the Parent Form of the Child window. 
-        frm.MdiParent = Me
-        ' This puts the child inside the right-hand panel of the split container instead of the
-        ' MDI client area. It has to come after MdiParent is set.
+        ' A form sits in a panel only as a control that is not top-level (an MDI child belongs in
+        ' the MDI client area).
+        frm.TopLevel = False
+        ' This puts the child inside the right-hand panel of the split container. It has to come
+        ' after TopLevel is turned off.
         frm.Parent = Me.SplitContainer1.Panel2
 
         ' Display the new form. 
@@ -175,31 +196,32 @@ Partial Public Class frmMainParent
     End Sub
 
 
-    Private Sub LogOutToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub LogOutToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LogOutToolStripMenuItem1.Click, LogoutToolStripMenuItem.Click
         ' This exits and starts a new instance, so FormClosing still runs and the configuration is
         ' still backed up.
         Application.Restart()
     End Sub
 
-    Private Sub ExitToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ExitToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExitToolStripMenuItem1.Click, ExitToolStripMenuItem.Click
         Me.Close()
     End Sub
 
-    Private Sub AboutToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub AboutToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AboutToolStripMenuItem1.Click, AboutToolStripMenuItem.Click
         Dim AboutBox As New frmAboutBox
         AboutBox.ShowDialog()
     End Sub
 
-    Private Sub MaintenanceToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MaintenanceToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MaintenanceToolStripMenuItem1.Click, MaintenanceToolStripMenuItem.Click
     End Sub
 
-    Private Sub CheckedOutToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CheckedOutToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckedOutToolStripMenuItem1.Click, CheckedOutToolStripMenuItem.Click
     End Sub
 
-    Private Sub LowStockItemsToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub LowStockItemsToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles LowStockItemsToolStripMenuItem.Click
+        AutoPOToolStripMenuItem_Click(sender, e)
     End Sub
 
-    Private Sub AutoPOToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub AutoPOToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles AutoPOToolStripMenuItem.Click
         ' The timer is off while the modal screen is open. ShowDialog blocks until that screen
         ' closes, so the check below runs once on the state afterwards.
         TimerLowStock.Enabled = False
@@ -210,7 +232,7 @@ Partial Public Class frmMainParent
 
     End Sub
 
-    Private Sub DBSettingsToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub DBSettingsToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles DBSettingsToolStripMenuItem.Click, DatabaseConnectionToolStripMenuItem1.Click
         mdlStartUpCheckFirstTimeRun.CheckFirstTimeRun(True)
         Exit Sub
     End Sub

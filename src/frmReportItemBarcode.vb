@@ -43,7 +43,7 @@ Public Class frmReportItemBarcode
         End If
 
     End Sub
-    Private Sub cmbCategory_InitializeLayout(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs)
+    Private Sub cmbCategory_InitializeLayout(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs) Handles cmbCategory.InitializeLayout
         Me.cmbCategory.DisplayLayout.Bands(0).Columns(0).Hidden = True
         Me.cmbCategory.DisplayLayout.Bands(0).Columns(1).Header.Caption = "Category"
 
@@ -55,7 +55,7 @@ Public Class frmReportItemBarcode
         Me.cmbItemType.DataSource = ds
 
     End Sub
-    Private Sub cmbItemType_InitializeLayout(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs)
+    Private Sub cmbItemType_InitializeLayout(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs) Handles cmbItemType.InitializeLayout
         Me.cmbItemType.DisplayLayout.Bands(0).Columns(0).Header.Caption = "Type"
 
     End Sub

@@ -53,7 +53,7 @@ Public Class frmReportItemRequestPrice
 
     End Sub
 
-    Private Sub cmbCategory_InitializeLayout(sender As Object, e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs)
+    Private Sub cmbCategory_InitializeLayout(sender As Object, e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs) Handles cmbCategory.InitializeLayout
 
         cmbCategory.DisplayLayout.Bands(0).Columns(0).Hidden = True
         Me.cmbCategory.DisplayLayout.Bands(0).Columns(1).Header.Caption = "Category"
@@ -66,7 +66,7 @@ Public Class frmReportItemRequestPrice
 
     End Sub
 
-    Private Sub cmbItemType_InitializeLayout(sender As Object, e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs)
+    Private Sub cmbItemType_InitializeLayout(sender As Object, e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs) Handles cmbItemType.InitializeLayout
         Me.cmbItemType.DisplayLayout.Bands(0).Columns(0).Header.Caption = "Type"
     End Sub
 

@@ -9,7 +9,7 @@ Public Class frmTaskFilesAttachment
     End Sub
 
     Private Sub btnAttachments_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAttachments.Click
-        Dim dlg As frmSelectAttachmentFile
+        Dim dlg As New frmSelectAttachmentFile(g_guidJobTaskID)
 
         dlg.ShowDialog()
     End Sub

@@ -111,8 +111,8 @@ Public Class frmUserParent
             m_intChildFormNumber = 0
         Next intI
 
-        frm = New frmUserReceiveItems
-        frm.MdiParent = Me
+        frm = New frmReceiveItems
+        frm.TopLevel = False
         frm.Parent = SplitContainer2.Panel2
         m_intChildFormNumber = m_intChildFormNumber + 1
         frm.Text = "Window " & CStr(m_intChildFormNumber)
@@ -137,7 +137,7 @@ Public Class frmUserParent
         Next intI
 
         frm = New frmUserRemoveItems
-        frm.MdiParent = Me
+        frm.TopLevel = False
         frm.Parent = SplitContainer2.Panel2
         m_intChildFormNumber = m_intChildFormNumber + 1
         frm.Text = "Window " & CStr(m_intChildFormNumber)
@@ -162,7 +162,7 @@ Public Class frmUserParent
         Next intI
 
         frm = New frmUserCheckInItems
-        frm.MdiParent = Me
+        frm.TopLevel = False
         frm.Parent = SplitContainer2.Panel2
         m_intChildFormNumber = m_intChildFormNumber + 1
         frm.Text = "Window " & CStr(m_intChildFormNumber)
@@ -181,7 +181,7 @@ Public Class frmUserParent
         Next intI
 
         frm = New frmUserCheckOutItems
-        frm.MdiParent = Me
+        frm.TopLevel = False
         frm.Parent = SplitContainer2.Panel2
         m_intChildFormNumber = m_intChildFormNumber + 1
         frm.Text = "Window " & CStr(m_intChildFormNumber)

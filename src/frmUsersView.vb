@@ -223,12 +223,12 @@ Public Class frmUsersView
             MessageBox.Show("Error Populating combo " & ex.Message)
         End Try
     End Sub
-    Private Sub cmbPrivileges_InitializeLayout(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs)
+    Private Sub cmbPrivileges_InitializeLayout(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs) Handles cmbPrivileges.InitializeLayout
         cmbPrivileges.DisplayLayout.Bands(0).Columns(0).Hidden = True
         cmbPrivileges.DisplayLayout.Bands(0).Columns(1).Hidden = True
     End Sub
 
-    Private Sub btnSearch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnSearch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSearch.Click
         ' The privilege filter is the combo's text, i.e. its PrivilegeDescription, not an ID.
         PopulateDG(txtUserName.Text, cmbPrivileges.Text, chkIsActive.Checked)
     End Sub

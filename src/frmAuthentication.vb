@@ -1,0 +1,36 @@
+''' <summary>
+''' Asks the user mode's user for a user name and password before a task. A known user closes the
+''' dialog with OK and becomes the current user (gUserID, gUserName, gFullName, gContactID).
+''' Touching a box opens the on-screen keyboard.
+''' </summary>
+Public Class frmAuthentication
+
+    Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
+        If Not clsDbxUsers.CheckUserNameAndPassword(txtUserName.Text, txtPassword.Text) Then
+            MessageBox.Show("The user name or password is not correct.", "Log In", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            txtPassword.Text = ""
+            Exit Sub
+        End If
+
+        Dim lngContactID As Long = clsDatabaseFunctions.UserGetContactIDByUserName(txtUserName.Text)
+        For Each drUser As DataRow In clsDatabaseFunctions.UserGetDatasetByContactID(lngContactID).Tables(0).Rows
+            If String.Equals(drUser("UserName").ToString, txtUserName.Text, StringComparison.OrdinalIgnoreCase) Then gUserID = CLng(drUser("UserID"))
+        Next
+        gUserName = txtUserName.Text
+        gContactID = lngContactID
+        g_lngContactID = lngContactID
+        gFullName = clsDbxContacts.GetName(lngContactID)
+        If gFullName = "" Then gFullName = gUserName
+
+        Me.DialogResult = DialogResult.OK
+    End Sub
+
+    Private Sub txtBox_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtUserName.Click, txtPassword.Click
+        Dim txtBox As Infragistics.Win.UltraWinEditors.UltraTextEditor = CType(sender, Infragistics.Win.UltraWinEditors.UltraTextEditor)
+        Using frmKeypad As New frmUserKeypadAlpha(If(txtBox Is txtPassword, "Password", "User Name"), txtBox Is txtPassword)
+            frmKeypad.Value = txtBox.Text
+            If frmKeypad.ShowDialog() = DialogResult.OK Then txtBox.Text = frmKeypad.Value
+        End Using
+    End Sub
+
+End Class

@@ -1,0 +1,51 @@
+Public Class frmInventoryAddEdit
+
+    ''' <summary>
+    ''' Opened by frmReceiveItems when the item (gItemNo) has no stock record at the receiving site
+    ''' and location (gSiteID, gLocationID): shows them with the quantity being received (gQuantity)
+    ''' and the start levels frmItemAddEdit gives a new item's first stock record.
+    ''' </summary>
+    Private Sub frmInventoryAddEdit_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+        Try
+            txtItemNo.Text = gItemNo
+            txtQuantity.Value = gQuantity
+            txtMinStockQty.Value = 1
+            txtMaxStockQty.Value = 10
+            txtReorderStockQty.Value = 5
+            txtPackedQty.Value = 1
+            Dim dsSite As DataSet = clsDatabaseFunctions.SiteBySiteIDGetDataset(gSiteID)
+            Dim dsLocation As DataSet = clsDatabaseFunctions.LocationByLocationIDGetDataset(gLocationID)
+            If dsSite.Tables(0).Rows.Count > 0 AndAlso dsLocation.Tables(0).Rows.Count > 0 Then
+                txtLocation.Text = CStr(dsSite.Tables(0).Rows(0)("SiteName")) & " / " & CStr(dsLocation.Tables(0).Rows(0)("LocationName"))
+            End If
+        Catch ex As Exception
+            MessageBox.Show("Error Populating Form " & ex.Message)
+        End Try
+    End Sub
+
+    Private Sub btnExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExit.Click
+        Me.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Creates the stock record (its ID goes to gInventoryID) and receives the quantity into it, as
+    ''' the receive screen counts it received once this closes.
+    ''' </summary>
+    Private Sub btnSaveExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSaveExit.Click
+        Try
+            Dim lngItemID As Long = clsDbiItem.GetID(gItemNo)
+            If lngItemID = 0 OrElse gLocationID = 0 Then
+                MsgBox("The item or the location is not known.", MsgBoxStyle.OkOnly, "Data Error")
+                Exit Sub
+            End If
+            gInventoryID = clsDbiInventory.Insert(CInt(txtMinStockQty.Value), CInt(txtMaxStockQty.Value), CInt(txtReorderStockQty.Value), CInt(txtPackedQty.Value), lngItemID, False, 0, gLocationID, True)
+            If CInt(txtQuantity.Value) > 0 Then
+                Dim lngTrackingID As Long = clsGeneralMethods.InsertInventoryItemTracking(gInventoryID, False, False, False, False, "", 0, 0, "", CInt(txtQuantity.Value), 0)
+                If lngTrackingID > 0 Then clsDatabaseFunctions.InventoryReceiveInsert(Date.Now, gFullName, lngTrackingID, CInt(txtQuantity.Value), "", "", "", "")
+            End If
+            Me.Close()
+        Catch ex As Exception
+            MessageBox.Show("Error Save/Exit " & ex.Message)
+        End Try
+    End Sub
+End Class

@@ -1,0 +1,147 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class frmUserKeypadAlpha
+    Inherits System.Windows.Forms.Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.lblCaption = New Infragistics.Win.Misc.UltraLabel()
+        Me.txtValue = New Infragistics.Win.UltraWinEditors.UltraTextEditor()
+        Me.pnlKeys = New System.Windows.Forms.FlowLayoutPanel()
+        Me.btnShift = New Infragistics.Win.Misc.UltraButton()
+        Me.btnSpace = New Infragistics.Win.Misc.UltraButton()
+        Me.btnBackspace = New Infragistics.Win.Misc.UltraButton()
+        Me.btnClear = New Infragistics.Win.Misc.UltraButton()
+        Me.btnOK = New Infragistics.Win.Misc.UltraButton()
+        Me.btnCancel = New Infragistics.Win.Misc.UltraButton()
+        CType(Me.txtValue, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SuspendLayout()
+        '
+        'lblCaption
+        '
+        Me.lblCaption.Location = New System.Drawing.Point(12, 15)
+        Me.lblCaption.Name = "lblCaption"
+        Me.lblCaption.Size = New System.Drawing.Size(90, 23)
+        Me.lblCaption.TabIndex = 0
+        '
+        'txtValue
+        '
+        Me.txtValue.Font = New System.Drawing.Font("Microsoft Sans Serif", 14.25!)
+        Me.txtValue.Location = New System.Drawing.Point(108, 12)
+        Me.txtValue.Name = "txtValue"
+        Me.txtValue.Size = New System.Drawing.Size(468, 29)
+        Me.txtValue.TabIndex = 1
+        '
+        'pnlKeys
+        '
+        Me.pnlKeys.Location = New System.Drawing.Point(12, 50)
+        Me.pnlKeys.Name = "pnlKeys"
+        Me.pnlKeys.Size = New System.Drawing.Size(564, 236)
+        Me.pnlKeys.TabIndex = 2
+        '
+        'btnShift
+        '
+        Me.btnShift.Location = New System.Drawing.Point(12, 292)
+        Me.btnShift.Name = "btnShift"
+        Me.btnShift.Size = New System.Drawing.Size(80, 52)
+        Me.btnShift.TabIndex = 3
+        Me.btnShift.Text = "Shift"
+        '
+        'btnSpace
+        '
+        Me.btnSpace.Location = New System.Drawing.Point(98, 292)
+        Me.btnSpace.Name = "btnSpace"
+        Me.btnSpace.Size = New System.Drawing.Size(220, 52)
+        Me.btnSpace.TabIndex = 4
+        Me.btnSpace.Text = "Space"
+        '
+        'btnBackspace
+        '
+        Me.btnBackspace.Location = New System.Drawing.Point(324, 292)
+        Me.btnBackspace.Name = "btnBackspace"
+        Me.btnBackspace.Size = New System.Drawing.Size(80, 52)
+        Me.btnBackspace.TabIndex = 5
+        Me.btnBackspace.Text = "Back"
+        '
+        'btnClear
+        '
+        Me.btnClear.Location = New System.Drawing.Point(410, 292)
+        Me.btnClear.Name = "btnClear"
+        Me.btnClear.Size = New System.Drawing.Size(80, 52)
+        Me.btnClear.TabIndex = 6
+        Me.btnClear.Text = "Clear"
+        '
+        'btnOK
+        '
+        Me.btnOK.DialogResult = System.Windows.Forms.DialogResult.OK
+        Me.btnOK.Location = New System.Drawing.Point(390, 350)
+        Me.btnOK.Name = "btnOK"
+        Me.btnOK.Size = New System.Drawing.Size(90, 52)
+        Me.btnOK.TabIndex = 7
+        Me.btnOK.Text = "OK"
+        '
+        'btnCancel
+        '
+        Me.btnCancel.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Me.btnCancel.Location = New System.Drawing.Point(486, 350)
+        Me.btnCancel.Name = "btnCancel"
+        Me.btnCancel.Size = New System.Drawing.Size(90, 52)
+        Me.btnCancel.TabIndex = 8
+        Me.btnCancel.Text = "Cancel"
+        '
+        'frmUserKeypadAlpha
+        '
+        Me.AcceptButton = Me.btnOK
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.CancelButton = Me.btnCancel
+        Me.ClientSize = New System.Drawing.Size(588, 414)
+        Me.ControlBox = False
+        Me.Controls.Add(Me.btnCancel)
+        Me.Controls.Add(Me.btnOK)
+        Me.Controls.Add(Me.btnClear)
+        Me.Controls.Add(Me.btnBackspace)
+        Me.Controls.Add(Me.btnSpace)
+        Me.Controls.Add(Me.btnShift)
+        Me.Controls.Add(Me.pnlKeys)
+        Me.Controls.Add(Me.txtValue)
+        Me.Controls.Add(Me.lblCaption)
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
+        Me.MaximizeBox = False
+        Me.MinimizeBox = False
+        Me.Name = "frmUserKeypadAlpha"
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.Text = "Keypad"
+        Me.TopMost = True
+        CType(Me.txtValue, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+    Friend WithEvents lblCaption As Infragistics.Win.Misc.UltraLabel
+    Friend WithEvents txtValue As Infragistics.Win.UltraWinEditors.UltraTextEditor
+    Friend WithEvents pnlKeys As System.Windows.Forms.FlowLayoutPanel
+    Friend WithEvents btnShift As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents btnSpace As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents btnBackspace As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents btnClear As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents btnOK As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents btnCancel As Infragistics.Win.Misc.UltraButton
+End Class

@@ -1,0 +1,45 @@
+''' <summary>
+''' On-screen number pad for the touch screen. Value is the number shown, as text; it is read back
+''' when the dialog closes with OK.
+''' </summary>
+Public Class frmUserKeypadNumeric
+
+    Public Sub New(ByVal strCaption As String, ByVal blnPassword As Boolean)
+        InitializeComponent()
+        lblCaption.Text = strCaption
+        If blnPassword Then txtValue.PasswordChar = "*"c
+        For Each strRow As String In New String() {"789", "456", "123", "0."}
+            Dim btnKey As Infragistics.Win.Misc.UltraButton = Nothing
+            For Each chrKey As Char In strRow
+                btnKey = New Infragistics.Win.Misc.UltraButton
+                btnKey.Text = chrKey
+                btnKey.Size = New Size(60, 60)
+                AddHandler btnKey.Click, AddressOf Key_Click
+                pnlKeys.Controls.Add(btnKey)
+            Next
+            pnlKeys.SetFlowBreak(btnKey, True)
+        Next
+    End Sub
+
+    Public Property Value As String
+        Get
+            Return txtValue.Text
+        End Get
+        Set(ByVal value As String)
+            txtValue.Text = value
+        End Set
+    End Property
+
+    Private Sub Key_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        txtValue.Text &= CType(sender, Control).Text
+    End Sub
+
+    Private Sub btnBackspace_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBackspace.Click
+        If txtValue.Text.Length > 0 Then txtValue.Text = txtValue.Text.Substring(0, txtValue.Text.Length - 1)
+    End Sub
+
+    Private Sub btnClear_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClear.Click
+        txtValue.Text = ""
+    End Sub
+
+End Class
