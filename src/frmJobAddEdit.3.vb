@@ -358,7 +358,7 @@ Partial Public Class frmJobAddEdit
     ''' The column keys must match the contact dataset, and each of the three contact combos needs
     ''' the same list of keys.
     ''' </summary>
-    Private Sub cmbManager_InitializeLayout(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs)
+    Private Sub cmbManager_InitializeLayout(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs) Handles cmbManager.InitializeLayout
 
         ' ContactID
         Me.cmbManager.DisplayLayout.Bands(0).Columns("ContactID").Hidden = True
@@ -439,7 +439,7 @@ Partial Public Class frmJobAddEdit
         End Try
     End Sub
 
-    Private Sub cmbStatus_InitializeLayout(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs)
+    Private Sub cmbStatus_InitializeLayout(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs) Handles cmbStatus.InitializeLayout
 
         Me.cmbStatus.DisplayLayout.Bands(0).Columns("iTaskStatusID").Hidden = True
 
@@ -465,7 +465,7 @@ Partial Public Class frmJobAddEdit
         End Try
     End Sub
 
-    Private Sub cmbPriority_InitializeLayout(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs)
+    Private Sub cmbPriority_InitializeLayout(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs) Handles cmbPriority.InitializeLayout
 
         Me.cmbPriority.DisplayLayout.Bands(0).Columns("iTaskPriorityID").Hidden = True
 
@@ -495,7 +495,7 @@ Partial Public Class frmJobAddEdit
         ' set thiss grid to be controlled by grid navigator
         gridNav.MyGrid = dg
     End Sub
-    Private Sub dg_InitializeLayout(ByVal sender As System.Object, ByVal e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs)
+    Private Sub dg_InitializeLayout(ByVal sender As System.Object, ByVal e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs) Handles dg.InitializeLayout
         ' set our display layout settings
         With dg.DisplayLayout
             .BorderStyle = UIElementBorderStyle.Rounded4
@@ -540,7 +540,7 @@ Partial Public Class frmJobAddEdit
 
         Try
 
-            dsTemp = clsDbiTask.GetDataSetLikeSort(gJobID)
+            dsTemp = clsDbiTask.GetDataSetLikeSort("TaskOrder, TaskNumber", New SqlParameter("@JobID", gJobID))
             dsTemp1 = clsDbilnkTaskItems.GetTaskItemDataset(gJobID, g_guidtaskID, True)
 
             ' Each table is copied because a DataTable can belong to only one DataSet, and the
@@ -554,6 +554,8 @@ Partial Public Class frmJobAddEdit
             ' Adding the relation also adds constraints, so an item row whose TaskID has no
             ' matching task throws here; the empty Catch then leaves dgTasks on its previous data.
             ds.Relations.Add(dsRel)
+            ' The attachments, read by dgTasks_InitializeRow to mark the tasks that have some.
+            m_dsAttahmentBuffer = clsDbiAttachment.GetDataSet()
             dgTasks.DataSource = ds
             dgTasks.DataBind()
 

@@ -14,7 +14,7 @@ Partial Public Class frmJobAddEdit
 
 #Region "Grid Groups"
 #Region "dgTasks"
-    Private Sub dgTasks_InitializeLayout(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs)
+    Private Sub dgTasks_InitializeLayout(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs) Handles dgTasks.InitializeLayout
 
         dgTasks.DisplayLayout.BorderStyle = Infragistics.Win.UIElementBorderStyle.Rounded1Etched
         dgTasks.DisplayLayout.Bands(0).PerformAutoResizeColumns(False, Infragistics.Win.UltraWinGrid.PerformAutoSizeType.None)
@@ -155,7 +155,7 @@ Partial Public Class frmJobAddEdit
     ''' <summary>
     ''' Band 0 rows get colour cues; child item rows are left as they are.
     ''' </summary>
-    Private Sub dgTasks_InitializeRow(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.InitializeRowEventArgs)
+    Private Sub dgTasks_InitializeRow(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.InitializeRowEventArgs) Handles dgTasks.InitializeRow
 
         Try
             Select Case e.Row.Band.Index
@@ -198,9 +198,20 @@ Partial Public Class frmJobAddEdit
 
 #Region "dgTaskItems"
     ''' <summary>
+    ''' Shows the items of the task in the edit template; a task not saved yet has none.
+    ''' </summary>
+    Private Sub PopulateTaskItems()
+        If String.IsNullOrEmpty(ugcpiTaskID.Text) Then
+            dgTaskItems.DataSource = Nothing
+        Else
+            dgTaskItems.DataSource = clsDbilnkTaskItems.GetTaskItemDataset(gJobID, New Guid(ugcpiTaskID.Text), True)
+        End If
+    End Sub
+
+    ''' <summary>
     ''' Saves the edited quantity straight to the link record after showing the low stock warning.
     ''' </summary>
-    Private Sub dgTaskItems_AfterRowUpdate(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.RowEventArgs)
+    Private Sub dgTaskItems_AfterRowUpdate(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.RowEventArgs) Handles dgTaskItems.AfterRowUpdate
 
         Dim guidLnkTaskItemsID As Guid = e.Row.Cells("ilnkTaskItemsID").Value
         Dim intNewQty As Integer = e.Row.Cells("lnkTaskItemsQuantity").Value
@@ -219,7 +230,7 @@ Partial Public Class frmJobAddEdit
     ''' <summary>
     ''' Replaces the grid's own delete prompt with one question per selected item.
     ''' </summary>
-    Private Sub dgTaskItems_BeforeRowsDeleted(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.BeforeRowsDeletedEventArgs)
+    Private Sub dgTaskItems_BeforeRowsDeleted(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.BeforeRowsDeletedEventArgs) Handles dgTaskItems.BeforeRowsDeleted
 
         ' Without this the grid would also show its built-in prompt on top of the per-item
         ' questions.
@@ -246,7 +257,7 @@ Partial Public Class frmJobAddEdit
     ''' <summary>
     ''' Sets up the item grid so that only the quantity is editable.
     ''' </summary>
-    Private Sub dgTaskItems_InitializeLayout(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs)
+    Private Sub dgTaskItems_InitializeLayout(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs) Handles dgTaskItems.InitializeLayout
 
 
         dgTasks.DisplayLayout.BorderStyle = Infragistics.Win.UIElementBorderStyle.Rounded1Etched
@@ -280,13 +291,87 @@ Partial Public Class frmJobAddEdit
 
 #End Region
 
+#Region "dgAttachments"
+    ''' <summary>
+    ''' Shows the files attached to the task in the edit template; a task not saved yet has none.
+    ''' </summary>
+    Private Sub PopulateAttachments()
+        If String.IsNullOrEmpty(ugcpiTaskID.Text) Then
+            dgAttachments.DataSource = Nothing
+        Else
+            dgAttachments.DataSource = clsDbiAttachment.GetDataSet(New SqlParameter("@iTaskID", New Guid(ugcpiTaskID.Text)))
+        End If
+    End Sub
+
+    Private Sub dgAttachments_InitializeLayout(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs) Handles dgAttachments.InitializeLayout
+        With dgAttachments.DisplayLayout.Bands(0)
+            .Columns("AttachmentID").Hidden = True
+            .Columns("iTaskID").Hidden = True
+            .Columns("FileLocation").Header.Caption = "File"
+            .Columns("FileLocation").CellActivation = Infragistics.Win.UltraWinGrid.Activation.ActivateOnly
+        End With
+    End Sub
+
+    ''' <summary>
+    ''' A file no longer where it was attached shows red.
+    ''' </summary>
+    Private Sub dgAttachments_InitializeRow(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.InitializeRowEventArgs) Handles dgAttachments.InitializeRow
+        If System.IO.File.Exists(e.Row.Cells("FileLocation").Value.ToString) = False Then
+            e.Row.Appearance.ForeColor = Color.Red
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Opens the attached file with the program the system has for it.
+    ''' </summary>
+    Private Sub dgAttachments_DoubleClickRow(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.DoubleClickRowEventArgs) Handles dgAttachments.DoubleClickRow
+        Try
+            Process.Start(e.Row.Cells("FileLocation").Value.ToString)
+        Catch ex As Exception
+            MessageBox.Show("Cannot open '" & e.Row.Cells("FileLocation").Value.ToString & "': " & ex.Message, "Attachment")
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Saves the task first, so the files are attached to its ID.
+    ''' </summary>
+    Private Sub btnAddFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAddFile.Click
+        Dim guidTaskID As Guid
+        SaveTask(guidTaskID)
+        If guidTaskID <> Nothing Then
+            Dim dlg As New frmSelectAttachmentFile(guidTaskID)
+            dlg.ShowDialog()
+            PopulateAttachments()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Removes the selected attachment record from the task; the stored copy of the file stays.
+    ''' </summary>
+    Private Sub btnRemoveFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRemoveFile.Click
+        If dgAttachments.ActiveRow Is Nothing Then Exit Sub
+        m_guidAttachID = CType(dgAttachments.ActiveRow.Cells("AttachmentID").Value, Guid)
+        Select Case MessageBox.Show("You are about to remove '" & dgAttachments.ActiveRow.Cells("FileLocation").Value.ToString & "' from the task. Do you want to proceed?", "Removing file from Task", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1)
+            Case DialogResult.Yes
+                Using cn As New SqlConnection(gConnectionString)
+                    Dim cmd As New SqlCommand("DELETE FROM iAttachment WHERE (AttachmentID = @AttachmentID)", cn)
+                    cmd.Parameters.AddWithValue("@AttachmentID", m_guidAttachID)
+                    cn.Open()
+                    cmd.ExecuteNonQuery()
+                End Using
+                PopulateAttachments()
+        End Select
+    End Sub
+
+#End Region
+
 #Region "dgEditTask"
 
     ''' <summary>
     ''' Drops the pending copy and task IDs so no row stays marked, closes the template without
     ''' saving its changes, and restarts the timer.
     ''' </summary>
-    Private Sub btnTemplateCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnTemplateCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnTemplateCancel.Click
         m_guidCopyTaskID = Nothing
         m_guidTaskID = Nothing
         dgEditTask.Close(False)

@@ -382,7 +382,7 @@ ExitPoint:
         End Try
     End Sub
 
-    Private Sub btnAutoNumber_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnAutoNumber_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAutoNumber.Click
         txtJobNumber.Text = GetAutoNumber()
         ' Every call advances the stored counter, so the button is disabled after one use.
         btnAutoNumber.Enabled = False
@@ -461,7 +461,7 @@ ExitPoint:
 
     End Function
 
-    Private Sub btnCustomer_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub btnCustomer_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnCustomer.Click
         gCompanyType = "Customer"
         Dim fm As New frmCompanySelect(Me)
         fm.ShowDialog()
@@ -478,9 +478,9 @@ ExitPoint:
         Dim strResult As String
         Dim dsCustomer As DataSet = MYOBInterface.GetMYOBDataset(strSQL, strResult)
 
-        ' Only the first matching card is used and only Phone1 is copied. With no match, the phone
-        ' box is left unchanged.
-        If dsCustomer.Tables(0).Rows.Count >= 1 Then
+        ' Only the first matching card is used and only Phone1 is copied. With no match, or when
+        ' MYOB cannot be read (strResult holds why), the phone box is left unchanged.
+        If strResult = "" AndAlso dsCustomer.Tables(0).Rows.Count >= 1 Then
             Dim lngCardRecordID As Long
 
             lngCardRecordID = dsCustomer.Tables(0).Rows(0)("CardRecordID")

@@ -13,10 +13,8 @@ Imports Infragistics.Win.UltraWinEditors
 Imports Infragistics.Win.Misc
 
 
-Partial Public Class frmJobAddEdit_V2
+Partial Public Class frmJobAddEdit
     Inherits System.Windows.Forms.Form
-
-    Private WithEvents m_tmr As System.Windows.Forms.Timer
 
 #Region "Task Tab"
 
@@ -238,6 +236,7 @@ Partial Public Class frmJobAddEdit_V2
             ' Reloads the item list each time the template opens, so it shows the current task's
             ' items. DoEvents lets the form repaint before the handler returns.
             Me.PopulateTaskItems()
+            Me.PopulateAttachments()
             Application.DoEvents()
         End If
     End Sub

@@ -3,7 +3,7 @@ Imports Infragistics.Win.UltraWinGrid
 Imports Infragistics.Win.UltraWinExplorerBar
 Imports System.ComponentModel
 
-Partial Public Class frmJobAddEdit_V2
+Partial Public Class frmJobAddEdit
     Inherits System.Windows.Forms.Form
 
 #Region "Module Data"
@@ -54,7 +54,7 @@ Partial Public Class frmJobAddEdit_V2
     End Sub
 
     Private Sub dgRecertification_InitializeLayout(ByVal sender As Object, _
-                                                   ByVal e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs)
+                                                   ByVal e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs) Handles dgRecertification.InitializeLayout
         ' Column keys must match the SELECT column names exactly, including the spelling of
         ' RecertificationLongitutde. Renaming a column in the query makes these lookups fail.
         dgRecertification.DisplayLayout.Bands(0).Columns("RecertificationID").Hidden = True
@@ -87,7 +87,7 @@ Partial Public Class frmJobAddEdit_V2
 
     End Sub
 
-    Private Sub btnTemplateOk2_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub btnTemplateOk2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnTemplateOk2.Click
         dgRecertificationEdit.Close(False)
     End Sub
 
@@ -95,7 +95,7 @@ Partial Public Class frmJobAddEdit_V2
 
 #Region "Form"
 
-    Private Sub frmJobAddEdit_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub frmJobAddEdit_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' KeyPreview lets the form see keystrokes before the focused control does.
         Me.KeyPreview = True
 
@@ -139,10 +139,10 @@ Partial Public Class frmJobAddEdit_V2
             PopulatedgRecertification(gJobID)
 
             ' For an existing job the start date is locked and both dates come from the
-            ' timesheets.
+            ' timesheets; a job with none keeps its own dates.
             cmbStartDate.ReadOnly = True
-            cmbStartDate.Value = clsDbiTimeSheet.GetStartJobDate(gJobID)
-            cmbFinishDate.Value = clsDbiTimeSheet.GetFinishJobDate(gJobID)
+            cmbStartDate.Value = If(clsDbiTimeSheet.GetStartJobDate(gJobID), cmbStartDate.Value)
+            cmbFinishDate.Value = If(clsDbiTimeSheet.GetFinishJobDate(gJobID), cmbFinishDate.Value)
 
             Recertification.Tabs("Tasks").Enabled = True
             UltraExplorerBar1.Groups("Tasks").Enabled = True
@@ -382,7 +382,7 @@ Partial Public Class frmJobAddEdit_V2
 
 #Region "Timer"
 
-    Private Sub m_tmr_Tick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub m_tmr_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles m_tmr.Tick
 
         ' The timer is turned off first so the refresh runs once per Enable, not every 100 ms.
         m_tmr.Enabled = False
@@ -417,7 +417,7 @@ Partial Public Class frmJobAddEdit_V2
 #End Region
 
 #Region "Recertification Button"
-    Private Sub btnSearch_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub btnSearch_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSearch.Click
 
         PopulatedgRecertification(gJobID)
 
@@ -426,7 +426,7 @@ Partial Public Class frmJobAddEdit_V2
 #End Region
 
 #Region "Task Note"
-    Private Sub btnNote_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub btnNote_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnNote.Click
 
         Dim idTask As Guid
         SaveTask(idTask)

@@ -52,6 +52,7 @@ Partial Public Class frmMainParent
         Try
             Select Case e.Item.Group.Key
                 Case "Inventory Manager"
+                    gSelectedInventoryManagerItem = e.Item.Text
                     Select Case e.Item.Key
                         Case "Inventory" : frmChild = New frmInventoryView(Me)
                         Case "Item" : frmChild = New frmItemsView(Me)

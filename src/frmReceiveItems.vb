@@ -332,7 +332,7 @@ Partial Public Class frmReceiveItems
                         scScanner.Unload()
 
                         ' Get the serial number if the receiver fail to scan serial number
-                        Dim frm As New frmReceiveBulkSerial(Me.txtItem.Text, Me.txtPallet.Text, Me.txtLot.Text)
+                        Dim frm As New frmReceivedBySerial(Me.lblReceivedBy.Text, Me.txtItem.Text, Me.txtPallet.Text, Me.txtLot.Text, CInt(Me.txtQty.Value))
                         frm.ShowDialog()
 
                         ' load plasma screen
@@ -452,7 +452,7 @@ Partial Public Class frmReceiveItems
                 scScanner.Unload()
 
                 ' Get the serial number if the receiver fail to scan serial number
-                Dim frm As New frmReceiveBulkSerial(Me.txtItem.Text, Me.txtPallet.Text, Me.txtLot.Text)
+                Dim frm As New frmReceivedBySerial(Me.lblReceivedBy.Text, Me.txtItem.Text, Me.txtPallet.Text, Me.txtLot.Text, CInt(Me.txtQty.Value))
                 frm.ShowDialog()
 
                 ' load plasma screen

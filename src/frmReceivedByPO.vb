@@ -58,7 +58,7 @@ Public Class frmReceivedByPO
                                     ' the dialog does not compete with this form for scan events.
                                     scScanner.Unload()
 
-                                    Dim _frmReceivedBySerial As New frmReceiveBulkSerial(strReceivedData, "", "")
+                                    Dim _frmReceivedBySerial As New frmReceivedBySerial(ApplicationVariables.gUserName, strReceivedData, _blnIsPallet, _blnIsLot, _intQuantity)
                                     _frmReceivedBySerial.ShowDialog()
                                 ElseIf Me.dg.Rows(_intCtr).Cells("ItemTrackedByPallet").Value = True OrElse Me.dg.Rows(_intCtr).Cells("ItemTrackedByLot").Value = True Then
                                     'do nothing
@@ -289,7 +289,7 @@ Public Class frmReceivedByPO
                 ApplicationVariables.gInventoryID = Nothing
             End If
 
-            Dim _frmReceivedBySerial As New frmReceiveBulkSerial(_strItemNo, "", "")
+            Dim _frmReceivedBySerial As New frmReceivedBySerial(_purchaseOrderItemID, ApplicationVariables.gUserName, _strItemNo, _blnIsPallet, _blnIsLot, _intQtyToBeReceived, _lngInventoryID)
             _frmReceivedBySerial.ShowDialog()
 
 

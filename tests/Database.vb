@@ -30,4 +30,37 @@ Public Class Database
             "Standard", 0, 0, Nothing, Nothing, Nothing, Nothing)
     End Function
 
+    ''' <summary>A new site with one active location; returns the location.</summary>
+    Public Shared Function InsertLocation(Optional ByRef lngSiteID As Long = 0) As Long
+        lngSiteID = clsDbiSite.Insert(NewName("Site "))
+        Return clsDbiLocation.Insert(NewName("Bay "), lngSiteID, True)
+    End Function
+
+    ''' <summary>
+    ''' Stock of the item at the location: an active stock record holding intQty on one tracking row
+    ''' (no pallet, no lot). Returns the stock record; lngTrackingID receives the tracking row.
+    ''' </summary>
+    Public Shared Function InsertStock(ByVal lngItemID As Long, ByVal lngLocationID As Long, ByVal intQty As Integer, _
+                                       Optional ByRef lngTrackingID As Long = 0, Optional ByVal strSerialNumber As String = "", _
+                                       Optional ByVal intMinQty As Integer = 0, Optional ByVal intMaxQty As Integer = 0) As Long
+        Dim lngInventoryID As Long = clsDbiInventory.Insert(intMinQty, intMaxQty, 0, 0, lngItemID, False, intQty, lngLocationID, True)
+        lngTrackingID = clsDbiInventoryItemTracking.Insert(lngInventoryID, strSerialNumber, 1, 1, intQty, "", 0)
+        Return lngInventoryID
+    End Function
+
+    ''' <summary>A job numbered strJobNo, finishing today, for the admin contact.</summary>
+    Public Shared Function InsertJob(ByVal strJobNo As String, Optional ByVal blnComplete As Boolean = False) As Long
+        Return clsDbiJob.Insert("Job " & strJobNo, strJobNo, Today, Today, False, 0, blnComplete, 1, "", "", "", "Customer", Nothing, Nothing, "", _
+                                False, False, False, "", Nothing)
+    End Function
+
+    ''' <summary>An open purchase order numbered strPurchaseOrderNo; returns its ID.</summary>
+    Public Shared Function InsertPurchaseOrder(ByVal strPurchaseOrderNo As String) As Long
+        SQLHelper.ExecuteNonQuery(ApplicationVariables.gConnectionString, CommandType.Text, "INSERT INTO iPurchaseOrder (PurchaseOrderNo, " & _
+            "PurchaseOrderDatePlaced, PurchaseOrderStatus, PurchaseOrderIsClosed) VALUES (@PurchaseOrderNo, @Now, N'Open', 0)", _
+            New SqlParameter("@PurchaseOrderNo", strPurchaseOrderNo), New SqlParameter("@Now", Now))
+        Return CLng(SQLHelper.ExecuteDataSet(ApplicationVariables.gConnectionString, CommandType.Text, "SELECT PurchaseOrderID FROM iPurchaseOrder " & _
+            "WHERE PurchaseOrderNo = @PurchaseOrderNo", New SqlParameter("@PurchaseOrderNo", strPurchaseOrderNo)).Tables(0).Rows(0)(0))
+    End Function
+
 End Class

@@ -1,0 +1,118 @@
+''' <summary>
+''' Items and stock through the members of clsDatabaseFunctions that are not in the build yet
+''' (clsDatabaseFunctions.7, .9, .10, .11): adding an item, its prices, the low-stock list, moving
+''' stock and building kits.
+''' </summary>
+Partial Public Class InventoryTests
+
+    ' The item screen's save of a new item: the item, then its first stock record at the default
+    ' location on the pallet and lot with no name.
+    <Test>
+    Public Sub NewItemIsFoundByItsBarcodeAndStockedAtTheDefaultLocation()
+        Dim strItemNo As String = Database.NewName("NI")
+        Assert.IsTrue(clsDatabaseFunctions.ItemInsert(strItemNo, "*" & strItemNo & "*", "", "", "Widget", "", 1, 1, 0, "", 0, "", False, False, False, False, _
+                                                      False, False, False, "Each", "", 0, 0, 0, "", 0, "", "Standard", 1, False))
+        Dim lngItemID As Long = clsDbiItem.GetID(strItemNo)
+        Dim lngLocationID As Long = clsDbxDefaults.GetLocation()
+        Dim lngInventoryID As Long = clsDbiInventory.Insert(1, 10, 5, 1, lngItemID, False, 0, lngLocationID, True)
+        clsDbiInventoryItemTracking.Insert(lngInventoryID, "", clsDbiPallet.GetID(""), clsDbiLot.GetID(""), 0, "", 0)
+
+        Assert.AreEqual(lngItemID, clsDbiItem.GetID("*" & strItemNo & "*"))
+        Dim dtLocations As DataTable = clsDbiInventory.GetLocations(strItemNo).Tables(0)
+        Assert.AreEqual(1, dtLocations.Rows.Count)
+        Assert.AreEqual(lngLocationID, CLng(dtLocations.Rows(0)("LocationID")))
+        Assert.AreEqual(1, clsDatabaseFunctions.ItemGetDataset(strItemNo, "", "", "", "", "", False).Tables(0).Rows.Count)
+    End Sub
+
+    ' Each save of the item screen makes the earlier prices not effective and adds the new one.
+    <Test>
+    Public Sub SavingNewPricesKeepsOnlyTheNewestEffectiveAndCostsIt()
+        Dim strItemNo As String = Database.NewName("PR")
+        Dim lngItemID As Long = Database.InsertItem(strItemNo)
+        SavePrice(lngItemID, 5, 8)
+        SavePrice(lngItemID, 6, 9)
+
+        Dim dtPrices As DataTable = clsDatabaseFunctions.ItemPriceGetDatasetByItemID(lngItemID).Tables(0)
+        Assert.AreEqual(2, dtPrices.Rows.Count)
+        Assert.IsTrue(CBool(dtPrices.Rows(0)("ItemPriceEffective")))
+        Assert.IsFalse(CBool(dtPrices.Rows(1)("ItemPriceEffective")))
+        Assert.AreEqual(6D, clsDbiItem.GetCost(strItemNo, -1))
+        Assert.AreEqual(9D, clsDbiItem.GetCost(strItemNo, 0))
+    End Sub
+
+    Private Shared Sub SavePrice(ByVal lngItemID As Long, ByVal dblCost As Double, ByVal dblSalePrice As Double)
+        For Each drPrice As DataRow In clsDatabaseFunctions.ItemPriceGetDatasetByItemID(lngItemID).Tables(0).Rows
+            clsDatabaseFunctions.ItemPriceUpdate(CLng(drPrice("ItemPriceID")), False)
+        Next
+        clsDatabaseFunctions.ItemPriceInsert(lngItemID, Today, dblCost, dblCost, dblSalePrice, 0, 0, 0, 0, 0, True)
+    End Sub
+
+    <Test>
+    Public Sub LowStockListHasItemsAtOrBelowTheirMinimumOnly()
+        Dim strPrefix As String = Database.NewName("LS")
+        Dim strSupplier As String = Database.NewName("Supplier ")
+        clsDatabaseFunctions.CompanyInsert("SUP", strSupplier, "", True, "", clsDatabaseFunctions.CompanyTypeGetIDByName("Supplier"), "")
+        Dim lngSupplierID As Long = clsDatabaseFunctions.CompanyGetIDByName(strSupplier, "Supplier")
+        Dim lngLocationID As Long = Database.InsertLocation()
+        For Each astrCase As String() In {New String() {"Below", "2", "5", "20"}, New String() {"AtMin", "5", "5", "20"}, _
+                                          New String() {"Above", "6", "5", "20"}, New String() {"NoLevels", "0", "0", "0"}}
+            clsDatabaseFunctions.ItemInsert(strPrefix & astrCase(0), "", "", "", "Item " & astrCase(0), "", 1, 1, 0, "", lngSupplierID, strSupplier, _
+                False, False, False, False, False, False, False, "Each", "", 0, 0, 0, "", 0, "", "Standard", 1, False)
+            Database.InsertStock(clsDbiItem.GetID(strPrefix & astrCase(0)), lngLocationID, CInt(astrCase(1)), , , CInt(astrCase(2)), CInt(astrCase(3)))
+        Next
+
+        Dim lstListed As New List(Of String)
+        For Each drLow As DataRow In clsDatabaseFunctions.ItemLowStockGetDataset(strPrefix, "", "", "").Tables(0).Rows
+            lstListed.Add(CStr(drLow("ItemNo")))
+            Assert.AreEqual(strSupplier, drLow("CompanyName"))
+        Next
+        lstListed.Sort()
+        CollectionAssert.AreEqual(New String() {strPrefix & "AtMin", strPrefix & "Below"}, lstListed)
+    End Sub
+
+    ' The move screen: the old tracking row goes down, a stock record at the new location gets the
+    ' quantity, and both stock totals are worked out again from their tracking rows.
+    <Test>
+    Public Sub MovedStockLeavesOneLocationForTheOther()
+        Dim strItemNo As String = Database.NewName("MV")
+        Dim lngItemID As Long = Database.InsertItem(strItemNo)
+        Dim lngSiteID As Long
+        Dim lngFromID As Long = Database.InsertLocation(lngSiteID)
+        Dim lngToID As Long = clsDbiLocation.Insert(Database.NewName("Bay "), lngSiteID, True)
+        Dim lngTrackingID As Long
+        Dim lngFromInventoryID As Long = Database.InsertStock(lngItemID, lngFromID, 10, lngTrackingID)
+
+        clsGeneralMethods.UpdateInventoryItemTrackingQty(lngTrackingID, 10 - 4)
+        clsGeneralMethods.UpdateInventoryTotalQty(lngFromInventoryID, clsGeneralMethods.GetInventoryTotalQty(lngFromInventoryID))
+        Assert.IsTrue(clsDatabaseFunctions.InventoryInsert(lngItemID, 4, 0, 0, 0, 0, lngToID))
+        Dim lngToInventoryID As Long = CLng(clsDatabaseFunctions.InventoryGetDatasetByItemIDSiteIDLocationID(lngItemID, lngSiteID, lngToID).Tables(0).Rows(0)("InventoryID"))
+        Assert.IsTrue(clsDatabaseFunctions.InventoryItemTrackingInsert(lngToInventoryID, "", 1, 1, "", 4, 0))
+        clsGeneralMethods.UpdateInventoryTotalQty(lngToInventoryID, clsGeneralMethods.GetInventoryTotalQty(lngToInventoryID))
+
+        Assert.AreEqual(6, clsDatabaseFunctions.ItemCheckQty(lngFromInventoryID))
+        Assert.AreEqual(4, clsDatabaseFunctions.ItemCheckQty(lngToInventoryID))
+        Assert.AreEqual(10, clsDbiInventory.GetCurrentStockLevel(lngItemID))
+        Assert.AreEqual(2, clsDbiInventory.GetLocations(strItemNo).Tables(0).Rows.Count)
+    End Sub
+
+    <Test>
+    Public Sub BuildingKitsUsesUpComponentsAndStopsWhenOneIsShort()
+        Dim lngKitID As Long = Database.InsertItem(Database.NewName("KIT"))
+        Dim lngPartID As Long = Database.InsertItem(Database.NewName("PART"))
+        Assert.IsTrue(clsDatabaseFunctions.AssemblyKitItemInsert(lngKitID, lngPartID, 2))
+        Dim lngLocationID As Long = Database.InsertLocation()
+        Dim lngPartTrackingID As Long
+        Dim lngPartInventoryID As Long = Database.InsertStock(lngPartID, lngLocationID, 10, lngPartTrackingID)
+        Dim lngKitInventoryID As Long = Database.InsertStock(lngKitID, lngLocationID, 1)
+
+        Assert.AreEqual("3 kit(s) was built.", clsDatabaseFunctions.BuildKit(lngKitInventoryID, lngKitID, 3))
+        Assert.AreEqual(4, clsDatabaseFunctions.ItemCheckQty(lngPartInventoryID))
+        Assert.AreEqual(4, clsDatabaseFunctions.GetInventoryItemTrackingQty(lngPartTrackingID))
+        Assert.AreEqual(4, clsDatabaseFunctions.ItemCheckQty(lngKitInventoryID))
+
+        Assert.AreEqual("Not enough item to build 3 kit(s).", clsDatabaseFunctions.BuildKit(lngKitInventoryID, lngKitID, 3))
+        Assert.AreEqual(4, clsDatabaseFunctions.ItemCheckQty(lngPartInventoryID))
+        Assert.AreEqual(4, clsDatabaseFunctions.ItemCheckQty(lngKitInventoryID))
+    End Sub
+
+End Class

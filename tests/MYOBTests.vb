@@ -1,0 +1,85 @@
+''' <summary>
+''' The MYOB link against the MYOB stand-in's company file (configuration MYOBDatabase, beside the
+''' program): reading and importing customer cards, invoicing a job, and receipts still to send.
+''' </summary>
+<TestFixture>
+Public Class MYOBTests
+
+    Private m_myob As clsMYOBInterface
+
+    ''' <summary>Makes the company file from the stand-in's Company.sql when there is none yet.</summary>
+    <OneTimeSetUp>
+    Public Sub OpenTheCompanyFile()
+        Environment.CurrentDirectory = TestContext.CurrentContext.TestDirectory
+        Dim strCompanyFile As String = clsDatabaseFunctions.ConfigurationGetValue("MYOBDatabase")
+        If Not IO.File.Exists(strCompanyFile) Then
+            Using cn As New Odbc.OdbcConnection("Driver={MYOB ODBC};DATABASE=" & strCompanyFile)
+                cn.Open()
+                For Each strStatement As String In IO.File.ReadAllText("Company.sql").Split(";"c)
+                    If strStatement.Trim() <> "" Then Call New Odbc.OdbcCommand(strStatement, cn).ExecuteNonQuery()
+                Next
+            End Using
+        End If
+        m_myob = New clsMYOBInterface(True, ApplicationVariables.gConnectionString)
+    End Sub
+
+    ' The connection screen's test query, and the card file import run twice.
+    <Test>
+    Public Sub CustomerCardsAreReadAndImportedOnce()
+        Dim strError As String = ""
+        Assert.AreEqual(0, New clsMYOBInterface(False, ApplicationVariables.gConnectionString).GetMYOBDataset("Select Name From Customers", strError).Tables.Count)
+        Assert.AreNotEqual("", strError, "no company file set")
+        Dim dtNames As DataTable = m_myob.GetMYOBDataset("Select Name From Customers", strError).Tables(0)
+        Assert.AreEqual("", strError)
+        Assert.Greater(dtNames.Rows.Count, 0)
+
+        m_myob.ImportCustomerFromMYOB()
+        m_myob.ImportCustomerFromMYOB()
+
+        For Each drCard As DataRow In dtNames.Rows
+            Assert.Greater(clsDatabaseFunctions.CompanyGetIDByName(CStr(drCard("Name")), "Customer"), 0)
+            Assert.AreEqual(1, clsDatabaseFunctions.CompanyGetDatasetByExactNameAndType(CStr(drCard("Name")), "Customer").Tables(0).Rows.Count)
+        Next
+    End Sub
+
+    ' A completed job is invoiced as one sale line per job item at its sale price, then marked sent;
+    ' a customer MYOB has no card for is refused.
+    <Test>
+    Public Sub JobIsInvoicedInMYOBAndMarkedSent()
+        Dim strJobNo As String = Database.NewName("J")
+        Dim lngJobID As Long = Database.InsertJob(strJobNo, True)
+        Dim strItemNo As String = Database.NewName("INV")
+        Dim lngItemID As Long = Database.InsertItem(strItemNo)
+        clsDbiItemPrice.Insert(lngItemID, Today, 5D, 5D, 12.5D, 0, 0, 0, 0, 0, True)
+        clsDatabaseFunctions.JobItemInsert(lngJobID, lngItemID, 2)
+        ApplicationVariables.gJobID = lngJobID
+
+        m_myob.CreateInvoice("Harbour Constructions", "Fred", True)
+        m_myob.MarkedSetToMYOB(lngJobID)
+
+        Dim strError As String = ""
+        Dim drSales() As DataRow = m_myob.GetMYOBDataset("SELECT JobNumber, ItemNumber, Quantity, UnitPrice, AccountNumber FROM Sales", strError).Tables(0).Select("JobNumber = '" & strJobNo & "'")
+        Assert.AreEqual(1, drSales.Length)
+        Assert.AreEqual(strItemNo, drSales(0)("ItemNumber"))
+        Assert.AreEqual(2.0, CDbl(drSales(0)("Quantity")))
+        Assert.AreEqual(12.5, CDbl(drSales(0)("UnitPrice")))
+        Assert.AreEqual(clsDatabaseFunctions.ConfigurationGetValue("MYOBAccountNo"), drSales(0)("AccountNumber"))
+        Assert.IsTrue(m_myob.CheckSetToMYOB(lngJobID))
+        Assert.IsFalse(m_myob.CheckSetToMYOB(Database.InsertJob(Database.NewName("J"), True)))
+        Assert.Throws(Of Exception)(Sub() m_myob.CreateInvoice(Database.NewName("No card "), "", True))
+    End Sub
+
+    ' Receipts against purchase orders wait to be sent to MYOB; once sent they are no longer listed.
+    <Test>
+    Public Sub ReceiptsAreListedUntilSentToMYOB()
+        Dim lngPurchaseOrderID As Long = Database.InsertPurchaseOrder(Database.NewName("PO"))
+        Dim lngLineID As Long = clsDbiPurchaseOrderItem.Insert(lngPurchaseOrderID, 2, Database.InsertItem(Database.NewName("RI")), 0, Now, 1D, Nothing, Nothing)
+        Dim guidReceiptID As Guid = clsDbiReceivedItem.Insert(lngLineID, 2, Now, False, Nothing, Nothing)
+
+        Assert.IsTrue(clsDbiReceivedItem.CheckDataToSentToMYOB())
+        Assert.AreEqual(1, clsDbiReceivedItem.GetDataSetToMYOB().Tables(0).Select("PurchaseOrderID = " & lngPurchaseOrderID).Length)
+        clsDbiReceivedItem.Update(guidReceiptID, New SqlParameter("@ReceivedSentToMYOB", True))
+        Assert.AreEqual(0, clsDbiReceivedItem.GetDataSetToMYOB().Tables(0).Select("PurchaseOrderID = " & lngPurchaseOrderID).Length)
+    End Sub
+
+End Class
