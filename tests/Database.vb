@@ -54,13 +54,10 @@ Public Class Database
                                 False, False, False, "", Nothing)
     End Function
 
-    ''' <summary>An open purchase order numbered strPurchaseOrderNo; returns its ID.</summary>
+    ''' <summary>An open purchase order numbered strPurchaseOrderNo, saved as the order screen saves it; returns its ID.</summary>
     Public Shared Function InsertPurchaseOrder(ByVal strPurchaseOrderNo As String) As Long
-        SQLHelper.ExecuteNonQuery(ApplicationVariables.gConnectionString, CommandType.Text, "INSERT INTO iPurchaseOrder (PurchaseOrderNo, " & _
-            "PurchaseOrderDatePlaced, PurchaseOrderStatus, PurchaseOrderIsClosed) VALUES (@PurchaseOrderNo, @Now, N'Open', 0)", _
-            New SqlParameter("@PurchaseOrderNo", strPurchaseOrderNo), New SqlParameter("@Now", Now))
-        Return CLng(SQLHelper.ExecuteDataSet(ApplicationVariables.gConnectionString, CommandType.Text, "SELECT PurchaseOrderID FROM iPurchaseOrder " & _
-            "WHERE PurchaseOrderNo = @PurchaseOrderNo", New SqlParameter("@PurchaseOrderNo", strPurchaseOrderNo)).Tables(0).Rows(0)(0))
+        clsDatabaseFunctions.PurchaseOrderInsert(strPurchaseOrderNo, Today, Today.AddDays(7), "Open", 0, "Supplier", "", "", "", "", "", "", False)
+        Return CLng(clsDatabaseFunctions.PurchaseOrderGetDatasetByPurchaseOrderNo(strPurchaseOrderNo, False).Tables(0).Rows(0)("PurchaseOrderID"))
     End Function
 
 End Class

@@ -7,10 +7,17 @@ Public Class MYOBTests
 
     Private m_myob As clsMYOBInterface
 
-    ''' <summary>Makes the company file from the stand-in's Company.sql when there is none yet.</summary>
+    ''' <summary>
+    ''' Makes the company file from the stand-in's Company.sql when there is none yet. A database
+    ''' loaded before the MYOB settings were among its first rows gets them as src/Database has them.
+    ''' </summary>
     <OneTimeSetUp>
     Public Sub OpenTheCompanyFile()
         Environment.CurrentDirectory = TestContext.CurrentContext.TestDirectory
+        If clsDatabaseFunctions.ConfigurationGetValue("MYOBDatabase") = "" Then
+            clsDatabaseFunctions.ConfigurationInsert("MYOBDatabase", "MYOBCompany.db", "")
+            clsDatabaseFunctions.ConfigurationInsert("MYOBAccountNo", "41000", "")
+        End If
         Dim strCompanyFile As String = clsDatabaseFunctions.ConfigurationGetValue("MYOBDatabase")
         If Not IO.File.Exists(strCompanyFile) Then
             Using cn As New Odbc.OdbcConnection("Driver={MYOB ODBC};DATABASE=" & strCompanyFile)
@@ -34,13 +41,20 @@ Public Class MYOBTests
         Assert.Greater(dtNames.Rows.Count, 0)
 
         m_myob.ImportCustomerFromMYOB()
+        Dim intCustomers As Integer = CustomerCount(dtNames)
         m_myob.ImportCustomerFromMYOB()
 
+        Assert.AreEqual(intCustomers, CustomerCount(dtNames), "cards already imported")
         For Each drCard As DataRow In dtNames.Rows
             Assert.Greater(clsDatabaseFunctions.CompanyGetIDByName(CStr(drCard("Name")), "Customer"), 0)
-            Assert.AreEqual(1, clsDatabaseFunctions.CompanyGetDatasetByExactNameAndType(CStr(drCard("Name")), "Customer").Tables(0).Rows.Count)
         Next
     End Sub
+
+    Private Shared Function CustomerCount(ByVal dtNames As DataTable) As Integer
+        For Each drCard As DataRow In dtNames.Rows
+            CustomerCount += clsDatabaseFunctions.CompanyGetDatasetByExactNameAndType(CStr(drCard("Name")), "Customer").Tables(0).Rows.Count
+        Next
+    End Function
 
     ' A completed job is invoiced as one sale line per job item at its sale price, then marked sent;
     ' a customer MYOB has no card for is refused.

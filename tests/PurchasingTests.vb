@@ -1,37 +1,48 @@
 ''' <summary>
-''' Receiving: stock received into its tracking rows, serial numbers received once, and a purchase
-''' order closing once everything on it has come in.
+''' Purchasing and receiving: placing an order, stock received into its tracking rows, serial numbers
+''' received once, and an order closing once everything on it has come in.
 ''' </summary>
 <TestFixture>
 Public Class PurchasingTests
 
-    ' The receive screen: the same item received twice goes onto one tracking row, and the stock
-    ' total follows.
+    ' The order screen saves the order and reads it back by number; Auto PO adds its lines and
+    ' marks it e-mailed.
     <Test>
-    Public Sub ReceivedStockAddsToItsTrackingRowAndTheStockTotal()
-        Dim lngItemID As Long = Database.InsertItem(Database.NewName("RC"))
-        Dim lngInventoryID As Long = clsDbiInventory.Insert(0, 0, 0, 0, lngItemID, False, 0, Database.InsertLocation(), True)
+    Public Sub PlacedPurchaseOrderHoldsItsLineAndIsMarkedEmailed()
+        Dim strPurchaseOrderNo As String = Database.NewName("PO")
+        Assert.IsTrue(clsDatabaseFunctions.PurchaseOrderInsert(strPurchaseOrderNo, Today, Today.AddDays(7), "Auto Created", 0, "Supplier", "", "", "", "", "", "", False))
+        Dim lngPurchaseOrderID As Long = CLng(clsDatabaseFunctions.PurchaseOrderGetDatasetByPurchaseOrderNo(strPurchaseOrderNo, False).Tables(0).Rows(0)("PurchaseOrderID"))
+        Dim lngItemID As Long = Database.InsertItem(Database.NewName("POI"))
+        Assert.IsTrue(clsDatabaseFunctions.PurchaseOrderItemInsert(lngPurchaseOrderID, lngItemID, 12, 0))
+        Assert.IsTrue(clsDatabaseFunctions.PurchaseOrderUpdateStatus(lngPurchaseOrderID, "Emailed"))
 
+        Dim dtLines As DataTable = clsDatabaseFunctions.PurchaseOrderItemGetDatasetByPurchaseOrderID(lngPurchaseOrderID).Tables(0)
+        Assert.AreEqual(1, dtLines.Rows.Count)
+        Assert.AreEqual(lngItemID, CLng(dtLines.Rows(0)("ItemID")))
+        Assert.AreEqual(12, CInt(dtLines.Rows(0)("PurchaseOrderItemQty")))
+        Assert.AreEqual("Emailed", clsDatabaseFunctions.PurchaseOrderGetDatasetByPurchaseOrderID(lngPurchaseOrderID).Tables(0).Rows(0)("PurchaseOrderStatus"))
+        Assert.IsTrue(clsGeneralMethods.CheckIfItemOrdered(CStr(lngItemID)))
+    End Sub
+
+    ' The receive screen: the same item received twice goes onto one tracking row and the stock
+    ' total follows; a serial number still in stock is not received again.
+    <Test>
+    Public Sub ReceivedStockJoinsItsTrackingRowButASerialInStockIsRefused()
+        Dim lngInventoryID As Long = clsDbiInventory.Insert(0, 0, 0, 0, Database.InsertItem(Database.NewName("RC")), False, 0, Database.InsertLocation(), True)
         Dim lngFirstID As Long = clsGeneralMethods.InsertInventoryItemTracking(lngInventoryID, False, False, False, False, "", 1, 1, "", 5, 0)
         Dim lngSecondID As Long = clsGeneralMethods.InsertInventoryItemTracking(lngInventoryID, False, False, False, False, "", 1, 1, "", 3, 0)
         clsDbiInventoryReceive.Insert(Now, "admin", lngSecondID, 3, "", "Supplier", "", "Received.")
-
         Assert.Greater(lngFirstID, 0)
         Assert.AreEqual(lngFirstID, lngSecondID)
         Assert.AreEqual(8, clsDbiInventory.GetDataRow(lngInventoryID).InventoryInStockQty)
-    End Sub
 
-    <Test>
-    Public Sub SerialNumberStillInStockCannotBeReceivedAgain()
-        Dim lngItemID As Long = Database.InsertItem(Database.NewName("SR"))
-        Dim lngInventoryID As Long = clsDbiInventory.Insert(0, 0, 0, 0, lngItemID, False, 0, Database.InsertLocation(), True)
         Dim strSerial As String = Database.NewName("SN")
-
-        Assert.Greater(clsGeneralMethods.InsertInventoryItemTracking(lngInventoryID, True, False, False, False, strSerial, 1, 1, "", 1, 0), 0)
+        Dim lngSerialInventoryID As Long = clsDbiInventory.Insert(0, 0, 0, 0, Database.InsertItem(Database.NewName("SR")), False, 0, Database.InsertLocation(), True)
+        Assert.Greater(clsGeneralMethods.InsertInventoryItemTracking(lngSerialInventoryID, True, False, False, False, strSerial, 1, 1, "", 1, 0), 0)
         Assert.IsTrue(clsDbiReceivedItem.Check(strSerial))
-        Assert.AreEqual(0, clsGeneralMethods.InsertInventoryItemTracking(lngInventoryID, True, False, False, False, strSerial, 1, 1, "", 1, 0))
-        Assert.Greater(clsGeneralMethods.InsertInventoryItemTracking(lngInventoryID, True, False, False, False, strSerial & "B", 1, 1, "", 1, 0), 0)
-        Assert.AreEqual(2, clsDbiInventory.GetDataRow(lngInventoryID).InventoryInStockQty)
+        Assert.AreEqual(0, clsGeneralMethods.InsertInventoryItemTracking(lngSerialInventoryID, True, False, False, False, strSerial, 1, 1, "", 1, 0))
+        Assert.Greater(clsGeneralMethods.InsertInventoryItemTracking(lngSerialInventoryID, True, False, False, False, strSerial & "B", 1, 1, "", 1, 0), 0)
+        Assert.AreEqual(2, clsDbiInventory.GetDataRow(lngSerialInventoryID).InventoryInStockQty)
         Assert.IsFalse(clsDbiReceivedItem.Check(Database.NewName("SN")))
     End Sub
 

@@ -1,6 +1,5 @@
 ''' <summary>
-''' Sale orders, through the members of clsDatabaseFunctions that are not in the build yet
-''' (clsDatabaseFunctions.11).
+''' Sale orders: an order's lines, its total and what was picked.
 ''' </summary>
 <TestFixture>
 Public Class SalesTests

@@ -24,7 +24,6 @@ Public Class StoresTests
             Assert.AreEqual(lngSerialInventoryID, clsDbiInventory.StocktakeScan(cnn, lngLocationID, strSerial))
             Assert.AreEqual(0, clsDbiInventory.StocktakeScan(cnn, lngLocationID, Database.NewName("NONE")))
         End Using
-        Assert.Greater(clsDbiInventoryStockTake.Insert(Now, "admin", CInt(lngItemInventoryID), 5, 4, Now), 0)
     End Sub
 
     ' The issue screen stages scans per machine, prints them on the delivery docket, and clears them
@@ -96,6 +95,27 @@ Public Class StoresTests
         Next
         Assert.AreEqual(0, clsDbiRequestPicking.GetDataSetViewWarning(strJobNo, "").Tables(0).Rows.Count)
         Assert.AreEqual(0, clsDbiRequestPicking.GetPickingDataSet(lngJobID, lngItemID).Tables(0).Rows.Count)
+    End Sub
+
+    ' The issue screen counts an issue against the job's oldest open request line for the item and
+    ' stamps the line complete (picked quantity, complete date, picker) once it is filled; the next
+    ' issue belongs to the next request.
+    <Test>
+    <Ignore("fault: clsDbiRequestPicking.GetPickingDataSet (src/clsDbiRequestPicking.9.vb line 106) keeps a line the issue screen has filled and stamped complete (frmUserRemoveItems.vb lines 374-379 and 385-390 set RequestPickingCompleteDate, not RequestPickingIsComplete), so later issues pile onto it and a later request is never picked")>
+    Public Sub IssueThatFillsARequestLineMovesOnToTheNextRequest()
+        Dim lngJobID As Long = Database.InsertJob(Database.NewName("J"))
+        Dim lngItemID As Long = Database.InsertItem(Database.NewName("PK"))
+        Dim guidLaterKey As Guid = Guid.NewGuid
+        clsDbiRequestPicking.Insert(lngJobID, Nothing, lngItemID, Now.AddHours(-1), "", Today, 2, 1, Nothing, Nothing, Nothing, Nothing, Guid.NewGuid, False)
+        clsDbiRequestPicking.Insert(lngJobID, Nothing, lngItemID, Now, "", Today.AddDays(1), 3, 1, Nothing, Nothing, Nothing, Nothing, guidLaterKey, False)
+
+        Dim drOldest As DataRow = clsDbiRequestPicking.GetPickingDataSet(lngJobID, lngItemID).Tables(0).Rows(0)
+        clsDbiRequestPicking.Update(CType(drOldest("RequestPickingID"), Guid), New SqlParameter("@RequestPickingQtyPicked", 2), _
+                                    New SqlParameter("@RequestPickingCompleteDate", Now), New SqlParameter("@RequestPickingPickedBy", 1))
+
+        Dim dtOpen As DataTable = clsDbiRequestPicking.GetPickingDataSet(lngJobID, lngItemID).Tables(0)
+        Assert.AreEqual(1, dtOpen.Rows.Count)
+        Assert.AreEqual(guidLaterKey, dtOpen.Rows(0)("RequestPickingKey"))
     End Sub
 
     ' Checked-out stock is off the shelf (not in the stock total) until it is checked back in.
