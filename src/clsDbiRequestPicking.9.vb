@@ -96,14 +96,14 @@ Partial Friend NotInheritable Class clsDbiRequestPicking
     End Function
 
     ''' <summary>
-    ''' The open (not complete) request lines of the job for the item, oldest first, with every
+    ''' The open (neither marked complete nor given a complete date) request lines of the job for the item, oldest first, with every
     ''' iRequestPicking column.
     ''' </summary>
     Friend Shared Function GetPickingDataSet(ByVal lngJobID As Long, ByVal lngItemID As Long) As DataSet
         Return FillRequestDataSet("SELECT RequestPickingID, JobID, TaskID, ItemID, RequestPickingDate, RequestPickingNote, RequestPickingRequiredDate, RequestPickingQuantity, " &
                                   "RequestPickingRequestedBy, RequestPickingPickedBy, RequestPickingQtyPicked, RequestPickingCompleteDate, RequestPickingCourier, RequestPickingKey, " &
                                   "RequestPickingIsComplete FROM iRequestPicking WHERE (JobID = @JobID) AND (ItemID = @ItemID) " &
-                                  "AND ((RequestPickingIsComplete = 0) OR (RequestPickingIsComplete IS NULL)) ORDER BY RequestPickingDate",
+                                  "AND ((RequestPickingIsComplete = 0) OR (RequestPickingIsComplete IS NULL)) AND (RequestPickingCompleteDate IS NULL) ORDER BY RequestPickingDate",
                                   New SqlClient.SqlParameter("@JobID", lngJobID), New SqlClient.SqlParameter("@ItemID", lngItemID))
     End Function
 

@@ -32,10 +32,10 @@ Partial Friend NotInheritable Class clsDbxUsers
     End Function
 
     ''' <summary>
-    ''' True when a user with this name and password exists.
+    ''' True when an active user with this name and password exists.
     ''' </summary>
     Friend Shared Function CheckUserNameAndPassword(ByVal strUserName As String, ByVal strPassword As String) As Boolean
-        Return BizScalar("SELECT UserID FROM xUsers WHERE (UserName = @UserName) AND (UserPassword = @UserPassword)", _
+        Return BizScalar("SELECT UserID FROM xUsers WHERE (UserName = @UserName) AND (UserPassword = @UserPassword) AND (UserIsActive = 1)", _
             "@UserName", strUserName, "@UserPassword", strPassword) IsNot Nothing
     End Function
 

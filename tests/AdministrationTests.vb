@@ -25,7 +25,6 @@ Public Class AdministrationTests
     End Sub
 
     <Test>
-    <Ignore("fault: clsDbxUsers.CheckUserNameAndPassword (src/clsDbxUsers.7.vb lines 37-39) does not look at UserIsActive, so a user made inactive on the user screen still signs in")>
     Public Sub InactiveUserCannotSignIn()
         Dim strUserName As String = Database.NewName("user")
         clsDatabaseFunctions.UsersInsert(strUserName, "secret", False, 1, 1)

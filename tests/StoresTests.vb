@@ -101,7 +101,6 @@ Public Class StoresTests
     ' stamps the line complete (picked quantity, complete date, picker) once it is filled; the next
     ' issue belongs to the next request.
     <Test>
-    <Ignore("fault: clsDbiRequestPicking.GetPickingDataSet (src/clsDbiRequestPicking.9.vb line 106) keeps a line the issue screen has filled and stamped complete (frmUserRemoveItems.vb lines 374-379 and 385-390 set RequestPickingCompleteDate, not RequestPickingIsComplete), so later issues pile onto it and a later request is never picked")>
     Public Sub IssueThatFillsARequestLineMovesOnToTheNextRequest()
         Dim lngJobID As Long = Database.InsertJob(Database.NewName("J"))
         Dim lngItemID As Long = Database.InsertItem(Database.NewName("PK"))
