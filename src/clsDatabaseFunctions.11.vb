@@ -78,7 +78,7 @@ Partial Public Class clsDatabaseFunctions
     ''' </summary>
     Public Shared Function PurchaseOrderItemGetDataset(ByVal strPurchaseOrderNo As String, ByVal blnIsClosed As Boolean, ByVal strItemNo As String, _
                                                        ByVal strItemDescription As String) As DataSet
-        Return QueryDataset("SELECT iPurchaseOrderItem.PurchaseOrderItemID, iPurchaseOrderItem.PurchaseOrderID, iPurchaseOrder.PurchaseOrderNo, iPurchaseOrderItem.ItemID, " & _
+        PurchaseOrderItemGetDataset = QueryDataset("SELECT iPurchaseOrderItem.PurchaseOrderItemID, iPurchaseOrderItem.PurchaseOrderID, iPurchaseOrder.PurchaseOrderNo, iPurchaseOrderItem.ItemID, " & _
             "iItem.ItemNo, iItem.ItemDescription, iPurchaseOrderItem.PurchaseOrderItemQty, iPurchaseOrderItem.PurchaseOrderItemReceivedQty " & _
             "FROM iPurchaseOrderItem INNER JOIN iPurchaseOrder ON iPurchaseOrderItem.PurchaseOrderID = iPurchaseOrder.PurchaseOrderID " & _
             "INNER JOIN iItem ON iPurchaseOrderItem.ItemID = iItem.ItemID WHERE (iPurchaseOrder.PurchaseOrderNo LIKE @PurchaseOrderNo + '%') " & _
@@ -86,6 +86,7 @@ Partial Public Class clsDatabaseFunctions
             "AND (ISNULL(iItem.ItemDescription, '') LIKE @ItemDescription + '%')", _
             New SqlClient.SqlParameter("@PurchaseOrderNo", strPurchaseOrderNo), New SqlClient.SqlParameter("@PurchaseOrderIsClosed", blnIsClosed), _
             New SqlClient.SqlParameter("@ItemNo", strItemNo), New SqlClient.SqlParameter("@ItemDescription", strItemDescription))
+        PurchaseOrderItemGetDataset.Tables(0).TableName = "iPurchaseOrderItem"
     End Function
 
     Public Shared Function PurchaseOrderItemGetDatasetByPurchaseOrderID(ByVal lngPurchaseOrderID As Long) As DataSet
@@ -146,7 +147,8 @@ Partial Public Class clsDatabaseFunctions
     ''' picked quantity.
     ''' </summary>
     Public Shared Function SaleOrderItemGetDataset() As DataSet
-        Return QueryDataset("SELECT " & cstrSaleOrderItemColumns & "iItem.ItemDescription, " & cstrSaleOrderItemAmounts)
+        SaleOrderItemGetDataset = QueryDataset("SELECT " & cstrSaleOrderItemColumns & "iItem.ItemDescription, " & cstrSaleOrderItemAmounts)
+        SaleOrderItemGetDataset.Tables(0).TableName = "iSaleOrderItem"
     End Function
 
     ''' <summary>

@@ -156,12 +156,13 @@ Partial Friend NotInheritable Class clsDbiRequestPicking
     ''' RequestPickingKey.
     ''' </summary>
     Friend Shared Function GetDataSetItem(ByVal strJobNo As String, ByVal strJobDescription As String) As DataSet
-        Return FillRequestDataSet("SELECT iRequestPicking.RequestPickingID, iItem.ItemNo, iItem.ItemDescription, iRequestPicking.RequestPickingQuantity, " &
+        GetDataSetItem = FillRequestDataSet("SELECT iRequestPicking.RequestPickingID, iItem.ItemNo, iItem.ItemDescription, iRequestPicking.RequestPickingQuantity, " &
                                   "iRequestPicking.RequestPickingQtyPicked, iRequestPicking.RequestPickingKey " &
                                   "FROM iRequestPicking INNER JOIN iJob ON iRequestPicking.JobID = iJob.JobID INNER JOIN iItem ON iRequestPicking.ItemID = iItem.ItemID " &
                                   "WHERE ((iRequestPicking.RequestPickingIsComplete = 0) OR (iRequestPicking.RequestPickingIsComplete IS NULL)) " &
                                   "AND (iJob.JobNo LIKE @JobNo) AND (iJob.JobDescription LIKE @JobDescription) ORDER BY iItem.ItemNo",
                                   New SqlClient.SqlParameter("@JobNo", "%" & strJobNo & "%"), New SqlClient.SqlParameter("@JobDescription", "%" & strJobDescription & "%"))
+        GetDataSetItem.Tables(0).TableName = "iRequestPickingItem"
     End Function
 
     Private Shared Function FillRequestDataSet(ByVal strSQLStatement As String, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As DataSet

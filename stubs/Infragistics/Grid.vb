@@ -419,7 +419,7 @@ Namespace Infragistics.Win.UltraWinGrid
                 Next
             End If
             EndUpdate()
-            RaiseEvent InitializeLayout(Me, New InitializeLayoutEventArgs(DisplayLayout))
+            If List IsNot Nothing Then RaiseEvent InitializeLayout(Me, New InitializeLayoutEventArgs(DisplayLayout))
         End Sub
 
         Public Property Value As Object
