@@ -1,18 +1,5 @@
 Partial Friend NotInheritable Class clsDbiAssemblyKitItem
 
-    Private Shared Function BizScalar(ByVal strSQL As String, ByVal ParamArray aobjParams() As Object) As Object
-        Using cnn As New SqlClient.SqlConnection(gConnectionString)
-            Dim cmd As New SqlClient.SqlCommand(strSQL, cnn)
-            For i As Integer = 0 To aobjParams.Length - 2 Step 2
-                cmd.Parameters.AddWithValue(CStr(aobjParams(i)), aobjParams(i + 1))
-            Next
-            cnn.Open()
-            BizScalar = cmd.ExecuteScalar()
-            cnn.Close()
-        End Using
-        If BizScalar Is DBNull.Value Then BizScalar = Nothing
-    End Function
-
     ''' <summary>
     ''' The cost of a kit: each component's quantity times its cost (its newest price row); 0 when
     ''' the kit has no components.

@@ -16,19 +16,6 @@ Partial Friend NotInheritable Class clsDbiInventoryReceive
         Return ds
     End Function
 
-    Private Shared Function BizScalar(ByVal strSQL As String, ByVal ParamArray aobjParams() As Object) As Object
-        Using cnn As New SqlClient.SqlConnection(gConnectionString)
-            Dim cmd As New SqlClient.SqlCommand(strSQL, cnn)
-            For i As Integer = 0 To aobjParams.Length - 2 Step 2
-                cmd.Parameters.AddWithValue(CStr(aobjParams(i)), aobjParams(i + 1))
-            Next
-            cnn.Open()
-            BizScalar = cmd.ExecuteScalar()
-            cnn.Close()
-        End Using
-        If BizScalar Is DBNull.Value Then BizScalar = Nothing
-    End Function
-
     Private Const ReceivedByPONumber As String = "SELECT SUM(iInventoryReceive.InventoryReceiveQuantity) FROM iInventoryReceive " & _
         "INNER JOIN iInventoryItemTracking ON iInventoryReceive.InventoryItemTrackingID = iInventoryItemTracking.InventoryItemTrackingID " & _
         "INNER JOIN iInventory ON iInventoryItemTracking.InventoryID = iInventory.InventoryID " & _

@@ -8,21 +8,6 @@ Partial Friend NotInheritable Class clsDbiItem
         "ORDER BY CASE WHEN ItemNo = @Code THEN 0 ELSE 1 END, ItemID"
 
     ''' <summary>
-    ''' Runs a one-value query on its own connection. Returns Nothing when no row comes back or the
-    ''' value is NULL.
-    ''' </summary>
-    Private Shared Function BizScalar(ByVal strSQL As String, ByVal strName As String, ByVal objValue As Object) As Object
-        Using cnn As New SqlClient.SqlConnection(gConnectionString)
-            Dim cmd As New SqlClient.SqlCommand(strSQL, cnn)
-            cmd.Parameters.AddWithValue(strName, objValue)
-            cnn.Open()
-            BizScalar = cmd.ExecuteScalar()
-            cnn.Close()
-        End Using
-        If BizScalar Is DBNull.Value Then BizScalar = Nothing
-    End Function
-
-    ''' <summary>
     ''' Returns the ItemID of the item with this code, or 0 when there is none.
     ''' </summary>
     Friend Shared Function GetID(ByVal strCode As String) As Long

@@ -1,0 +1,24 @@
+''' <summary>
+''' The one-value lookups of the data classes' business members.
+''' </summary>
+Module mdlQueries
+
+    ''' <summary>
+    ''' Runs strSQL on its own connection with the parameters given as name, value pairs and
+    ''' returns the first column of the first row, or Nothing when no row comes back or the value
+    ''' is NULL.
+    ''' </summary>
+    Friend Function BizScalar(ByVal strSQL As String, ByVal ParamArray aobjParams() As Object) As Object
+        Using cnn As New SqlClient.SqlConnection(gConnectionString)
+            Dim cmd As New SqlClient.SqlCommand(strSQL, cnn)
+            For i As Integer = 0 To aobjParams.Length - 2 Step 2
+                cmd.Parameters.AddWithValue(CStr(aobjParams(i)), aobjParams(i + 1))
+            Next
+            cnn.Open()
+            BizScalar = cmd.ExecuteScalar()
+            cnn.Close()
+        End Using
+        If BizScalar Is DBNull.Value Then BizScalar = Nothing
+    End Function
+
+End Module
