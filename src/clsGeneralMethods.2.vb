@@ -40,7 +40,8 @@ Partial Public Class clsGeneralMethods
                 End Using
             End Using
 
-            IO.Directory.CreateDirectory("C:\PDF")
+            ' Forward slashes: under MONO_IOMAP the file calls map backslashes, CreateDirectory does not.
+            IO.Directory.CreateDirectory("C:/PDF")
             Using crReportDocument As New CrystalDecisions.CrystalReports.Engine.ReportDocument
                 crReportDocument.Load(Application.StartupPath & strReportFile)
                 crReportDocument.SetDataSource(dsPurchaseOrder.Tables(0))

@@ -120,7 +120,8 @@ Namespace Microsoft.Office.Interop.Outlook
         ''' Attaches a file; a file that is not there is refused.
         ''' </summary>
         Public Sub Add(ByVal Source As Object)
-            If Not File.Exists(CStr(Source)) Then Throw New FileNotFoundException("Cannot find this file. Verify the path and file name are correct.", CStr(Source))
+            ' Opened rather than File.Exists: under MONO_IOMAP only the opening calls map backslashes.
+            File.OpenRead(CStr(Source)).Dispose()
             Files.Add(CStr(Source))
         End Sub
     End Class
