@@ -1,5 +1,3 @@
-Imports System.Data.SqlClient
-
 ''' <summary>
 ''' Runs one command on its own connection: a DataSet of what it returns, or the count of rows it
 ''' changed.

@@ -1,5 +1,3 @@
-Imports System.Configuration
-
 ''' <summary>
 ''' Reads and writes this PC's own settings: the appSettings of the program's .config file
 ''' (splitter sizes, scanner and serial port, label paths, Mode ...).
@@ -10,8 +8,8 @@ Public Class clsAppconfigSettings
     ''' Returns the value of strKey, or Nothing when the key is not there.
     ''' </summary>
     Public Shared Function ReadSetting(ByVal strKey As String) As String
-        Dim config As Configuration = ConfigurationManager.OpenExeConfiguration(ConfigurationUserLevel.None)
-        Dim element As KeyValueConfigurationElement = config.AppSettings.Settings(strKey)
+        Dim config As System.Configuration.Configuration = System.Configuration.ConfigurationManager.OpenExeConfiguration(System.Configuration.ConfigurationUserLevel.None)
+        Dim element As System.Configuration.KeyValueConfigurationElement = config.AppSettings.Settings(strKey)
         If element Is Nothing Then Return Nothing
         Return element.Value
     End Function
@@ -20,14 +18,14 @@ Public Class clsAppconfigSettings
     ''' Sets strKey to value, adding the key when it is not there, and saves the file.
     ''' </summary>
     Public Shared Sub WriteSetting(ByVal strKey As String, ByVal value As Object)
-        Dim config As Configuration = ConfigurationManager.OpenExeConfiguration(ConfigurationUserLevel.None)
+        Dim config As System.Configuration.Configuration = System.Configuration.ConfigurationManager.OpenExeConfiguration(System.Configuration.ConfigurationUserLevel.None)
         If config.AppSettings.Settings(strKey) Is Nothing Then
             config.AppSettings.Settings.Add(strKey, CStr(value))
         Else
             config.AppSettings.Settings(strKey).Value = CStr(value)
         End If
-        config.Save(ConfigurationSaveMode.Modified)
-        ConfigurationManager.RefreshSection("appSettings")
+        config.Save(System.Configuration.ConfigurationSaveMode.Modified)
+        System.Configuration.ConfigurationManager.RefreshSection("appSettings")
     End Sub
 
 End Class

@@ -1,5 +1,3 @@
-Imports System.Data.SqlClient
-
 ''' <summary>
 ''' Picks a stock row (item at a location) of the current site gSiteID. Select leaves it in gItemID,
 ''' gInventoryID and gLocationID; Exit leaves gItemID at 0. Opened from a job (the main window's

@@ -1,5 +1,3 @@
-Imports System.Data.SqlClient
-
 ''' <summary>
 ''' The pick list of job gJobID: each item its tasks need, how many and how many have been issued to
 ''' the job. Pick takes the "To Pick" quantities from the stock of the current site (gSiteID) and

@@ -1,6 +1,3 @@
-Imports System.Data.Odbc
-Imports System.Data.SqlClient
-
 ''' <summary>
 ''' Every send to MYOB goes through this dialog, which shows what was sent:
 ''' "Invoice Job" - job gJobID as an invoice (clsMYOBInterface.CreateInvoice), or one line of a part

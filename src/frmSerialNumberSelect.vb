@@ -1,5 +1,3 @@
-Imports System.Data.SqlClient
-
 ''' <summary>
 ''' Picks serial numbers in stock on the stock row gInventoryID. Select leaves the chosen serials in
 ''' g_strSerialNumber, several joined by "::"; Exit leaves it empty.

@@ -1,5 +1,3 @@
-Imports System.Data.SqlClient
-
 ''' <summary>
 ''' Check-in, the counterpart of frmUserCheckOutItems: lists the stock still checked out (item number
 ''' filter), and checks a quantity of the chosen check-out back in: onto its tracking row's on-hand

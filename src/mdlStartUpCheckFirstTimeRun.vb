@@ -1,5 +1,3 @@
-Imports System.Data.SqlClient
-
 ''' <summary>
 ''' The database settings of this PC: at the first run (or when the saved settings no longer open
 ''' the database) and from the Database Settings menu, asks for the server and the database, tries

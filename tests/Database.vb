@@ -1,5 +1,3 @@
-Imports System.Configuration
-
 ''' <summary>
 ''' Points the program at the database its own settings name (App.config, ConnectionString): the
 ''' stand-in that ./test starts.
@@ -9,7 +7,7 @@ Public Class Database
 
     <OneTimeSetUp>
     Public Sub UseTheProgramsDatabase()
-        Dim config As Configuration = ConfigurationManager.OpenExeConfiguration(GetType(ApplicationVariables).Assembly.Location)
+        Dim config As System.Configuration.Configuration = System.Configuration.ConfigurationManager.OpenExeConfiguration(GetType(ApplicationVariables).Assembly.Location)
         ApplicationVariables.gConnectionString = config.AppSettings.Settings("ConnectionString").Value
     End Sub
 

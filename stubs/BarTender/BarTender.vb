@@ -2,8 +2,6 @@
 ' bartend.exe /F="<label file>" /D="<data file>" /P /X. It prints nothing: it appends the print job (label file, data
 ' file and the data rows at that moment) to bartend.log beside bartend.exe. A label file that is not there is refused.
 
-Imports System.IO
-Imports System.Text
 
 Module BarTender
 

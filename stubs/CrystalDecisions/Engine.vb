@@ -3,12 +3,6 @@
 ' not stop the report; Export writes the header fields and bound rows as a plain PDF, or the bound table as an Excel
 ' (XML Spreadsheet 2003) file.
 
-Imports System.ComponentModel
-Imports System.Globalization
-Imports System.IO
-Imports System.Linq
-Imports System.Security
-Imports System.Text
 
 Namespace CrystalDecisions.CrystalReports.Engine
 

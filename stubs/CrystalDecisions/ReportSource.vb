@@ -1,7 +1,5 @@
 ' Stand-in for CrystalDecisions.ReportSource: the cached-report contract that the generated Cachedrpt_* classes implement.
 
-Imports CrystalDecisions.CrystalReports.Engine
-Imports CrystalDecisions.Shared
 
 Namespace CrystalDecisions.ReportSource
 

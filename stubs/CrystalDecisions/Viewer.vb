@@ -1,7 +1,6 @@
 ' Stand-in for CrystalDecisions.Windows.Forms.CrystalReportViewer: a plain control that shows the report's name and
 ' header text fields above a grid of the rows the program bound to the report.
 
-Imports CrystalDecisions.CrystalReports.Engine
 
 Namespace CrystalDecisions.Windows.Forms
 

@@ -2,8 +2,6 @@
 ' is missing, then lists what it holds: the cards, and the invoice and purchase lines the program has written to it.
 ' It opens the file the way the program does, through the ODBC driver "MYOB ODBC" (see odbcinst.ini beside it).
 
-Imports System.Data.Odbc
-Imports System.IO
 
 Module MYOB
 

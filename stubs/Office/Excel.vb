@@ -1,8 +1,6 @@
 ' Stand-in for Microsoft.Office.Interop.Excel (early bound, as frmImportData uses it): Workbooks.Open reads every
 ' sheet of the .xls/.xlsx file through ExcelDataReader, and Range hands out the cells of the active (first) sheet.
 
-Imports System.IO
-Imports ExcelDataReader
 
 Namespace Microsoft.Office.Interop.Excel
 

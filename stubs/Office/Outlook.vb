@@ -2,9 +2,6 @@
 ' its ProgId): each mail item is kept as an .eml file (To, Subject, HTML body, attachments) in the folder "Outbox"
 ' beside the program. Save and Display keep it as a draft (X-Unsent: 1); Send keeps it as sent. Display also shows it.
 
-Imports System.IO
-Imports System.Runtime.InteropServices
-Imports System.Text
 
 Namespace Microsoft.Office.Interop.Outlook
 
