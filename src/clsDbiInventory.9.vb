@@ -26,17 +26,6 @@ Partial Friend NotInheritable Class clsDbiInventory
         Return CLng(objValue)
     End Function
 
-    Private Shared Function BizFill(ByVal strSQL As String, ByVal ParamArray aobjParams() As Object) As DataSet
-        Dim ds As New DataSet
-        Using cnn As New SqlClient.SqlConnection(gConnectionString)
-            cnn.Open()
-            Dim da As New SqlClient.SqlDataAdapter(BizCommand(cnn, strSQL, aobjParams))
-            da.Fill(ds, "iInventory")
-            cnn.Close()
-        End Using
-        Return ds
-    End Function
-
     Private Shared Sub BizExecute(ByVal strSQL As String, ByVal ParamArray aobjParams() As Object)
         Using cnn As New SqlClient.SqlConnection(gConnectionString)
             cnn.Open()
@@ -58,7 +47,7 @@ Partial Friend NotInheritable Class clsDbiInventory
     ''' LocationID, LocationName. One row per location that holds the item.
     ''' </summary>
     Friend Shared Function GetLocations(ByVal strItemNo As String) As DataSet
-        Return BizFill("SELECT iInventory.InventoryID, iInventory.LocationID, iLocation.LocationName " & _
+        Return BizFill("iInventory", "SELECT iInventory.InventoryID, iInventory.LocationID, iLocation.LocationName " & _
             "FROM iInventory INNER JOIN iItem ON iInventory.ItemID = iItem.ItemID INNER JOIN iLocation ON iInventory.LocationID = iLocation.LocationID " & _
             "WHERE (iItem.ItemNo = @ItemNo) AND (iInventory.InventoryIsActive = 1) ORDER BY iLocation.LocationName", "@ItemNo", strItemNo)
     End Function
@@ -67,7 +56,7 @@ Partial Friend NotInheritable Class clsDbiInventory
     ''' The active locations of a site: LocationID, LocationName.
     ''' </summary>
     Friend Shared Function GetLocations(ByVal lngSiteID As Long) As DataSet
-        Return BizFill("SELECT LocationID, LocationName FROM iLocation WHERE (SiteID = @SiteID) AND (LocationIsActive = 1) ORDER BY LocationName", _
+        Return BizFill("iInventory", "SELECT LocationID, LocationName FROM iLocation WHERE (SiteID = @SiteID) AND (LocationIsActive = 1) ORDER BY LocationName", _
             "@SiteID", lngSiteID)
     End Function
 
@@ -101,7 +90,7 @@ Partial Friend NotInheritable Class clsDbiInventory
     ''' in-stock quantity (0 when none).
     ''' </summary>
     Friend Shared Function GetID(ByVal lngSiteID As Long, ByVal lngItemID As Long, ByRef intQty As Integer) As Long
-        Dim ds As DataSet = BizFill("SELECT iInventory.InventoryID, ISNULL(iInventory.InventoryInStockQty, 0) AS InventoryInStockQty " & ItemSiteFrom, _
+        Dim ds As DataSet = BizFill("iInventory", "SELECT iInventory.InventoryID, ISNULL(iInventory.InventoryInStockQty, 0) AS InventoryInStockQty " & ItemSiteFrom, _
             "@ItemID", lngItemID, "@SiteID", lngSiteID)
         intQty = 0
         If ds.Tables(0).Rows.Count = 0 Then Return 0
@@ -155,7 +144,7 @@ Partial Friend NotInheritable Class clsDbiInventory
     ''' PalletDescription, LotID and LotDescription.
     ''' </summary>
     Friend Shared Function GetDataSet(ByVal strSerialNumber As String, ByVal intMinQuantity As Integer) As DataSet
-        Return BizFill(TrackingSelect & "WHERE (iInventoryItemTracking.SerialNumber = @SerialNumber) AND (ISNULL(iInventoryItemTracking.Quantity, 0) >= @Quantity) " & _
+        Return BizFill("iInventory", TrackingSelect & "WHERE (iInventoryItemTracking.SerialNumber = @SerialNumber) AND (ISNULL(iInventoryItemTracking.Quantity, 0) >= @Quantity) " & _
             "ORDER BY iInventoryItemTracking.Quantity DESC, iInventoryItemTracking.InventoryItemTrackingID", _
             "@SerialNumber", strSerialNumber, "@Quantity", intMinQuantity)
     End Function
@@ -165,7 +154,7 @@ Partial Friend NotInheritable Class clsDbiInventory
     ''' inventory report: the tracking rows that hold stock.
     ''' </summary>
     Friend Shared Function GetDataSetItemReport(ByVal strItemNumber As String, ByVal strSiteName As String, ByVal strLocationName As String) As DataSet
-        Return BizFill(TrackingSelect & "WHERE (iItem.ItemNo = @ItemNo) AND (iSite.SiteName = @SiteName) AND ((@LocationName = '') OR (iLocation.LocationName = @LocationName)) " & _
+        Return BizFill("iInventory", TrackingSelect & "WHERE (iItem.ItemNo = @ItemNo) AND (iSite.SiteName = @SiteName) AND ((@LocationName = '') OR (iLocation.LocationName = @LocationName)) " & _
             "AND (iInventoryItemTracking.Quantity > 0) ORDER BY iLocation.LocationName, iInventoryItemTracking.SerialNumber", _
             "@ItemNo", strItemNumber, "@SiteName", strSiteName, "@LocationName", If(strLocationName, ""))
     End Function
@@ -186,7 +175,7 @@ Partial Friend NotInheritable Class clsDbiInventory
                 Exit For
             End If
         Next
-        Return BizFill("SELECT iSite.SiteName, iLocation.LocationName, iItem.ItemNo, iItem.ItemAltNo, iItem.ItemDescription, iCategory.CategoryDescription, " & _
+        Return BizFill("iInventory", "SELECT iSite.SiteName, iLocation.LocationName, iItem.ItemNo, iItem.ItemAltNo, iItem.ItemDescription, iCategory.CategoryDescription, " & _
             "iInventory.InventoryID, iInventory.InventoryInStockQty, iInventory.InventoryMinStockQty, iInventory.InventoryMaxStockQty, iInventory.InventoryReorderStockQty " & _
             "FROM iInventory INNER JOIN iItem ON iInventory.ItemID = iItem.ItemID INNER JOIN iLocation ON iInventory.LocationID = iLocation.LocationID " & _
             "INNER JOIN iSite ON iLocation.SiteID = iSite.SiteID LEFT OUTER JOIN iCategory ON iItem.CategoryID = iCategory.CategoryID " & _

@@ -97,29 +97,11 @@ Partial Friend NotInheritable Class clsDbiItem
 #Region "Data sets"
 
     ''' <summary>
-    ''' Fills a plain DataSet (table "iItem") from a query with one parameter per pair of name and value.
-    ''' </summary>
-    Private Shared Function BizFill(ByVal strSQL As String, ByVal ParamArray aobjParams() As Object) As DataSet
-        Dim ds As New DataSet
-        Using cnn As New SqlClient.SqlConnection(gConnectionString)
-            Dim cmd As New SqlClient.SqlCommand(strSQL, cnn)
-            For i As Integer = 0 To aobjParams.Length - 2 Step 2
-                cmd.Parameters.AddWithValue(CStr(aobjParams(i)), aobjParams(i + 1))
-            Next
-            cnn.Open()
-            Dim da As New SqlClient.SqlDataAdapter(cmd)
-            da.Fill(ds, "iItem")
-            cnn.Close()
-        End Using
-        Return ds
-    End Function
-
-    ''' <summary>
     ''' Active items whose number starts with strNumber and whose description contains
     ''' strDescription, for the purchase order item picker. ItemID stays the first column.
     ''' </summary>
     Friend Shared Function GetDataSet(ByVal strNumber As String, ByVal strDescription As String) As DataSet
-        Return BizFill("SELECT ItemID, ItemNo, ItemAltNo, ItemSupplierPartNo, ItemDescription, ItemType, ItemIsInactive FROM iItem " & _
+        Return BizFill("iItem", "SELECT ItemID, ItemNo, ItemAltNo, ItemSupplierPartNo, ItemDescription, ItemType, ItemIsInactive FROM iItem " & _
             "WHERE (ISNULL(ItemNo, '') LIKE @ItemNo) AND (ISNULL(ItemDescription, '') LIKE @ItemDescription) AND (ISNULL(ItemIsInactive, 0) = 0) " & _
             "ORDER BY ItemNo", _
             "@ItemNo", strNumber & "%", "@ItemDescription", "%" & strDescription & "%")
@@ -129,7 +111,7 @@ Partial Friend NotInheritable Class clsDbiItem
     ''' The item's picture (column ItemPicture, NULL when none) as one row.
     ''' </summary>
     Friend Shared Function GetPicture(ByVal lngItemID As Long) As DataSet
-        Return BizFill("SELECT ItemPicture FROM iItem WHERE (ItemID = @ItemID)", "@ItemID", lngItemID)
+        Return BizFill("iItem", "SELECT ItemPicture FROM iItem WHERE (ItemID = @ItemID)", "@ItemID", lngItemID)
     End Function
 
     ''' <summary>
@@ -150,7 +132,7 @@ Partial Friend NotInheritable Class clsDbiItem
     ''' Label data of one item.
     ''' </summary>
     Friend Shared Function GetDatasetItemPrintLabel(ByVal lngItemID As Long) As DataSet
-        Return BizFill("SELECT ItemNo, ItemAltNo, ItemDescription, ItemBarcodeNo, ItemCategoryNo, ItemSupplierPartNo FROM iItem WHERE (ItemID = @ItemID)", _
+        Return BizFill("iItem", "SELECT ItemNo, ItemAltNo, ItemDescription, ItemBarcodeNo, ItemCategoryNo, ItemSupplierPartNo FROM iItem WHERE (ItemID = @ItemID)", _
             "@ItemID", lngItemID)
     End Function
 
@@ -158,7 +140,7 @@ Partial Friend NotInheritable Class clsDbiItem
     ''' Label data of one inventory record: the item with its site and location.
     ''' </summary>
     Friend Shared Function GetDatasetInventoryPrintLabel(ByVal lngInventoryID As Long) As DataSet
-        Return BizFill("SELECT iItem.ItemNo, iItem.ItemAltNo, iItem.ItemDescription, iItem.ItemBarcodeNo, iItem.ItemCategoryNo, iItem.ItemSupplierPartNo, " & _
+        Return BizFill("iItem", "SELECT iItem.ItemNo, iItem.ItemAltNo, iItem.ItemDescription, iItem.ItemBarcodeNo, iItem.ItemCategoryNo, iItem.ItemSupplierPartNo, " & _
             "iSite.SiteName, iLocation.LocationName FROM iInventory INNER JOIN iItem ON iInventory.ItemID = iItem.ItemID " & _
             "LEFT OUTER JOIN iLocation ON iInventory.LocationID = iLocation.LocationID LEFT OUTER JOIN iSite ON iLocation.SiteID = iSite.SiteID " & _
             "WHERE (iInventory.InventoryID = @InventoryID)", "@InventoryID", lngInventoryID)
@@ -171,7 +153,7 @@ Partial Friend NotInheritable Class clsDbiItem
     ''' Label data of one serial number.
     ''' </summary>
     Friend Shared Function GetDatasetItemSerialPrintLabel(ByVal strSerialNumber As String) As DataSet
-        Return BizFill(SerialLabelSelect & "WHERE (iInventoryItemTracking.SerialNumber = @SerialNumber)", "@SerialNumber", strSerialNumber)
+        Return BizFill("iItem", SerialLabelSelect & "WHERE (iInventoryItemTracking.SerialNumber = @SerialNumber)", "@SerialNumber", strSerialNumber)
     End Function
 
     ''' <summary>
@@ -179,7 +161,7 @@ Partial Friend NotInheritable Class clsDbiItem
     ''' (clsDbiInventoryReceive.UpdatePrintStatus marks them printed).
     ''' </summary>
     Friend Shared Function GetDatasetItemSerialPrintLabel() As DataSet
-        Return BizFill(SerialLabelSelect & "WHERE (ISNULL(iInventoryItemTracking.SerialNumber, '') <> '') AND iInventoryItemTracking.InventoryItemTrackingID IN " & _
+        Return BizFill("iItem", SerialLabelSelect & "WHERE (ISNULL(iInventoryItemTracking.SerialNumber, '') <> '') AND iInventoryItemTracking.InventoryItemTrackingID IN " & _
             "(SELECT InventoryItemTrackingID FROM iInventoryReceive WHERE ISNULL(InventoryReceiveIsPrinted, 0) = 0) ORDER BY iItem.ItemNo, iInventoryItemTracking.SerialNumber")
     End Function
 

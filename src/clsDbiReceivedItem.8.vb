@@ -1,24 +1,11 @@
 Partial Friend NotInheritable Class clsDbiReceivedItem
 
-    Private Shared Function BizFill(ByVal strSQL As String, ByVal strName As String, ByVal objValue As Object) As DataSet
-        Dim ds As New DataSet
-        Using cnn As New SqlClient.SqlConnection(gConnectionString)
-            Dim cmd As New SqlClient.SqlCommand(strSQL, cnn)
-            If strName IsNot Nothing Then cmd.Parameters.AddWithValue(strName, objValue)
-            cnn.Open()
-            Dim da As New SqlClient.SqlDataAdapter(cmd)
-            da.Fill(ds, "iReceivedItem")
-            cnn.Close()
-        End Using
-        Return ds
-    End Function
-
     ''' <summary>
     ''' True when the serial number is already received and in stock (a tracking row with this
     ''' serial holds a quantity), so receiving it again would duplicate it.
     ''' </summary>
     Friend Shared Function Check(ByVal strSerialNumber As String) As Boolean
-        Return BizFill("SELECT TOP (1) InventoryItemTrackingID FROM iInventoryItemTracking WHERE (SerialNumber = @SerialNumber) AND (Quantity > 0)", _
+        Return BizFill("iReceivedItem", "SELECT TOP (1) InventoryItemTrackingID FROM iInventoryItemTracking WHERE (SerialNumber = @SerialNumber) AND (Quantity > 0)", _
             "@SerialNumber", strSerialNumber).Tables(0).Rows.Count > 0
     End Function
 
@@ -26,14 +13,14 @@ Partial Friend NotInheritable Class clsDbiReceivedItem
     ''' True when some receipt has not been sent to MYOB yet.
     ''' </summary>
     Friend Shared Function CheckDataToSentToMYOB() As Boolean
-        Return BizFill("SELECT TOP (1) iReceivedItemID FROM iReceivedItem WHERE (ISNULL(ReceivedSentToMYOB, 0) = 0)", Nothing, Nothing).Tables(0).Rows.Count > 0
+        Return BizFill("iReceivedItem", "SELECT TOP (1) iReceivedItemID FROM iReceivedItem WHERE (ISNULL(ReceivedSentToMYOB, 0) = 0)").Tables(0).Rows.Count > 0
     End Function
 
     ''' <summary>
     ''' The purchase orders (PurchaseOrderID, one row each) with receipts not sent to MYOB yet.
     ''' </summary>
     Friend Shared Function GetDataSetToMYOB() As DataSet
-        Return BizFill("SELECT DISTINCT iPurchaseOrderItem.PurchaseOrderID FROM iReceivedItem INNER JOIN iPurchaseOrderItem " & _
+        Return BizFill("iReceivedItem", "SELECT DISTINCT iPurchaseOrderItem.PurchaseOrderID FROM iReceivedItem INNER JOIN iPurchaseOrderItem " & _
             "ON iReceivedItem.PurchaseOrderItemID = iPurchaseOrderItem.PurchaseOrderItemID WHERE (ISNULL(iReceivedItem.ReceivedSentToMYOB, 0) = 0) " & _
             "ORDER BY iPurchaseOrderItem.PurchaseOrderID", Nothing, Nothing)
     End Function

@@ -45,23 +45,6 @@ Partial Public Class clsGeneralMethods
     End Function
 
     ''' <summary>
-    ''' The first value of a one-parameter query; Nothing when no row comes back or it is NULL.
-    ''' </summary>
-    Private Shared Function GeneralScalar(ByVal strSQL As String, ByVal strParameter As String, ByVal objValue As Object) As Object
-        Dim objResult As Object
-        Using cnConnection As New SqlClient.SqlConnection(gConnectionString)
-            cnConnection.Open()
-            Using cmdSelect As New SqlClient.SqlCommand(strSQL, cnConnection)
-                cmdSelect.Parameters.AddWithValue(strParameter, objValue)
-                objResult = cmdSelect.ExecuteScalar()
-            End Using
-            cnConnection.Close()
-        End Using
-        If objResult Is DBNull.Value Then Return Nothing
-        Return objResult
-    End Function
-
-    ''' <summary>
     ''' Runs one update with its parameters (name, value, name, value ...). False, with the error
     ''' logged, when it fails.
     ''' </summary>
@@ -118,7 +101,7 @@ Partial Public Class clsGeneralMethods
     ''' (checked-out stock is not on hand). 0 when it has none.
     ''' </summary>
     Public Shared Function GetInventoryTotalQty(ByVal lngInventoryID As Long) As Integer
-        Dim objTotal As Object = GeneralScalar("SELECT SUM(Quantity) FROM iInventoryItemTracking WHERE (InventoryID = @InventoryID)", "@InventoryID", lngInventoryID)
+        Dim objTotal As Object = BizScalar("SELECT SUM(Quantity) FROM iInventoryItemTracking WHERE (InventoryID = @InventoryID)", "@InventoryID", lngInventoryID)
         If objTotal Is Nothing Then Return 0
         Return CInt(objTotal)
     End Function
@@ -240,7 +223,7 @@ Partial Public Class clsGeneralMethods
     ''' has not been received in full.
     ''' </summary>
     Public Shared Function CheckIfItemOrdered(ByVal strItemID As String) As Boolean
-        Dim objCount As Object = GeneralScalar("SELECT COUNT(*) FROM iPurchaseOrderItem INNER JOIN iPurchaseOrder ON iPurchaseOrderItem.PurchaseOrderID = iPurchaseOrder.PurchaseOrderID " &
+        Dim objCount As Object = BizScalar("SELECT COUNT(*) FROM iPurchaseOrderItem INNER JOIN iPurchaseOrder ON iPurchaseOrderItem.PurchaseOrderID = iPurchaseOrder.PurchaseOrderID " &
                                           "WHERE (iPurchaseOrderItem.ItemID = @ItemID) AND ((iPurchaseOrder.PurchaseOrderIsClosed = 0) OR (iPurchaseOrder.PurchaseOrderIsClosed IS NULL)) " &
                                           "AND (ISNULL(iPurchaseOrderItem.PurchaseOrderItemReceivedQty, 0) < iPurchaseOrderItem.PurchaseOrderItemQty)", "@ItemID", CLng(strItemID))
         Return objCount IsNot Nothing AndAlso CInt(objCount) > 0
@@ -320,21 +303,21 @@ Partial Public Class clsGeneralMethods
     ''' The site's name; "" when there is no such site.
     ''' </summary>
     Public Shared Function getSiteName(ByVal lngSiteID As Long) As String
-        Return CStr(If(GeneralScalar("SELECT SiteName FROM iSite WHERE (SiteID = @SiteID)", "@SiteID", lngSiteID), ""))
+        Return CStr(If(BizScalar("SELECT SiteName FROM iSite WHERE (SiteID = @SiteID)", "@SiteID", lngSiteID), ""))
     End Function
 
     ''' <summary>
     ''' The location's name; "" when there is no such location.
     ''' </summary>
     Public Shared Function getLocationName(ByVal lngLocationID As Long) As String
-        Return CStr(If(GeneralScalar("SELECT LocationName FROM iLocation WHERE (LocationID = @LocationID)", "@LocationID", lngLocationID), ""))
+        Return CStr(If(BizScalar("SELECT LocationName FROM iLocation WHERE (LocationID = @LocationID)", "@LocationID", lngLocationID), ""))
     End Function
 
     ''' <summary>
     ''' The job numbered strJobNo; 0 when there is none.
     ''' </summary>
     Public Shared Function getJobID(ByVal strJobNo As String) As Long
-        Return CLng(If(GeneralScalar("SELECT JobID FROM iJob WHERE (JobNo = @JobNo)", "@JobNo", Trim(strJobNo)), 0))
+        Return CLng(If(BizScalar("SELECT JobID FROM iJob WHERE (JobNo = @JobNo)", "@JobNo", Trim(strJobNo)), 0))
     End Function
 
     ''' <summary>
@@ -342,14 +325,14 @@ Partial Public Class clsGeneralMethods
     ''' stock not kept on a pallet is still found.
     ''' </summary>
     Public Shared Function getPalletID(ByVal strPallet As String) As Long
-        Return CLng(If(GeneralScalar("SELECT PalletID FROM iPallet WHERE (PalletDescription = @PalletDescription)", "@PalletDescription", Trim(strPallet)), 1))
+        Return CLng(If(BizScalar("SELECT PalletID FROM iPallet WHERE (PalletDescription = @PalletDescription)", "@PalletDescription", Trim(strPallet)), 1))
     End Function
 
     ''' <summary>
     ''' The lot named strLot. An empty or unknown name gives 1, the lot with no name.
     ''' </summary>
     Public Shared Function getLotID(ByVal strLot As String) As Long
-        Return CLng(If(GeneralScalar("SELECT LotID FROM iLot WHERE (LotDescription = @LotDescription)", "@LotDescription", Trim(strLot)), 1))
+        Return CLng(If(BizScalar("SELECT LotID FROM iLot WHERE (LotDescription = @LotDescription)", "@LotDescription", Trim(strLot)), 1))
     End Function
 
     ''' <summary>
@@ -377,14 +360,14 @@ Partial Public Class clsGeneralMethods
     ''' The name of the company with that CompanyID; "" when there is none.
     ''' </summary>
     Public Shared Function GetCompanyName(ByVal strCompanyID As String) As String
-        Return CStr(If(GeneralScalar("SELECT CompanyName FROM xCompanies WHERE (CompanyID = @CompanyID)", "@CompanyID", CLng(strCompanyID)), ""))
+        Return CStr(If(BizScalar("SELECT CompanyName FROM xCompanies WHERE (CompanyID = @CompanyID)", "@CompanyID", CLng(strCompanyID)), ""))
     End Function
 
     ''' <summary>
     ''' The e-mail address of the company's first active contact that has one; "" when none has.
     ''' </summary>
     Public Shared Function GetCompanyEmail(ByVal strCompanyID As String) As String
-        Return CStr(If(GeneralScalar("SELECT ContactEmail FROM xContacts WHERE (CompanyID = @CompanyID) AND (ContactEmail <> N'') " &
+        Return CStr(If(BizScalar("SELECT ContactEmail FROM xContacts WHERE (CompanyID = @CompanyID) AND (ContactEmail <> N'') " &
                                 "AND ((ContactIsActive = 1) OR (ContactIsActive IS NULL)) ORDER BY ContactID", "@CompanyID", CLng(strCompanyID)), ""))
     End Function
 
