@@ -22,7 +22,7 @@ Partial Friend NotInheritable Class clsDbiReceivedItem
     Friend Shared Function GetDataSetToMYOB() As DataSet
         Return BizFill("iReceivedItem", "SELECT DISTINCT iPurchaseOrderItem.PurchaseOrderID FROM iReceivedItem INNER JOIN iPurchaseOrderItem " & _
             "ON iReceivedItem.PurchaseOrderItemID = iPurchaseOrderItem.PurchaseOrderItemID WHERE (ISNULL(iReceivedItem.ReceivedSentToMYOB, 0) = 0) " & _
-            "ORDER BY iPurchaseOrderItem.PurchaseOrderID", Nothing, Nothing)
+            "ORDER BY iPurchaseOrderItem.PurchaseOrderID")
     End Function
 
 End Class
