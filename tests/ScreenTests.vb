@@ -24,7 +24,8 @@ Public Class ScreenTests
                                                     End Sub))
             Assert.AreEqual(1, frm.SplitContainer1.Panel2.Controls.Count)
             Assert.IsInstanceOf(Of frmCategoryView)(frm.SplitContainer1.Panel2.Controls(0))
-        End Using ' Disposed without Close: closing backs the settings up into the user's profile.
+            frm.Close()
+        End Using
     End Sub
 
     ' The category list shows each category under the caption "Category", its ID column hidden.
