@@ -161,10 +161,8 @@ Public Class frmCategoryView
                     Try
                         gCategoryID = CLng(dg.ActiveRow.Cells(0).Value)
                         If gCategoryID > 0 Then
-                            ' DefaultDelete runs first. The category row is removed only when
-                            ' Check returns False afterwards. Errors here are swallowed, so the
-                            ' grid still reloads.
-                            clsDatabaseFunctions.DefaultDelete(gCategoryID)
+                            ' The category row is removed only when Check returns False.
+                            ' Errors here are swallowed, so the grid still reloads.
                             If clsDbiCategory.Check(gCategoryID) = False Then
                                 clsDbiCategory.Delete(gCategoryID)
                             End If

@@ -112,7 +112,11 @@ Public Class frmCompanyTypeView
                 Case "Update"
                     EditCompanyType()
                 Case "Remove"
-                    clsDatabaseFunctions.CompanyTypeDelete(CLng(dg.ActiveRow.Cells(0).Value))
+                    If clsDatabaseFunctions.CompanyTypeCheck(CLng(dg.ActiveRow.Cells(0).Value)) Then
+                        MsgBox("Companies still have this type, so it cannot be removed.", MsgBoxStyle.OkOnly, "Company Type In Use")
+                    Else
+                        clsDatabaseFunctions.CompanyTypeDelete(CLng(dg.ActiveRow.Cells(0).Value))
+                    End If
             End Select
 
             PopulateDG()

@@ -181,7 +181,7 @@ Public Class frmCompanyView
         PopulateDG(txtCode.Text, txtName.Text, cmbTypes.Text, chkIsActive.Checked)
     End Sub
 
-    Private Sub lstbarAction_MouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub lstbarAction_MouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles dg.MouseDoubleClick
         Dim [value] As Object = dg.ActiveRow.Cells(0).Value
         Try
             gCompanyID = [value]

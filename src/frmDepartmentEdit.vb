@@ -33,7 +33,7 @@ Public Class frmDepartmentEdit
 
         Try
             If (String.IsNullOrEmpty(txtDepartmentCode.Text) = True) Or _
-               (String.IsNullOrEmpty(lblDepartmentName.Text) = True) Then
+               (String.IsNullOrEmpty(txtDepartmentName.Text) = True) Then
                 MsgBox("Department Code is empty.", MsgBoxStyle.OkOnly, "Data Error")
             Else
                 ' Uses the same global the form was loaded from, so the update targets the

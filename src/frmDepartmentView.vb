@@ -157,7 +157,7 @@ Public Class frmDepartmentView
             ElseIf Text = "Remove" Then
                 ' set id of the current selected record
                 gDepartmentID = dg.ActiveRow.Cells(0).Value
-                clsDatabaseFunctions.DefaultDelete(gDepartmentID)
+                clsDatabaseFunctions.DepartmentDelete(gDepartmentID)
             End If
             ' ShowDialog blocks, so the grid reloads only after the edit form closes.
             PopulateDG()

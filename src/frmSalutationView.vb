@@ -130,7 +130,7 @@ Public Class frmSalutationView
 
                 Case "Remove"
                     gSalutationID = dg.ActiveRow.Cells(0).Value
-                    clsDatabaseFunctions.DefaultDelete(gSalutationID)
+                    clsDatabaseFunctions.SalutationDelete(gSalutationID)
             End Select
             ' Reloads after every action, including a cancelled dialog.
             PopulateDG()

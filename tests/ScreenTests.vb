@@ -97,7 +97,7 @@ Public Class ScreenTests
     ''' Runs act, closing every message box shown meanwhile (a modal box would hold the test);
     ''' returns each one's caption and text.
     ''' </summary>
-    Private Shared Function MessagesDuring(ByVal act As Action) As List(Of String)
+    Friend Shared Function MessagesDuring(ByVal act As Action) As List(Of String)
         Dim lstMessages As New List(Of String)
         Using tmr As New Timer With {.Interval = 100}
             AddHandler tmr.Tick, Sub()
@@ -115,7 +115,7 @@ Public Class ScreenTests
     End Function
 
     ''' <summary>The table a grid shows on screen (its band 0).</summary>
-    Private Shared Function ShownGrid(ByVal ctl As Control) As DataGridView
+    Friend Shared Function ShownGrid(ByVal ctl As Control) As DataGridView
         For Each c As Control In ctl.Controls
             If TypeOf c Is DataGridView Then Return CType(c, DataGridView)
         Next
@@ -123,7 +123,7 @@ Public Class ScreenTests
     End Function
 
     ''' <summary>The side bar's button showing strText (a group header or an item).</summary>
-    Private Shared Function BarButton(ByVal bar As Control, ByVal strText As String) As Button
+    Friend Shared Function BarButton(ByVal bar As Control, ByVal strText As String) As Button
         For Each ctl As Control In bar.Controls
             If ctl.Text = strText Then Return CType(ctl, Button)
         Next
