@@ -19,11 +19,12 @@ Partial Friend NotInheritable Class clsDbxUsers
     End Function
 
     ''' <summary>
-    ''' True when an active user with this name and password exists.
+    ''' True when an active user with this name and password exists, other than lngExceptUserID (the
+    ''' user being edited).
     ''' </summary>
-    Friend Shared Function CheckUserNameAndPassword(ByVal strUserName As String, ByVal strPassword As String) As Boolean
-        Return BizScalar("SELECT UserID FROM xUsers WHERE (UserName = @UserName) AND (UserPassword = @UserPassword) AND (UserIsActive = 1)", _
-            "@UserName", strUserName, "@UserPassword", strPassword) IsNot Nothing
+    Friend Shared Function CheckUserNameAndPassword(ByVal strUserName As String, ByVal strPassword As String, Optional ByVal lngExceptUserID As Long = 0) As Boolean
+        Return BizScalar("SELECT UserID FROM xUsers WHERE (UserName = @UserName) AND (UserPassword = @UserPassword) AND (UserIsActive = 1) AND (UserID <> @UserID)", _
+            "@UserName", strUserName, "@UserPassword", strPassword, "@UserID", lngExceptUserID) IsNot Nothing
     End Function
 
 End Class

@@ -1,7 +1,7 @@
 ''' <summary>
-''' Asks the user mode's user for a user name and password before a task. A known user closes the
-''' dialog with OK and becomes the current user (gUserID, gUserName, gFullName, gContactID).
-''' Touching a box opens the on-screen keyboard.
+''' Asks for a user name and password: at the back office's start, and in user mode before a task.
+''' A known user closes the dialog with OK and becomes the current user (gUserID, gUserName,
+''' gFullName, gContactID). In user mode, touching a box opens the on-screen keyboard.
 ''' </summary>
 Public Class frmAuthentication
 
@@ -26,6 +26,7 @@ Public Class frmAuthentication
     End Sub
 
     Private Sub txtBox_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtUserName.Click, txtPassword.Click
+        If g_strMode <> "User" Then Exit Sub
         Dim txtBox As Infragistics.Win.UltraWinEditors.UltraTextEditor = CType(sender, Infragistics.Win.UltraWinEditors.UltraTextEditor)
         Using frmKeypad As New frmUserKeypadAlpha(If(txtBox Is txtPassword, "Password", "User Name"), txtBox Is txtPassword)
             frmKeypad.Value = txtBox.Text

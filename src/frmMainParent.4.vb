@@ -79,7 +79,7 @@ Partial Public Class frmMainParent
     '   the _Click() event of a button to refresh the values or simply start 
     '   the program fresh each time after you install it. 
     '
-    Public Sub SetDefaultValues()
+    Public Shared Sub SetDefaultValues()
         Dim ds As DataSet
         ' The first exception stops all the keys after it from loading, and they keep whatever
         ' values they held before. The message names this procedure so the failure can be traced.
@@ -161,6 +161,12 @@ Partial Public Class frmMainParent
             ds = DefaultGetDatasetByDefaultKey("Lot")
             If ds.Tables(0).Rows.Count > 0 Then
                 gLotID = ds.Tables(0).Rows(0).Item("DefaultValue")
+            End If
+
+            'Internal Company ID (the company of type Internal)
+            ds = CompanyGetInternalDataset()
+            If ds.Tables(0).Rows.Count > 0 Then
+                gInternalCompanyID = ds.Tables(0).Rows(0).Item("CompanyID")
             End If
 
 

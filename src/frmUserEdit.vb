@@ -148,7 +148,7 @@ Public Class frmUserEdit
         Try
 
             ' Check if name and passwrd have been used.
-            If clsDbxUsers.CheckUserNameAndPassword(txtUserName.Text, txtUserPassword.Text) Then
+            If clsDbxUsers.CheckUserNameAndPassword(txtUserName.Text, txtUserPassword.Text, gUserID) Then
                 MessageBox.Show("Can not save user. Name and password have been used.", "Saving Error", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
                 Exit Sub
             End If

@@ -92,6 +92,7 @@ Public Class frmUserParent
 
     Private Sub frmUserParent_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         Me.Text = "Cyrofen Inventory"
+        frmMainParent.SetDefaultValues()
         Me.KeyPreview = True
         Me.TopMost = True
         btnCheckIn.Visible = False

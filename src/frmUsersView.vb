@@ -95,8 +95,8 @@ Public Class frmUsersView
 
     Private Sub MenuPrivilege()
         Try
-            ' Reads the privilege for whatever gUserID holds now; the edit actions below overwrite
-            ' this same global with the selected row's key.
+            ' Reads the privilege of the signed-in user (gUserID); the edit actions below lend this
+            ' global to frmUserEdit for the selected row's key and give it back afterwards.
             ApplicationVariables.g_lngPrivilegeID = clsDbxUsers.GetPrivilegeID(ApplicationVariables.gUserID)
 
             Dim parameters(2) As SqlClient.SqlParameter
@@ -180,6 +180,7 @@ Public Class frmUsersView
             Exit Sub
         End If
 
+        Dim lngSignedInUserID As Long = ApplicationVariables.gUserID
         Dim obj As Object = dg.ActiveRow.Cells(0).Value
         Try
             ApplicationVariables.gUserID = CLng(obj)
@@ -190,6 +191,7 @@ Public Class frmUsersView
 
         frm = New frmUserEdit
         frm.ShowDialog()
+        ApplicationVariables.gUserID = lngSignedInUserID
     End Sub
 
     ''' <summary>
@@ -238,6 +240,7 @@ Public Class frmUsersView
         Dim frm As frmUserEdit
 
         Dim obj As Object
+        Dim lngSignedInUserID As Long = ApplicationVariables.gUserID
         Try
             action = e.Item.Text
 
@@ -266,6 +269,7 @@ Public Class frmUsersView
                         MsgBox("There is no record.", MsgBoxStyle.Exclamation, "No Record Selected")
                     End If
             End Select
+            ApplicationVariables.gUserID = lngSignedInUserID
 
             ' Refreshes with the current filter fields after any action, even if they were edited
             ' without pressing Search.

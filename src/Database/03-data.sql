@@ -227,3 +227,18 @@ INSERT INTO [xConfigurations] ([ConfigurationKey], [ConfigurationValue], [Config
     (N'SMTPPassword', N'', N''), (N'SMTPEmailFrom', N'', N''), (N'SMTPEmailTo', N'', N''), (N'SMTPEmailToMYOB', N'', N''),
     (N'SMTPEmailSubject', N'', N''), (N'SMTPEmailBody', N'', N'');
 GO
+
+-- The items the designers hide that the code handles (a screen or an action), shown to the first
+-- privilege; the items no code handles stay hidden. The password that leaves user mode for the back
+-- office (frmUserParent, Change Mode).
+INSERT INTO [xFormMenu] ([FormMenuID], [FormMenuName], [FormMenuParent], [FormMenuParentEnable], [FormMenuParentVisible], [FormMenuChild], [FormMenuChildEnable], [FormMenuChildVisible], [PrivilegeID], [FormMenuIsActive], [FormMenuOrder], [FormMenuChildOrder]) VALUES
+    ('258AD0DB-D510-5933-891F-E3902C77AFE9', N'frmMainParent', N'Inventory Manager', 1, 1, N'Sale Order', 1, 1, 1, 1, 1, 6),
+    ('203CA7D2-AECA-557C-B06C-47F753463A6C', N'frmMainParent', N'Reports', 1, 1, N'Item Barcode', 1, 1, 1, 1, 2, 14),
+    ('2D65AFB2-A9A0-548D-82EF-0D7D17EEB898', N'frmMainParent', N'Administration', 1, 1, N'SerialPort Configurations', 1, 1, 1, 1, 4, 3),
+    ('6AD8CD78-B86D-51C0-B019-21E4D880D134', N'frmMainParent', N'Administration', 1, 1, N'Import Data', 1, 1, 1, 1, 4, 4),
+    ('B61718B8-1AA0-5BBD-804A-B45E815AE37C', N'frmMainParent', N'Administration', 1, 1, N'MYOB File', 1, 1, 1, 1, 4, 5),
+    ('4939A46B-91A3-5E53-82F4-78586C1F768A', N'frmJobsView', N'Job', 1, 1, N'Copy', 1, 1, 1, 1, 1, 3),
+    ('D3FE15D9-1CB7-5030-80F3-5580D6EAF5E2', N'frmJobAddEdit', N'Items', 1, 1, N'Add', 1, 1, 1, 1, 3, 3),
+    ('7B4D1003-797E-543B-BF0B-D1BF8A682473', N'frmJobAddEdit', N'Items', 1, 1, N'Delete', 1, 1, 1, 1, 3, 4);
+INSERT INTO [xConfigurations] ([ConfigurationKey], [ConfigurationValue], [ConfigurationPC]) VALUES (N'ImportPassword', N'admin', N'');
+GO
