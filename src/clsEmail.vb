@@ -223,7 +223,7 @@ Public Class clsEmail
                 objAttachmentMemoryStream.Dispose()
             Next
         Catch err As Exception
-
+            Throw
         End Try
     End Sub
 

@@ -138,7 +138,7 @@ Partial Public Class frmDataTransfer
     ''' <summary>
     ''' Steps run in a fixed order: pull device data to the desktop, update received quantities,
     ''' push data back to the device, then offer the MYOB exports. Any exception is only logged, not
-    ''' shown, and Finally restores the cursor.
+    ''' shown, and Finally restores the cursor and restarts the connection check.
     ''' </summary>
     Private Sub UltraExplorerBar1_ItemClick(sender As System.Object, e As Infragistics.Win.UltraWinExplorerBar.ItemEventArgs) Handles UltraExplorerBar1.ItemClick
         Dim strGCSID As String = ""
@@ -285,6 +285,7 @@ Partial Public Class frmDataTransfer
             clsDbxLoggingError.Insert(DateAndTime.Now, ex.Message, "frmDataTransfer : UltraExplorerBar1_ItemClick", ApplicationVariables.g_strMachine)
         Finally
             Cursor.Current = Cursors.Default
+            checkSyncTimer.Start()
         End Try
     End Sub
 End Class

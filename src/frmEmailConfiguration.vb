@@ -93,5 +93,23 @@ Public Class frmEmailConfiguration
 
 #End Region
 
+#Region "Test"
+
+    ''' <summary>
+    ''' Options > Email Configuration > Test: sends a mail with the configured SMTP settings, sender,
+    ''' recipient, subject and body, and says whether it went.
+    ''' </summary>
+    Friend Shared Sub SendTestEmail()
+        Dim strEmailTo As String = clsDatabaseFunctions.ConfigurationGetValue("SMTPEmailTo")
+        Try
+            If String.IsNullOrEmpty(strEmailTo) Then Throw New Exception("SMTPEmailTo names no recipient.")
+            clsSendEmail.SendEmail("", "", "", "")
+            MessageBox.Show("The test email was sent to " & strEmailTo & ".", "Email Configuration", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        Catch ex As Exception
+            MessageBox.Show("The test email could not be sent: " & ex.GetBaseException().Message, "Email Configuration", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
+    End Sub
+
+#End Region
 
 End Class

@@ -97,7 +97,7 @@ Public Class ScreenTests
     ''' Runs act, closing every message box shown meanwhile (a modal box would hold the test);
     ''' returns each one's caption and text.
     ''' </summary>
-    Private Shared Function MessagesDuring(ByVal act As Action) As List(Of String)
+    Friend Shared Function MessagesDuring(ByVal act As Action) As List(Of String)
         Dim lstMessages As New List(Of String)
         Using tmr As New Timer With {.Interval = 100}
             AddHandler tmr.Tick, Sub()

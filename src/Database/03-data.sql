@@ -219,11 +219,11 @@ GO
 
 -- The settings the configuration screens change but never add (ConfigurationUpdate changes an
 -- existing key only): the MYOB link (the company file of the MYOB stand-in, beside the program)
--- and the SMTP settings of the e-mail screen.
+-- and the SMTP settings of the e-mail screen (the SMTP stand-in on this machine, stubs/Smtp).
 INSERT INTO [xConfigurations] ([ConfigurationKey], [ConfigurationValue], [ConfigurationPC]) VALUES
     (N'MYOBDatabase', N'MYOBCompany.db', N''), (N'MYOBExecutable', N'MYOB.exe', N''), (N'MYOBUser', N'Administrator', N''),
     (N'MYOBPassword', N'', N''), (N'MYOBAccountNo', N'41000', N''),
-    (N'SMTPServer', N'', N''), (N'SMTPPort', N'25', N''), (N'SMTPTLS', N'False', N''), (N'SMTPUser', N'', N''),
-    (N'SMTPPassword', N'', N''), (N'SMTPEmailFrom', N'', N''), (N'SMTPEmailTo', N'', N''), (N'SMTPEmailToMYOB', N'', N''),
-    (N'SMTPEmailSubject', N'', N''), (N'SMTPEmailBody', N'', N'');
+    (N'SMTPServer', N'127.0.0.1', N''), (N'SMTPPort', N'2525', N''), (N'SMTPTLS', N'False', N''), (N'SMTPUser', N'', N''),
+    (N'SMTPPassword', N'', N''), (N'SMTPEmailFrom', N'stores@localhost', N''), (N'SMTPEmailTo', N'admin@localhost', N''), (N'SMTPEmailToMYOB', N'', N''),
+    (N'SMTPEmailSubject', N'Test email', N''), (N'SMTPEmailBody', N'The e-mail settings work: this mail went through the SMTP server they name.', N'');
 GO
