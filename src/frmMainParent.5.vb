@@ -197,6 +197,10 @@ Partial Public Class frmMainParent
         frmEmail.ShowDialog()
     End Sub
 
+    Private Sub TestToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TestToolStripMenuItem.Click
+        frmEmailConfiguration.SendTestEmail()
+    End Sub
+
     Private Sub EnablePickingWarningToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EnablePickingWarningToolStripMenuItem.Click
         Dim frmPicking As New frmSetPickingMachine
         frmPicking.ShowDialog()
