@@ -68,7 +68,7 @@ Partial Public Class clsDatabaseFunctions
     Public Shared Function InventoryItemTrackingGetDataset(ByVal strSerialNumber As String, ByVal strItemNo As String, ByVal strItemDescription As String, _
                                                            ByVal strPallet As String, ByVal strLot As String, ByVal strDateCode As String, _
                                                            ByVal lngSiteID As Long, ByVal lngLocationID As Long, ByVal blnIsActive As Boolean) As DataSet
-        Return QueryDataset("SELECT iInventory.InventoryItemTrackingSelect, iInventoryItemTracking.InventoryItemTrackingID, iInventoryItemTracking.InventoryID, " & _
+        InventoryItemTrackingGetDataset = QueryDataset("SELECT iInventory.InventoryItemTrackingSelect, iInventoryItemTracking.InventoryItemTrackingID, iInventoryItemTracking.InventoryID, " & _
             "iInventory.ItemID, iItem.ItemNo, iInventoryItemTracking.SerialNumber, iInventoryItemTracking.PalletID, iPallet.PalletDescription, " & _
             "iInventoryItemTracking.LotID, iLot.LotDescription, iInventoryItemTracking.DateCode, iInventoryItemTracking.Quantity, iInventoryItemTracking.CheckOutQuantity " & _
             "FROM iInventoryItemTracking INNER JOIN iInventory ON iInventoryItemTracking.InventoryID = iInventory.InventoryID " & _
@@ -83,6 +83,7 @@ Partial Public Class clsDatabaseFunctions
             New SqlClient.SqlParameter("@Lot", strLot), New SqlClient.SqlParameter("@DateCode", strDateCode), _
             New SqlClient.SqlParameter("@SiteID", lngSiteID), New SqlClient.SqlParameter("@LocationID", lngLocationID), _
             New SqlClient.SqlParameter("@InventoryIsActive", blnIsActive))
+        InventoryItemTrackingGetDataset.Tables(0).TableName = "iInventoryItemTracking"
     End Function
 
     Public Shared Function InventoryItemTrackingGetDatasetByInventoryID(ByVal lngInventoryID As Long) As DataSet

@@ -29,6 +29,12 @@ Partial Class frmInventoryView
         Dim UltraExplorerBarGroup1 As Infragistics.Win.UltraWinExplorerBar.UltraExplorerBarGroup = New Infragistics.Win.UltraWinExplorerBar.UltraExplorerBarGroup
         Dim UltraExplorerBarItem1 As Infragistics.Win.UltraWinExplorerBar.UltraExplorerBarItem = New Infragistics.Win.UltraWinExplorerBar.UltraExplorerBarItem
         Dim Appearance4 As Infragistics.Win.Appearance = New Infragistics.Win.Appearance
+        Dim UltraExplorerBarItem2 As Infragistics.Win.UltraWinExplorerBar.UltraExplorerBarItem = New Infragistics.Win.UltraWinExplorerBar.UltraExplorerBarItem
+        Dim Appearance5 As Infragistics.Win.Appearance = New Infragistics.Win.Appearance
+        Dim UltraExplorerBarItem3 As Infragistics.Win.UltraWinExplorerBar.UltraExplorerBarItem = New Infragistics.Win.UltraWinExplorerBar.UltraExplorerBarItem
+        Dim Appearance6 As Infragistics.Win.Appearance = New Infragistics.Win.Appearance
+        Dim UltraExplorerBarItem4 As Infragistics.Win.UltraWinExplorerBar.UltraExplorerBarItem = New Infragistics.Win.UltraWinExplorerBar.UltraExplorerBarItem
+        Dim Appearance7 As Infragistics.Win.Appearance = New Infragistics.Win.Appearance
         Me.dg = New Infragistics.Win.UltraWinGrid.UltraGrid()
         Me.SplitContainer1 = New System.Windows.Forms.SplitContainer()
         Me.SplitContainer2 = New System.Windows.Forms.SplitContainer()
@@ -234,7 +240,19 @@ Partial Class frmInventoryView
         Appearance4.Image = Global.My.Resources.Resources.SelectReport
         UltraExplorerBarItem1.Settings.AppearancesLarge.Appearance = Appearance4
         UltraExplorerBarItem1.Text = "Print"
-        UltraExplorerBarGroup1.Items.AddRange(New Infragistics.Win.UltraWinExplorerBar.UltraExplorerBarItem() {UltraExplorerBarItem1})
+        UltraExplorerBarItem2.Key = "Move"
+        Appearance5.Image = Global.My.Resources.Resources.SelectMove
+        UltraExplorerBarItem2.Settings.AppearancesLarge.Appearance = Appearance5
+        UltraExplorerBarItem2.Text = "Move"
+        UltraExplorerBarItem3.Key = "Build"
+        Appearance6.Image = Global.My.Resources.Resources.Items
+        UltraExplorerBarItem3.Settings.AppearancesLarge.Appearance = Appearance6
+        UltraExplorerBarItem3.Text = "Build"
+        UltraExplorerBarItem4.Key = "Print Label"
+        Appearance7.Image = Global.My.Resources.Resources.SelectReport
+        UltraExplorerBarItem4.Settings.AppearancesLarge.Appearance = Appearance7
+        UltraExplorerBarItem4.Text = "Print Label"
+        UltraExplorerBarGroup1.Items.AddRange(New Infragistics.Win.UltraWinExplorerBar.UltraExplorerBarItem() {UltraExplorerBarItem1, UltraExplorerBarItem2, UltraExplorerBarItem3, UltraExplorerBarItem4})
         UltraExplorerBarGroup1.Key = "Inventory"
         UltraExplorerBarGroup1.Text = "Inventory"
         Me.UltraExplorerBar1.Groups.AddRange(New Infragistics.Win.UltraWinExplorerBar.UltraExplorerBarGroup() {UltraExplorerBarGroup1})

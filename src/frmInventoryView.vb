@@ -180,10 +180,42 @@ Public Class frmInventoryView
 
 #End Region
 
+    ''' <summary>
+    ''' Move works on the screen's site and location (gSiteID, gLocationID); Build and Print Label on the selected
+    ''' row: gItemID (with gAssemblyKitID the kit or assembly to build) and gInventoryID.
+    ''' </summary>
     Private Sub UltraExplorerBar1_ItemClick(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinExplorerBar.ItemEventArgs) Handles UltraExplorerBar1.ItemClick
         Select Case e.Item.Key
             Case "Print"
                 UltraPrintPreviewDialog1.ShowDialog()
+            Case "Move"
+                gSiteID = CLng(Val(cmbSite.Value))
+                gLocationID = CLng(Val(cmbLocation.Value))
+                Dim frmMove As New frmMoveInventory
+                frmMove.ShowDialog()
+                PopulateDG()
+            Case "Build", "Print Label"
+                If dg.ActiveRow Is Nothing Then
+                    MessageBox.Show("Must select stock first....")
+                    Exit Sub
+                End If
+                gItemID = CLng(dg.ActiveRow.Cells("ItemID").Value)
+                gInventoryID = CLng(dg.ActiveRow.Cells("InventoryID").Value)
+                If e.Item.Key = "Print Label" Then
+                    Dim frmLabel As New frmPrintLabelQuantity("Inventory", "")
+                    frmLabel.ShowDialog()
+                ElseIf Array.IndexOf({"Kit", "Assembly"}, clsDatabaseFunctions.ItemGetType(gItemID)) < 0 Then
+                    MessageBox.Show("Only a kit or an assembly can be built.")
+                Else
+                    ' frmBuilt leaves g_blnShowExit False and the number to build in gAssemblyKitQty when Built
+                    ' goes through; BuildKit then takes the parts from stock and adds the kits to this row.
+                    gAssemblyKitID = gItemID
+                    g_blnShowExit = True
+                    Dim frmBuild As New frmBuilt
+                    frmBuild.ShowDialog()
+                    If Not g_blnShowExit AndAlso gAssemblyKitQty > 0 Then MessageBox.Show(clsDatabaseFunctions.BuildKit(gInventoryID, gItemID, gAssemblyKitQty))
+                    PopulateDG()
+                End If
         End Select
     End Sub
 
