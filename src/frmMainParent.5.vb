@@ -223,4 +223,16 @@ Partial Public Class frmMainParent
         frmImport.ShowDialog()
     End Sub
 
+    ''' <summary>
+    ''' Asks for each label file read at start in turn; a cancelled one keeps its file.
+    ''' </summary>
+    Private Sub LabelConfigurationToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LabelConfigurationToolStripMenuItem.Click
+        Dim objLabel As New mdlGeneralBartender
+        objLabel.AskLabelPath("Select Product Label 1", g_strItemLabelType1, "ItemLabelType1")
+        objLabel.AskLabelPath("Select Product Label 2", g_strItemLabelType2, "ItemLabelType2")
+        objLabel.AskLabelPath("Select Stock Label 1", g_strInventoryLabelType1, "InventoryLabelType1")
+        objLabel.AskLabelPath("Select Stock Label 2", g_strInventoryLabelType2, "InventoryLabelType2")
+        objLabel.AskLabelPath("Select Serial Label", g_strSerialLabelType1, "SerialLabelType1")
+    End Sub
+
 End Class

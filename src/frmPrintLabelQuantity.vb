@@ -49,22 +49,23 @@ Public Class frmPrintLabelQuantity
         Me.Close()
 
         Application.DoEvents()
+        Dim objLabel As New mdlGeneralBartender
         Select Case m_LabelType
             Case "Product"
                 ' The chosen layout replaces the constructor path; Format 1 is checked on load, so
                 ' one branch always applies.
                 If rdLabelFormat1.Checked = True Then
-                    m_strLabelPath = g_strItemLabelType1
+                    m_strLabelPath = objLabel.AskLabelPath("Select Product Label 1", g_strItemLabelType1, "ItemLabelType1", True)
                 ElseIf rdLabelFormat2.Checked = True Then
-                    m_strLabelPath = g_strItemLabelType2
+                    m_strLabelPath = objLabel.AskLabelPath("Select Product Label 2", g_strItemLabelType2, "ItemLabelType2", True)
                 End If
                 'Call to Print the Label.
                 clsPrintLabel.PrintProductLabel(gItemID, m_strLabelPath, CInt(txtPrintQty.Value), True, False)
             Case "Inventory"
                 If rdLabelFormat1.Checked = True Then
-                    m_strLabelPath = g_strInventoryLabelType1
+                    m_strLabelPath = objLabel.AskLabelPath("Select Stock Label 1", g_strInventoryLabelType1, "InventoryLabelType1", True)
                 ElseIf rdLabelFormat2.Checked = True Then
-                    m_strLabelPath = g_strInventoryLabelType2
+                    m_strLabelPath = objLabel.AskLabelPath("Select Stock Label 2", g_strInventoryLabelType2, "InventoryLabelType2", True)
                 End If
                 'Call to Print the Label.
                 clsPrintLabel.PrintProductLabel(gInventoryID, m_strLabelPath, CInt(txtPrintQty.Value), False, False)

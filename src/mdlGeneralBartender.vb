@@ -7,13 +7,13 @@ Public Class mdlGeneralBartender
     Private m_prcBartender As Process
 
     ''' <summary>
-    ''' Prints the label. Job labels take the job CSV (csvJobLabelPath), every other label the product CSV
-    ''' (csvLabelPath), with the same defaults clsPrintLabel writes to.
+    ''' Prints the label. The job label (g_strJobLabel, when set) takes the job CSV (csvJobLabelPath), every other
+    ''' label the product CSV (csvLabelPath), with the same defaults clsPrintLabel writes to.
     ''' </summary>
     Public Sub OpenLabelAndPrint(ByVal strLabelPath As String)
         If String.IsNullOrEmpty(g_strBartenderExecutable) Then g_strBartenderExecutable = clsAppconfigSettings.ReadSetting("BartenderPath")
 
-        Dim blnJobLabel As Boolean = (strLabelPath = g_strJobLabel)
+        Dim blnJobLabel As Boolean = Not String.IsNullOrEmpty(strLabelPath) AndAlso strLabelPath = g_strJobLabel
         Dim strDataPath As String = clsAppconfigSettings.ReadSetting(If(blnJobLabel, "csvJobLabelPath", "csvLabelPath"))
         If String.IsNullOrEmpty(strDataPath) Then strDataPath = If(blnJobLabel, "c:\Labels\csvJobLabel.csv", "c:\labels\csvLabel.csv")
 
@@ -39,6 +39,17 @@ Public Class mdlGeneralBartender
 
     Public Function FindLabelPath(ByVal strTitle As String, ByVal strPath As String, ByVal strSettingKey As String) As String
         Return FindFile(strTitle, strPath, "BarTender labels (*.btw)|*.btw|All files (*.*)|*.*", strSettingKey)
+    End Function
+
+    ''' <summary>
+    ''' Asks for the file of a label (strLabel, kept in the setting strSettingKey) and keeps the choice in strLabel; a
+    ''' cancel keeps the file set. With blnOnlyWhenMissing it asks only when that file is not there, as for the job label.
+    ''' </summary>
+    Public Function AskLabelPath(ByVal strTitle As String, ByRef strLabel As String, ByVal strSettingKey As String, Optional ByVal blnOnlyWhenMissing As Boolean = False) As String
+        If blnOnlyWhenMissing AndAlso IO.File.Exists(strLabel) Then Return strLabel
+        Dim strFile As String = FindLabelPath(strTitle, strLabel, strSettingKey)
+        If strFile <> "" Then strLabel = strFile
+        Return strLabel
     End Function
 
     ''' <summary>
