@@ -526,7 +526,7 @@ CREATE TABLE [iPurchaseOrder] (
     [PurchaseOrderDateRequired] DATETIME NULL,
     [PurchaseOrderIsClosed] BIT NULL,
     [PurchaseOrderNote] NVARCHAR(MAX) NULL,
-    [PurchaseOrderDatePlaced] DATETIME NULL,
+    [PurchaseOrderDatePlaced] DATE NULL,
     [PurchaseOrderStatus] NVARCHAR(255) NULL,
     [iSupplierCompanyID] BIGINT NULL,
     [PurchaseOrderRequisitioner] NVARCHAR(255) NULL,
