@@ -97,12 +97,22 @@ Partial Friend NotInheritable Class clsDbiItem
 #Region "Data sets"
 
     ''' <summary>
-    ''' Active items whose number starts with strNumber and whose description contains
-    ''' strDescription, for the purchase order item picker. ItemID stays the first column.
+    ''' Active items whose number in the column the picker searches by (g_strPurchaseOrderItemSelect: supplier
+    ''' part, alt or item number) starts with strNumber and whose description contains strDescription, for
+    ''' the purchase order item picker. ItemID stays the first column.
     ''' </summary>
     Friend Shared Function GetDataSet(ByVal strNumber As String, ByVal strDescription As String) As DataSet
+        Dim strColumn As String
+        Select Case g_strPurchaseOrderItemSelect
+            Case "rdSupplierNo"
+                strColumn = "ItemSupplierPartNo"
+            Case "rdAltNo"
+                strColumn = "ItemAltNo"
+            Case Else
+                strColumn = "ItemNo"
+        End Select
         Return BizFill("iItem", "SELECT ItemID, ItemNo, ItemAltNo, ItemSupplierPartNo, ItemDescription, ItemType, ItemIsInactive FROM iItem " & _
-            "WHERE (ISNULL(ItemNo, '') LIKE @ItemNo) AND (ISNULL(ItemDescription, '') LIKE @ItemDescription) AND (ISNULL(ItemIsInactive, 0) = 0) " & _
+            "WHERE (ISNULL(" & strColumn & ", '') LIKE @ItemNo) AND (ISNULL(ItemDescription, '') LIKE @ItemDescription) AND (ISNULL(ItemIsInactive, 0) = 0) " & _
             "ORDER BY ItemNo", _
             "@ItemNo", strNumber & "%", "@ItemDescription", "%" & strDescription & "%")
     End Function
