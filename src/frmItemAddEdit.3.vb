@@ -267,7 +267,7 @@ Partial Public Class frmItemAddEdit
             Case "Item"
                 UltraTabControl1.Tabs(0).Selected = True
             Case "Items"
-                UltraTabControl1.Tabs(2).Selected = True
+                UltraTabControl1.Tabs(3).Selected = True
         End Select
     End Sub
 

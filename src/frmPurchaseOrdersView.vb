@@ -179,6 +179,15 @@ Public Class frmPurchaseOrdersView
         ' made there are shown.
         PopulateDG(Me.txtPONo.Text, Me.chkIsClosed.Checked, Me.txtItemNumber.Text, Me.txtItemDescription.Text)
     End Sub
+
+    ''' <summary>
+    ''' F1 and F2 run the side bar's New and Edit, as the filter box says, while the user may see them.
+    ''' </summary>
+    Private Sub frmPurchaseOrdersView_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+        If e.KeyCode <> Keys.F1 AndAlso e.KeyCode <> Keys.F2 Then Exit Sub
+        Dim item As Infragistics.Win.UltraWinExplorerBar.UltraExplorerBarItem = UltraExplorerBar1.Groups("Purchase Order").Items(If(e.KeyCode = Keys.F1, "New", "Edit"))
+        If item.Visible AndAlso item.Group.Enabled AndAlso item.Group.Visible Then UltraExplorerBar1_ItemClick(UltraExplorerBar1, New Infragistics.Win.UltraWinExplorerBar.ItemEventArgs(item))
+    End Sub
 #End Region
 
 #Region "custom"
