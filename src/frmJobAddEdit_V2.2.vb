@@ -35,6 +35,7 @@ Partial Public Class frmJobAddEdit
             Dim targetCompleteDate As Object
             Dim compAct As Integer
             Dim IsFabrication As Boolean
+            Dim decFixCost As Nullable(Of Decimal)
 
 
             thisTaskID = Nothing
@@ -81,6 +82,10 @@ Partial Public Class frmJobAddEdit
                 userComment = ""
             Else
                 userComment = ugcpTaskComment.Text
+            End If
+
+            If String.IsNullOrEmpty(ugcpTaskFixCost.Text) = False Then
+                decFixCost = CDec(ugcpTaskFixCost.Text)
             End If
 
 
@@ -138,7 +143,7 @@ Partial Public Class frmJobAddEdit
                 Me.ugcpiTaskID.Update()
                 Me.m_guidTaskID = thisTaskID
 
-                clsDbiTask.Insert(thisTaskID, strTaskNumber, CDate(strTask), gJobID, strDescription, guidTaskPriority, intOrder, t_estHH, guidTaskStatus, targetStartDate, targetCompleteDate, dblAssignToID, compAct, userComment, userIsInvoiced, lngDurationHours, lngDurationMins, IsFabrication, Nothing, "", Nothing)
+                clsDbiTask.Insert(thisTaskID, strTaskNumber, CDate(strTask), gJobID, strDescription, guidTaskPriority, intOrder, t_estHH, guidTaskStatus, targetStartDate, targetCompleteDate, dblAssignToID, compAct, userComment, userIsInvoiced, lngDurationHours, lngDurationMins, IsFabrication, Nothing, "", decFixCost)
             Else
                 thisTaskID = New Guid(ugcpiTaskID.Text)
                 Me.m_guidTaskID = thisTaskID
@@ -147,10 +152,11 @@ Partial Public Class frmJobAddEdit
                 ' under that same ID.
                 If clsDbiTask.CheckID(thisTaskID) = True Then
                     'Update
-                    clsDbiTask.Update(thisTaskID, strTaskNumber, CDate(strTask), gJobID, strDescription, guidTaskPriority, intOrder, t_estHH, guidTaskStatus, targetStartDate, targetCompleteDate, dblAssignToID, compAct, userComment, userIsInvoiced, lngDurationHours, lngDurationMins, IsFabrication, Nothing, "", Nothing)
+                    ' The note is kept as stored: frmTaskNote writes it on its own.
+                    clsDbiTask.Update(thisTaskID, strTaskNumber, CDate(strTask), gJobID, strDescription, guidTaskPriority, intOrder, t_estHH, guidTaskStatus, targetStartDate, targetCompleteDate, dblAssignToID, compAct, userComment, userIsInvoiced, lngDurationHours, lngDurationMins, IsFabrication, Nothing, clsDbiTask.GetDataSet(thisTaskID).Tables(0).Rows(0)("TaskNote").ToString, decFixCost)
                 Else
                     'Insert
-                    clsDbiTask.Insert(thisTaskID, strTaskNumber, CDate(strTask), gJobID, strDescription, guidTaskPriority, intOrder, t_estHH, guidTaskStatus, targetStartDate, targetCompleteDate, dblAssignToID, compAct, userComment, userIsInvoiced, lngDurationHours, lngDurationMins, IsFabrication, Nothing, "", Nothing)
+                    clsDbiTask.Insert(thisTaskID, strTaskNumber, CDate(strTask), gJobID, strDescription, guidTaskPriority, intOrder, t_estHH, guidTaskStatus, targetStartDate, targetCompleteDate, dblAssignToID, compAct, userComment, userIsInvoiced, lngDurationHours, lngDurationMins, IsFabrication, Nothing, "", decFixCost)
                 End If
             End If
 
@@ -228,6 +234,8 @@ Partial Public Class frmJobAddEdit
         ' This runs whether the user answered Yes or No, and it discards any unsaved edits in the
         ' template.
         Me.dgEditTask.Close(False)
+        ' The timer reloads the grid, so a deleted task leaves it.
+        Me.m_tmr.Enabled = True
     End Sub
 
 

@@ -123,9 +123,8 @@ Public Class frmJobPickList
     ''' What has been picked so far for the item on the request; 0 when nothing.
     ''' </summary>
     Private Function RequestPickedQty(ByVal lngItemID As Long) As Integer
-        Dim guidID As Guid = clsDbiRequestPicking.GetID(g_guidRequestPickingKey, lngItemID)
-        For Each dr As DataRow In clsDbiRequestPicking.GetPickingDataSet(gJobID, lngItemID).Tables(0).Rows
-            If CType(dr("RequestPickingID"), Guid) = guidID Then Return CInt(Val(dr("RequestPickingQtyPicked").ToString))
+        For Each dr As DataRow In clsDbiRequestPicking.GetDataSet(clsDbiRequestPicking.GetID(g_guidRequestPickingKey, lngItemID)).Tables(0).Rows
+            Return CInt(Val(dr("RequestPickingQtyPicked").ToString))
         Next
         Return 0
     End Function

@@ -249,7 +249,7 @@ Public Class frmJobRequestPick
                                                     txtNote.Text, _
                                                     dtRequestPickingDate.Value, _
                                                     intQuantity, _
-                                                    cmbManager.Value, _
+                                                    CDec(cmbManager.Value), _
                                                     Nothing, _
                                                     Nothing, _
                                                     Nothing, _

@@ -108,7 +108,7 @@ Public Class frmJobRequestPickWarning
     End Sub
 
 
-    Private Sub btnSearch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSearch.Click
+    Private Sub btnSearch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         PopulateDG()
     End Sub
 

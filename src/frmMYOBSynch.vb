@@ -132,7 +132,7 @@ Public Class frmMYOBSynch
                 End With
                 cmdPurchase.ExecuteNonQuery()
                 clsDbiReceivedItem.Update(CType(dr("iReceivedItemID"), Guid), New SqlParameter("@ReceivedSentToMYOB", True))
-                clsDbiMYOBLogging.Insert(m_dtDate, "Purchase Order", m_strCode, dr("ItemDescription").ToString, CDec(dblCost * CDbl(dr("ReceivedQuantity"))), gUserName, Nothing, _
+                clsDbiMYOBLogging.Insert(m_dtDate, "Purchase Order", m_strCode, dr("ReceivedQuantity").ToString & " X " & dr("ItemDescription").ToString, CDec(dblCost * CDbl(dr("ReceivedQuantity"))), gUserName, Nothing, _
                                          dr("iReceivedItemID").ToString)
                 AddLine(m_strCode & ": " & dr("ReceivedQuantity").ToString & " x " & dr("ItemNo").ToString & " from " & strSupplier)
             Next

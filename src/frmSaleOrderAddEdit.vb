@@ -169,15 +169,15 @@ ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWo
     End Sub
 
     ''' <summary>
-    ''' The chosen customer comes back through ApplicationVariables.gCompanyID, and only its name is
+    ''' The chosen customer comes back through ApplicationVariables.gCustomerID, and only its name is
     ''' kept here.
     ''' </summary>
     Private Sub btnCustomer_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCustomer.Click
         Dim frmCustomerSelect As New frmCustomerSelect
         frmCustomerSelect.ShowDialog()
 
-        If ApplicationVariables.gCompanyID > 0 Then
-            Dim dsCompany As DataSet = xCompaniesGetDatasetByCompanyID(ApplicationVariables.gCompanyID)
+        If ApplicationVariables.gCustomerID > 0 Then
+            Dim dsCompany As DataSet = xCompaniesGetDatasetByCompanyID(ApplicationVariables.gCustomerID)
 
             If dsCompany.Tables(0).Rows.Count > 0 Then
                 txtCustomer.Text = dsCompany.Tables(0).Rows(0).Item("CompanyName")

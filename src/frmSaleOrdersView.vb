@@ -128,7 +128,9 @@ Public Class frmSaleOrdersView
             ' Table 0 becomes band 0 (orders) and table 1 becomes band 1 (item lines) under each
             ' order. The column indexes in dg_InitializeLayout depend on this order and on the
             ' column order the queries return.
-            Dim relation As New DataRelation("SaleOrderItem", ds.Tables(0).Columns("SaleOrderID"), ds.Tables(1).Columns("SaleOrderID"))
+            ' The lines are all orders' lines, so the relation makes no constraint: lines of orders
+            ' the search leaves out are not shown.
+            Dim relation As New DataRelation("SaleOrderItem", ds.Tables(0).Columns("SaleOrderID"), ds.Tables(1).Columns("SaleOrderID"), False)
             ds.Relations.Add(relation)
             dg.DataSource = ds
 

@@ -145,6 +145,7 @@ Public Class frmUserRemoveItems
     Private Sub PrintDeliveryDocket()
         m_strCustomer = ""
         m_strAddress = ""
+        m_strJobDescription = ""
 
         If Not String.IsNullOrEmpty(m_strJobNumber) Then
             Dim dsTransactions As DataSet
@@ -448,6 +449,10 @@ Public Class frmUserRemoveItems
 
                 lblMessage.Text = "Removed successful."
                 lblMessage.Visible = True
+                ' The docket and the MYOB invoice are made from the staged rows, so both come
+                ' before they are cleared.
+                PrintDeliveryDocket()
+                SynchMYOB()
 
                 clsDbiRemoveItem.ClearScannedItems("")
                 Populatedg()

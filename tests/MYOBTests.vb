@@ -1,6 +1,7 @@
 ''' <summary>
 ''' The MYOB link against the MYOB stand-in's company file (configuration MYOBDatabase, beside the
-''' program): reading and importing customer cards, invoicing a job, and receipts still to send.
+''' program): reading and importing customer cards, invoicing a job or a removal, receipts still to
+''' send and the purchase orders' log.
 ''' </summary>
 <TestFixture>
 Public Class MYOBTests
@@ -81,6 +82,82 @@ Public Class MYOBTests
         Assert.IsTrue(m_myob.CheckSetToMYOB(lngJobID))
         Assert.IsFalse(m_myob.CheckSetToMYOB(Database.InsertJob(Database.NewName("J"), True)))
         Assert.Throws(Of Exception)(Sub() m_myob.CreateInvoice(Database.NewName("No card "), "", True))
+    End Sub
+
+    ' A removal shows its delivery docket (the job's description for a job, none for the cash sale
+    ' after it), then offers the MYOB invoice: Yes invoices the named customer, No sends nothing.
+    <Test, Apartment(Threading.ApartmentState.STA)>
+    Public Sub RemovalShowsItsDocketThenOffersTheMYOBInvoice()
+        Dim strItemNo As String = Database.NewName("RM")
+        Dim lngItemID As Long = Database.InsertItem(strItemNo)
+        clsDbiItemPrice.Insert(lngItemID, Today, 5D, 5D, 12.5D, 0, 0, 0, 0, 0, True)
+        Dim lngInventoryID As Long = Database.InsertStock(lngItemID, Database.InsertLocation(), 10)
+        Dim strJobNo As String = Database.NewName("J")
+        Database.InsertJob(strJobNo)
+        Dim lstDockets As New List(Of String)
+
+        Using frm As New frmUserRemoveItems
+            frm.Show()
+            For Each strJob As String In {strJobNo, ""}
+                clsDbiRemoveItem.Insert(Now, lngInventoryID, 2, "", "", "", ApplicationVariables.g_strMachine, True, Nothing, Nothing)
+                frm.txtJob.Text = strJob
+                frm.txtFirstName.Text = "Harbour Constructions"
+                Dim lstMessages As List(Of String) = Dialogs.During(AddressOf frm.btnRemove.PerformClick, _
+                    Sub(dlg)
+                        If TypeOf dlg Is frmDeliveryDocket Then
+                            lstDockets.Add(CType(dlg, frmDeliveryDocket).lblJobDescription.Text)
+                            dlg.Close()
+                        ElseIf TypeOf dlg Is frmMYOBSynch Then
+                            Do Until CType(dlg, frmMYOBSynch).btnClose.Enabled
+                                Application.DoEvents()
+                            Loop
+                            dlg.Close()
+                        Else
+                            Dialogs.Click(dlg, If(strJob = "", "No", "Yes"))
+                        End If
+                    End Sub)
+                CollectionAssert.AreEqual({"Export To MYOB: Do you want to create invoices in MYOB?"}, lstMessages)
+            Next
+            frm.Close()
+        End Using
+
+        CollectionAssert.AreEqual({"Description : Job " & strJobNo, "Description : "}, lstDockets)
+        Dim strError As String = ""
+        Dim drSales() As DataRow = m_myob.GetMYOBDataset("SELECT CustomerName, ItemNumber, Quantity FROM Sales", strError).Tables(0).Select("ItemNumber = '" & strItemNo & "'")
+        Assert.AreEqual(1, drSales.Length)
+        Assert.AreEqual("Harbour Constructions", drSales(0)("CustomerName"))
+        Assert.AreEqual(2.0, CDbl(drSales(0)("Quantity")))
+        Assert.AreEqual(6, clsDbiInventory.GetDataRow(lngInventoryID).InventoryInStockQty)
+    End Sub
+
+    ' Each receipt sent to MYOB is logged under its order, and the order's MYOB log lists the
+    ' receipt's item and quantity under it.
+    <Test, Apartment(Threading.ApartmentState.STA)>
+    Public Sub SentReceiptsAreListedUnderTheirOrderInTheMYOBLog()
+        Dim strPurchaseOrderNo As String = Database.NewName("PO")
+        clsDatabaseFunctions.PurchaseOrderInsert(strPurchaseOrderNo, Today, Today.AddDays(7), "Open", 0, "Allied Hardware Supplies", "", "", "", "", "", "", False)
+        Dim lngPurchaseOrderID As Long = CLng(clsDatabaseFunctions.PurchaseOrderGetDatasetByPurchaseOrderNo(strPurchaseOrderNo, False).Tables(0).Rows(0)("PurchaseOrderID"))
+        Dim strItemNo As String = Database.NewName("RI")
+        Dim lngLineID As Long = clsDbiPurchaseOrderItem.Insert(lngPurchaseOrderID, 3, Database.InsertItem(strItemNo), 0, Now, 2D, Nothing, Nothing)
+        clsDbiReceivedItem.Insert(lngLineID, 3, Now, False, Nothing, Nothing)
+
+        Using frmSynch As New frmMYOBSynch("Purchase Order", Now, strPurchaseOrderNo, "", False)
+            Dialogs.During(Sub() frmSynch.ShowDialog(), Sub(dlg)
+                                                             Do Until frmSynch.btnClose.Enabled
+                                                                 Application.DoEvents()
+                                                             Loop
+                                                             dlg.Close()
+                                                         End Sub)
+        End Using
+        ApplicationVariables.gPurchaseOrderID = lngPurchaseOrderID
+        Using frm As New frmMYOBPurchaseOrder
+            frm.Show()
+            Dim dtLines As DataTable = CType(frm.dg.DataSource, DataSet).Tables(1)
+            Assert.AreEqual(1, dtLines.Rows.Count)
+            Assert.AreEqual("Test item " & strItemNo, dtLines.Rows(0)("Item"))
+            Assert.AreEqual(3, dtLines.Rows(0)("Quantity"))
+            frm.Close()
+        End Using
     End Sub
 
     ' Receipts against purchase orders wait to be sent to MYOB; once sent they are no longer listed.
