@@ -227,7 +227,7 @@ Public Class frmBuilt
                     ' inventory lookup.
                     longSiteID = clsDbiLocation.GetLocation(longItemID, longLocationID)
 
-                    Dim dsInventory As DataSet = clsDatabaseFunctions.InventoryGetDatasetByItemIDSiteIDLocationID(longItemID, longLocationID, longSiteID)
+                    Dim dsInventory As DataSet = clsDatabaseFunctions.InventoryGetDatasetByItemIDSiteIDLocationID(longItemID, longSiteID, longLocationID)
                     If dsInventory.Tables(0).Rows.Count > 0 Then
                         ' Only the first inventory row found for the item is used.
                         Dim longInventoryID As Long = CLng(dsInventory.Tables(0).Rows(0)("InventoryID"))
