@@ -118,6 +118,27 @@ Public Class InventoryTests
         Assert.AreEqual(4, clsDatabaseFunctions.ItemCheckQty(lngKitInventoryID))
     End Sub
 
+    ' The build screen's Availability tab lists the stock of each part, wherever its site and location
+    ' numbers differ.
+    <Test, Apartment(System.Threading.ApartmentState.STA)>
+    Public Sub BuildScreenListsThePartsStock()
+        Dim lngKitID As Long = Database.InsertItem(Database.NewName("KIT"))
+        Dim lngPartID As Long = Database.InsertItem(Database.NewName("PART"))
+        Assert.IsTrue(clsDatabaseFunctions.AssemblyKitItemInsert(lngKitID, lngPartID, 2))
+        Dim lngSiteID As Long
+        Database.InsertLocation(lngSiteID)
+        Dim lngLocationID As Long = clsDbiLocation.Insert(Database.NewName("Bay "), lngSiteID, True)
+        If lngLocationID = lngSiteID Then lngLocationID = clsDbiLocation.Insert(Database.NewName("Bay "), lngSiteID, True)
+        Database.InsertStock(lngPartID, lngLocationID, 10)
+        gItemID = lngKitID
+        gAssemblyKitID = lngKitID
+        Using frm As New frmBuilt
+            CollectionAssert.IsEmpty(ScreenTests.MessagesDuring(AddressOf frm.Show))
+            Assert.AreEqual(1, ScreenTests.ShownGrid(frm.dgAvailable).Rows.Count)
+            frm.Close()
+        End Using
+    End Sub
+
     <Test>
     Public Sub LookupsOfMissingRecordsGiveZeroOrEmpty()
         Dim strMissing As String = Database.NewName("NONE")
