@@ -28,7 +28,9 @@ Public Module ApplicationVariables
     Public g_strItemLabelType1, g_strItemLabelType2, g_strInventoryLabelType1, g_strInventoryLabelType2 As String
     Public g_strSerialLabelType1, g_strSerialLabelType2 As String
 
-    Public gFromDate, gToDate, g_dtReceive As Date
+    Public gFromDate, gToDate As Date
+    ' The time receipts by PO are logged under for MYOB: the start, then each Commit on frmReceivedByPO.
+    Public g_dtReceive As Date = Now
     Public g_intQuantity, gQuantity, gAssemblyKitQty, gintDelay, gintLoop As Integer
     Public g_blnPicking, g_blnShowExit, g_blnMyobEnable, g_blnCheckOutDate, gpCenterCon As Boolean
     Public g_guidRequestPickingKey, g_guidJobTaskID As Guid
