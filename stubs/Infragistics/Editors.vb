@@ -9,9 +9,15 @@ Namespace Infragistics.Win.UltraWinEditors
         Currency
     End Enum
 
+    ''' <summary>
+    ''' A text box. A click puts it in edit mode: like the real editor it then hosts an edit control over
+    ''' itself (ControlAdded), which takes the clicks and the typing and goes (ControlRemoved) when left.
+    ''' </summary>
     Public Class UltraTextEditor
         Inherits TextBox
         Implements ISupportInitialize
+
+        Private mEdit As TextBox
 
         Public Event ValueChanged As EventHandler
 
@@ -26,7 +32,39 @@ Namespace Infragistics.Win.UltraWinEditors
 
         Protected Overrides Sub OnTextChanged(e As EventArgs)
             MyBase.OnTextChanged(e)
+            If mEdit IsNot Nothing AndAlso mEdit.Text <> Text Then mEdit.Text = Text
             RaiseEvent ValueChanged(Me, e)
+        End Sub
+
+        ''' <summary>Enters edit mode if not in it; the click lands on the edit control, which raises the editor's Click too.</summary>
+        Protected Overrides Sub OnClick(e As EventArgs)
+            If mEdit Is Nothing Then
+                mEdit = New TextBox With {.Dock = DockStyle.Fill, .BorderStyle = BorderStyle.None, .Font = Font, .Multiline = Multiline,
+                    .ScrollBars = ScrollBars, .AcceptsReturn = AcceptsReturn, .ReadOnly = [ReadOnly], .PasswordChar = PasswordChar,
+                    .UseSystemPasswordChar = UseSystemPasswordChar, .CharacterCasing = CharacterCasing, .MaxLength = MaxLength,
+                    .TextAlign = TextAlign, .Text = Text}
+                AddHandler mEdit.Click, Sub(s, a) RaiseClick(a)
+                AddHandler mEdit.TextChanged, Sub(s, a) Text = mEdit.Text
+                AddHandler mEdit.KeyDown, Sub(s, a) OnKeyDown(a)
+                AddHandler mEdit.KeyPress, Sub(s, a) OnKeyPress(a)
+                AddHandler mEdit.KeyUp, Sub(s, a) OnKeyUp(a)
+                AddHandler mEdit.Leave, AddressOf OnEditLeave
+                Controls.Add(mEdit)
+                mEdit.Focus()
+            End If
+            InvokeOnClick(mEdit, e)
+        End Sub
+
+        Private Sub RaiseClick(e As EventArgs)
+            MyBase.OnClick(e)
+        End Sub
+
+        ''' <summary>Leaves edit mode: the edit control goes.</summary>
+        Private Sub OnEditLeave(sender As Object, e As EventArgs)
+            If sender IsNot mEdit Then Return
+            mEdit = Nothing
+            Controls.Remove(CType(sender, Control))
+            CType(sender, Control).Dispose()
         End Sub
 
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
@@ -36,13 +74,17 @@ Namespace Infragistics.Win.UltraWinEditors
         End Sub
     End Class
 
-    ''' <summary>A text box that takes a number; Value is the number typed (0 when empty).</summary>
+    ''' <summary>A text box that takes a number; it shows 0 until a number is typed (and again when left empty); Value is the number.</summary>
     Public Class UltraNumericEditor
         Inherits TextBox
         Implements ISupportInitialize
 
         Public Property NumericType As NumericType
         Public Property PromptChar As Char
+
+        Public Sub New()
+            Text = "0"
+        End Sub
 
         Public Property Value As Object
             Get
@@ -55,9 +97,14 @@ Namespace Infragistics.Win.UltraWinEditors
                 End Select
             End Get
             Set(value As Object)
-                Text = If(IsDBNull(value), "", Convert.ToString(value))
+                Text = If(value Is Nothing OrElse IsDBNull(value), "0", Convert.ToString(value))
             End Set
         End Property
+
+        Protected Overrides Sub OnLeave(e As EventArgs)
+            If Text.Trim() = "" Then Text = "0"
+            MyBase.OnLeave(e)
+        End Sub
 
         Protected Overrides Sub OnKeyPress(e As KeyPressEventArgs)
             If Not (Char.IsControl(e.KeyChar) OrElse Char.IsDigit(e.KeyChar) OrElse "-.,$".Contains(e.KeyChar)) Then e.Handled = True
@@ -168,6 +215,11 @@ Namespace Infragistics.Win.UltraWinEditors
                 Me.Value = value
             End Set
         End Property
+
+        ''' <summary>Empties the editor: it then holds no date.</summary>
+        Public Overrides Sub ResetText()
+            Me.Value = Nothing
+        End Sub
 
         Protected Overrides Sub OnValueChanged(e As EventArgs)
             If mSetting Then Return

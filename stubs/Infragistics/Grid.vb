@@ -33,6 +33,18 @@ Namespace Infragistics.Win.UltraWinGrid
     End Module
 
     ''' <summary>
+    ''' A DataGridView whose new-row line adds a data row only when double-clicked (UltraGrid.OnViewCellDoubleClick).
+    ''' Mono's adds one as soon as the current cell enters the line, and moving onto it a second one, committing
+    ''' the first while still empty.
+    ''' </summary>
+    Friend Class GridView
+        Inherits DataGridView
+
+        Protected Overrides Sub OnUserAddedRow(e As DataGridViewRowEventArgs)
+        End Sub
+    End Class
+
+    ''' <summary>
     ''' The grid: a DataGridView showing band 0 and, when the bound table has a child relation, a second one
     ''' below it showing band 1 for the active row. Columns come from DisplayLayout's model.
     ''' </summary>
@@ -40,7 +52,7 @@ Namespace Infragistics.Win.UltraWinGrid
         Inherits UserControl
         Implements ISupportInitialize
 
-        Private ReadOnly mMain As New DataGridView, mChild As New DataGridView
+        Private ReadOnly mMain As New GridView, mChild As New GridView
         Private ReadOnly mSplit As New Splitter With {.Dock = DockStyle.Bottom, .Visible = False}
         Private mSource As Object, mMember As String = "", mInit As Boolean
         Private mBs, mChildBs As BindingSource
@@ -76,7 +88,7 @@ Namespace Infragistics.Win.UltraWinGrid
                 AddHandler v.CellValueChanged, Sub(s, e)
                                                    mDirtyView = CType(s, DataGridView) : mDirtyRow = e.RowIndex
                                                End Sub
-                AddHandler v.RowValidated, AddressOf OnViewRowValidated
+                AddHandler v.Leave, Sub(s, e) OnViewRowLeft(CType(s, DataGridView), CType(s, DataGridView).CurrentCellAddress.Y)
                 AddHandler v.CellFormatting, AddressOf OnViewCellFormatting
                 AddHandler v.DefaultValuesNeeded, AddressOf OnViewDefaultValuesNeeded
                 AddHandler v.DataError, Sub(s, e) e.ThrowException = False
@@ -119,8 +131,12 @@ Namespace Infragistics.Win.UltraWinGrid
             mApps.Clear()
             mChildBs = Nothing
             mMain.Tag = Nothing : mChild.Tag = Nothing
+            mDirtyRow = -1
             Dim list = ListOf(mSource, mMember)
+            ' A new BindingSource puts its own (empty) Filter on the view it is given under Mono; it takes the view's.
+            Dim filter = TryCast(list, DataView)?.RowFilter
             mBs = If(TryCast(list, BindingSource), If(list Is Nothing, Nothing, New BindingSource(list, "")))
+            If filter <> "" Then mBs.Filter = filter
             DisplayLayout.Build(mBs)
             Dim hasChild = DisplayLayout.Bands.Count > 1
             mChild.Visible = hasChild : mSplit.Visible = hasChild
@@ -151,8 +167,13 @@ Namespace Infragistics.Win.UltraWinGrid
             mChildBs.DataSource = If(drv Is Nothing, Nothing, drv.CreateChildView(DisplayLayout.Bands(1).Relation))
         End Sub
 
+        ''' <summary>The current cell's row, else the source's position (Mono's CurrentRow can stay on the new-row line after a row is added).</summary>
+        Private Shared Function CurrentIndex(v As DataGridView, src As BindingSource) As Integer
+            Return If(v.CurrentCellAddress.Y >= 0, v.CurrentCellAddress.Y, src.Position)
+        End Function
+
         Private Function ActiveMainItem() As Object
-            Dim i = If(mMain.CurrentRow?.Index, mBs.Position)
+            Dim i = CurrentIndex(mMain, mBs)
             Return If(i >= 0 AndAlso i < mBs.Count, mBs(i), Nothing)
         End Function
 
@@ -199,7 +220,7 @@ Namespace Infragistics.Win.UltraWinGrid
                 Dim v = If(mActive Is mChild AndAlso mChild.Visible, mChild, mMain)
                 Dim src = SourceOf(v)
                 If src Is Nothing Then Return Nothing
-                Return RowAt(v, If(v.CurrentRow?.Index, src.Position))
+                Return RowAt(v, CurrentIndex(v, src))
             End Get
         End Property
 
@@ -221,7 +242,7 @@ Namespace Infragistics.Win.UltraWinGrid
 
         Public Function PerformAction(action As UltraGridAction) As Boolean
             If mBs Is Nothing OrElse mBs.Count = 0 Then Return False
-            Dim cur = If(mMain.CurrentRow?.Index, mBs.Position)
+            Dim cur = CurrentIndex(mMain, mBs)
             Dim target As Integer
             Select Case action
                 Case UltraGridAction.FirstRowInGrid : target = 0
@@ -261,11 +282,41 @@ Namespace Infragistics.Win.UltraWinGrid
             End If
         End Sub
 
+        ''' <summary>
+        ''' Raises DoubleClickRow and shows the band's row edit template. On the new-row line of a band with a
+        ''' template a new row is added, holding the columns' default values, and kept only when the template
+        ''' closes with its changes saved.
+        ''' </summary>
         Private Sub OnViewCellDoubleClick(sender As Object, e As DataGridViewCellEventArgs)
-            Dim row = RowAt(CType(sender, DataGridView), e.RowIndex)
+            Dim v = CType(sender, DataGridView)
+            Dim band = DisplayLayout.Bands(If(v Is mMain, 0, 1))
+            Dim row = RowAt(v, e.RowIndex)
+            If row Is Nothing AndAlso e.RowIndex >= 0 AndAlso v.Rows(e.RowIndex).IsNewRow AndAlso band.RowEditTemplate IsNot Nothing Then
+                Dim src = SourceOf(v)
+                Dim i = src.IndexOf(src.AddNew())
+                src.Position = i
+                Dim col = v.Columns.GetFirstColumn(DataGridViewElementStates.Visible)
+                If v.CurrentCellAddress.Y <> i AndAlso col IsNot Nothing Then v.CurrentCell = v.Rows(i).Cells(col.Index)
+                row = RowAt(v, i)
+            End If
             If row Is Nothing Then Return
+            Dim drv = TryCast(row.Item, DataRowView)
+            If drv IsNot Nothing AndAlso drv.IsNew Then
+                For Each c In band.Columns.List
+                    If c.DefaultCellValue IsNot Nothing AndAlso c.DataType IsNot Nothing AndAlso IsDBNull(drv(c.Key)) Then drv(c.Key) = c.DefaultCellValue
+                Next
+            End If
             RaiseEvent DoubleClickRow(Me, New DoubleClickRowEventArgs(row))
-            row.Band.RowEditTemplate?.ShowFor(row)
+            If row.Band.RowEditTemplate Is Nothing Then Return
+            Dim saved = row.Band.RowEditTemplate.ShowFor(row)
+            If drv IsNot Nothing AndAlso drv.IsNew Then
+                Try
+                    If saved Then drv.EndEdit() Else drv.CancelEdit()
+                Catch ex As DataException
+                    drv.CancelEdit() ' a row the data refuses (a required value left empty) is not added
+                End Try
+                SourceOf(v)?.ResetBindings(False)
+            End If
         End Sub
 
         Private Sub OnViewCellClick(sender As Object, e As DataGridViewCellEventArgs)
@@ -276,15 +327,23 @@ Namespace Infragistics.Win.UltraWinGrid
 
         Private Sub OnViewCellBeginEdit(sender As Object, e As DataGridViewCellCancelEventArgs)
             Dim v = CType(sender, DataGridView)
-            If v.Rows(e.RowIndex).IsNewRow Then Return
+            If v.Rows(e.RowIndex).IsNewRow Then
+                e.Cancel = True
+                Return
+            End If
             Dim b = DisplayLayout.Bands(If(v Is mMain, 0, 1)).Override.AllowUpdate
             If If(b <> DefaultableBoolean.Default, b, DisplayLayout.Override.AllowUpdate) = DefaultableBoolean.False Then e.Cancel = True
         End Sub
 
-        Private Sub OnViewRowValidated(sender As Object, e As DataGridViewCellEventArgs)
-            If sender IsNot mDirtyView OrElse e.RowIndex <> mDirtyRow Then Return
+        ''' <summary>
+        ''' Raises AfterRowUpdate for an edited row once it is left, for another row or for another control
+        ''' (the edit in hand is committed first). Mono's DataGridView never raises RowValidated.
+        ''' </summary>
+        Private Sub OnViewRowLeft(v As DataGridView, rowIndex As Integer)
+            If v.IsCurrentCellInEditMode Then v.EndEdit()
+            If v IsNot mDirtyView OrElse rowIndex <> mDirtyRow Then Return
             mDirtyRow = -1
-            Dim row = RowAt(mDirtyView, e.RowIndex)
+            Dim row = RowAt(v, rowIndex)
             If row IsNot Nothing Then RaiseEvent AfterRowUpdate(Me, New RowEventArgs(row))
         End Sub
 
@@ -300,6 +359,7 @@ Namespace Infragistics.Win.UltraWinGrid
             Dim v = CType(sender, DataGridView)
             Dim r = v.CurrentCellAddress.Y
             If Object.Equals(v.Tag, r) Then Return
+            If TypeOf v.Tag Is Integer Then OnViewRowLeft(v, CInt(v.Tag))
             v.Tag = r
             If v Is mMain Then ShowChildren()
             RaiseEvent AfterRowActivate(Me, EventArgs.Empty)
@@ -333,6 +393,35 @@ Namespace Infragistics.Win.UltraWinGrid
             mInit = False
             If mSource IsNot Nothing Then DataBind()
         End Sub
+    End Class
+
+    ''' <summary>
+    ''' The cell of a value-list column: shows the display text of its value, offers the list's display texts
+    ''' and takes the picked one back as its value (Mono's combo cell shows and parses the raw value).
+    ''' </summary>
+    Friend Class ValueListCell
+        Inherits DataGridViewComboBoxCell
+
+        Private Function Lookup(value As Object, fromKey As String, toKey As String) As Object
+            If value Is Nothing OrElse IsDBNull(value) OrElse TypeOf DataSource IsNot IList Then Return Nothing
+            For Each it In CType(DataSource, IList)
+                Dim f = Field(it, fromKey)
+                If Object.Equals(f, value) OrElse Convert.ToString(f) = Convert.ToString(value) Then Return Field(it, toKey)
+            Next
+            Return Nothing
+        End Function
+
+        Protected Overrides Function GetFormattedValue(value As Object, rowIndex As Integer, ByRef cellStyle As DataGridViewCellStyle, valueTypeConverter As TypeConverter, formattedValueTypeConverter As TypeConverter, context As DataGridViewDataErrorContexts) As Object
+            Dim shown = Lookup(value, ValueMember, DisplayMember)
+            If shown IsNot Nothing Then Return Convert.ToString(shown)
+            Return MyBase.GetFormattedValue(value, rowIndex, cellStyle, valueTypeConverter, formattedValueTypeConverter, context)
+        End Function
+
+        Public Overrides Function ParseFormattedValue(formattedValue As Object, cellStyle As DataGridViewCellStyle, formattedValueTypeConverter As TypeConverter, valueTypeConverter As TypeConverter) As Object
+            Dim value = Lookup(formattedValue, DisplayMember, ValueMember)
+            If value IsNot Nothing Then Return value
+            Return MyBase.ParseFormattedValue(formattedValue, cellStyle, formattedValueTypeConverter, valueTypeConverter)
+        End Function
     End Class
 
     ''' <summary>A drop-down of the bound rows showing the display column; Value is the value column of the chosen row.</summary>
@@ -502,6 +591,7 @@ Namespace Infragistics.Win.UltraWinGrid
 
         Private mRow As UltraGridRow
         Private mForm As Form
+        Private mSaved As Boolean
         Public Property BandKey As String
         Public Property BandHierarchyLevel As Integer
         Public ReadOnly Property ColumnData As New List(Of ColumnDescriptorData)
@@ -520,9 +610,11 @@ Namespace Infragistics.Win.UltraWinGrid
             Return list.FindAll(Function(p) mRow.Band.Columns.Find(p.ColumnKey) IsNot Nothing)
         End Function
 
-        Friend Sub ShowFor(row As UltraGridRow)
-            If mForm IsNot Nothing Then Return
+        ''' <summary>Shows the row as a dialog; True when it was closed with its changes saved.</summary>
+        Friend Function ShowFor(row As UltraGridRow) As Boolean
+            If mForm IsNot Nothing Then Return False
             mRow = row
+            mSaved = False
             For Each p In Proxies()
                 p.Text = Convert.ToString(row.Cells(p.ColumnKey).Value)
             Next
@@ -542,7 +634,17 @@ Namespace Infragistics.Win.UltraWinGrid
                 Location = loc
                 mForm.Dispose()
                 mForm = Nothing
+                mRow = Nothing
             End Try
+            Return mSaved
+        End Function
+
+        ''' <summary>A proxy follows its cell while the template shows the cell's row.</summary>
+        Friend Sub ShowCell(row As UltraGridRow, key As String)
+            If mRow Is Nothing OrElse Not Object.Equals(mRow.DataKey, row.DataKey) Then Return
+            For Each p In Proxies()
+                If String.Equals(p.ColumnKey, key, StringComparison.OrdinalIgnoreCase) Then p.Text = Convert.ToString(row.Cells(key).Value)
+            Next
         End Sub
 
         ''' <summary>Ends the dialog, first writing the proxies' text into the row when saveChanges.</summary>
@@ -551,8 +653,13 @@ Namespace Infragistics.Win.UltraWinGrid
             If saveChanges Then
                 For Each p In Proxies()
                     Dim col = mRow.Band.Columns(p.ColumnKey)
-                    mRow.Cells(p.ColumnKey).Value = If(p.Text = "" AndAlso col.DataType IsNot GetType(String), DBNull.Value, CObj(p.Text))
+                    If p.Text = "" AndAlso col.DataType IsNot GetType(String) Then
+                        mRow.Cells(p.ColumnKey).Value = DBNull.Value
+                    Else
+                        mRow.Cells(p.ColumnKey).Value = If(col.DataType Is GetType(Guid), CObj(New Guid(p.Text)), p.Text)
+                    End If
                 Next
+                mSaved = True
             End If
             mForm.Close()
         End Sub

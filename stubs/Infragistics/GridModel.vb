@@ -492,7 +492,7 @@ Namespace Infragistics.Win.UltraWinGrid
             Dim c As DataGridViewColumn
             Dim combo = TryCast(mValueList, UltraCombo)
             If combo IsNot Nothing Then
-                c = New DataGridViewComboBoxColumn With {.DataSource = combo.List, .ValueMember = combo.ValueKey, .DisplayMember = combo.DisplayKey}
+                c = New DataGridViewComboBoxColumn With {.CellTemplate = New ValueListCell, .DataSource = combo.List, .ValueMember = combo.ValueKey, .DisplayMember = combo.DisplayKey}
             ElseIf DataType Is GetType(Boolean) Then
                 c = New DataGridViewCheckBoxColumn()
             Else
@@ -644,6 +644,7 @@ Namespace Infragistics.Win.UltraWinGrid
                 Else
                     TypeDescriptor.GetProperties(Row.Item)(mKey).SetValue(Row.Item, value)
                 End If
+                Row.Band.RowEditTemplate?.ShowCell(Row, mKey)
             End Set
         End Property
     End Class
