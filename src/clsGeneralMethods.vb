@@ -109,7 +109,8 @@ Partial Public Class clsGeneralMethods
     ''' <summary>
     ''' Receives intQuantity into the stock record: onto its tracking row with the same values in
     ''' the dimensions the item is tracked by (serial, pallet, lot, date code), or onto a new
-    ''' tracking row holding the given values. The stock record's total is then brought up to date.
+    ''' tracking row holding the given values in those dimensions (no serial, the pallet and lot with
+    ''' no name and no date code in the others). The stock record's total is then brought up to date.
     ''' Returns the tracking row's ID, or 0 when nothing was received: a serial number already in
     ''' stock there, or an error (logged).
     ''' </summary>
@@ -118,6 +119,10 @@ Partial Public Class clsGeneralMethods
                                                        ByVal lngPalletID As Long, ByVal lngLotID As Long, ByVal strDateCode As String,
                                                        ByVal intQuantity As Integer, ByVal intCheckOutQuantity As Integer) As Long
         Dim lngTrackingID As Long = 0
+        If Not blnTrackedBySerialNumber Then strSerialNumber = ""
+        If Not blnTrackedByPallet Then lngPalletID = getPalletID("")
+        If Not blnTrackedByLot Then lngLotID = getLotID("")
+        If Not blnTrackedByDateCode Then strDateCode = ""
         Dim strFind As String = "SELECT InventoryItemTrackingID, Quantity FROM iInventoryItemTracking WHERE (InventoryID = @InventoryID)"
         If blnTrackedBySerialNumber Then strFind &= " AND (ISNULL(SerialNumber, N'') = @SerialNumber)"
         If blnTrackedByPallet Then strFind &= " AND (PalletID = @PalletID)"

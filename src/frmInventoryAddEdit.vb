@@ -28,8 +28,9 @@ Public Class frmInventoryAddEdit
     End Sub
 
     ''' <summary>
-    ''' Creates the stock record (its ID goes to gInventoryID) and receives the quantity into it, as
-    ''' the receive screen counts it received once this closes.
+    ''' Receives the quantity into the item's stock record at the location, created first when
+    ''' there is none (its ID goes to gInventoryID), as the receive screen counts it received once
+    ''' this closes.
     ''' </summary>
     Private Sub btnSaveExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSaveExit.Click
         Try
@@ -38,7 +39,8 @@ Public Class frmInventoryAddEdit
                 MsgBox("The item or the location is not known.", MsgBoxStyle.OkOnly, "Data Error")
                 Exit Sub
             End If
-            gInventoryID = clsDbiInventory.Insert(CInt(txtMinStockQty.Value), CInt(txtMaxStockQty.Value), CInt(txtReorderStockQty.Value), CInt(txtPackedQty.Value), lngItemID, False, 0, gLocationID, True)
+            gInventoryID = clsDatabaseFunctions.InventoryGetID(lngItemID, gLocationID)
+            If gInventoryID = 0 Then gInventoryID = clsDbiInventory.Insert(CInt(txtMinStockQty.Value), CInt(txtMaxStockQty.Value), CInt(txtReorderStockQty.Value), CInt(txtPackedQty.Value), lngItemID, False, 0, gLocationID, True)
             If CInt(txtQuantity.Value) > 0 Then
                 Dim lngTrackingID As Long = clsGeneralMethods.InsertInventoryItemTracking(gInventoryID, False, False, False, False, "", 0, 0, "", CInt(txtQuantity.Value), 0)
                 If lngTrackingID > 0 Then clsDatabaseFunctions.InventoryReceiveInsert(Date.Now, gFullName, lngTrackingID, CInt(txtQuantity.Value), "", "", "", "")

@@ -491,7 +491,7 @@ Partial Public Class frmReceiveItems
                 Else
                     ' Checked against the fields filled by setAvailability. On a mismatch the lot
                     ' and serial are cleared so they must be entered again.
-                    If Not (clsDbiInventory.CheckReceiveItem(SerialNumber, LotID)) Then
+                    If ItemIsTrackedBySerialNumber AndAlso Not (clsDbiInventory.CheckReceiveItem(SerialNumber, LotID)) Then
                         Me.txtLot.Text = ""
                         Me.txtSerialNumber.Text = ""
                         MessageBox.Show("Item serial number does not match with the lot.", "Unmatch Item", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
@@ -1176,8 +1176,6 @@ Partial Public Class frmReceiveItems
                         End If
                     Case clsDbiInventoryItemTracking.Inventory_Status.InSystem_Already
                         MessageBox.Show("Can not return item that is already in the system.", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
-                    Case Else
-                        MessageBox.Show("Can not return item that is not in the system.", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
 
                 End Select
             End If

@@ -135,7 +135,7 @@ Public Class frmReceivedBySerial
     Private Sub btnReceive_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnReceive.Click
         Dim lstSerials As New List(Of String)
         Dim lngPalletID As Long = clsGeneralMethods.getPalletID(txtPallet.Text)
-        Dim lngLotID As Long = clsGeneralMethods.getLotID(txtLot.Text)
+        Dim lngLotID As Long = clsGeneralMethods.getLotID(If(m_blnTrackedByLot, txtLot.Text, ""))
         Dim strFailed As String = ""
 
         If m_lngInventoryID = 0 Then

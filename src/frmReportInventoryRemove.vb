@@ -63,7 +63,7 @@ Public Class frmReportInventoryRemove
     Private Sub btnRunReport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRunReport.Click
         ' Every filter is copied into shared application variables before the viewer is opened.
         ' CLng and CDate throw if the combo or date values cannot be converted.
-        ApplicationVariables.gContactID = CLng(cmbContact.Value)
+        ApplicationVariables.gContact = clsDbxContacts.GetName(CLng(cmbContact.Value))
         ApplicationVariables.gFromDate = CDate(dFrom.Value)
         ApplicationVariables.gToDate = CDate(dTo.Value)
         ApplicationVariables.gItemNo = txtItemNo.Text

@@ -76,7 +76,7 @@ Public Class frmUserCheckInItems
             clsGeneralMethods.UpdateInventoryItemTrackingCheckOutQty(lngTrackingID, Math.Max(0, intCheckedOut - intQty))
             clsGeneralMethods.UpdateInventoryTotalQty(lngInventoryID, clsGeneralMethods.GetInventoryTotalQty(lngInventoryID))
 
-            Dim decJobID As Decimal? = Nothing
+            Dim decJobID As Decimal? = 0
             Dim lngJobID As Long = clsGeneralMethods.getJobID(dg.ActiveRow.Cells("InventoryCheckOutJobNo").Value.ToString)
             If lngJobID > 0 Then decJobID = lngJobID
             clsDbiInventoryCheckIn.Insert(lngTrackingID, Now, txtNote.Text, intQty, gFullName, decJobID, _
