@@ -795,12 +795,7 @@ Partial Public Class clsDatabaseFunctions
     ''' True when a company, active or not, still has this type, so the type must not be deleted.
     ''' </summary>
     Public Shared Function CompanyTypeCheck(ByVal longID As Long) As Boolean
-        Using myConnection As SqlConnection = New SqlConnection(ApplicationVariables.gConnectionString)
-            Dim myCommand As SqlCommand = New SqlCommand("SELECT COUNT(*) FROM xCompanies WHERE CompanyTypeID = @CompanyTypeID", myConnection)
-            myCommand.Parameters.AddWithValue("@CompanyTypeID", longID)
-            myConnection.Open()
-            Return CInt(myCommand.ExecuteScalar()) > 0
-        End Using
+        Return CInt(QueryScalar("SELECT COUNT(*) FROM xCompanies WHERE CompanyTypeID = @CompanyTypeID", New SqlClient.SqlParameter("@CompanyTypeID", longID))) > 0
     End Function
 
     ''' <summary>

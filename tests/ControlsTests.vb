@@ -16,7 +16,7 @@ Public Class ControlsTests
             frm.txtItem.Text = strItemNo
             frm.txtDescription.Text = "Untouched sizes"
             frm.cmbCat.SelectedIndex = 0
-            CollectionAssert.IsEmpty(MessagesDuring(AddressOf BarButton(frm.UltraExplorerBar1, "Save").PerformClick))
+            CollectionAssert.IsEmpty(ScreenTests.MessagesDuring(AddressOf ScreenTests.BarButton(frm.UltraExplorerBar1, "Save").PerformClick))
             frm.Close()
         End Using
         Dim drItem As DataRow = clsDatabaseFunctions.ItemGetDatasetByItemNo(strItemNo, False).Tables(0).Rows(0)
@@ -38,10 +38,10 @@ Public Class ControlsTests
             Assert.IsNull(frm.cmbDateCode.Value)
             Assert.AreEqual("Available : 5", frm.btnShowAvailability.Text)
             frm.txtQty.Value = 6
-            CollectionAssert.AreEqual({"Error Low Stock: Not enough stock to remove."}, MessagesDuring(AddressOf frm.btnAdd.PerformClick))
+            CollectionAssert.AreEqual({"Error Low Stock: Not enough stock to remove."}, ScreenTests.MessagesDuring(AddressOf frm.btnAdd.PerformClick))
             frm.txtItem.Text = strItemNo
             frm.txtQty.Value = 2
-            CollectionAssert.IsEmpty(MessagesDuring(AddressOf frm.btnAdd.PerformClick))
+            CollectionAssert.IsEmpty(ScreenTests.MessagesDuring(AddressOf frm.btnAdd.PerformClick))
             Assert.AreEqual(1, frm.dg.Rows.Count)
             Assert.AreEqual(2, CInt(frm.dg.Rows(0).Cells("RemoveItemQuantity").Value))
         End Using
@@ -56,7 +56,7 @@ Public Class ControlsTests
             frmHost.Controls.Add(frm)
             frmHost.Show() : frm.Show()
             Dim blnKeypad As Boolean
-            MessagesDuring(Sub() Touch(frm.txtItem),
+            ScreenTests.MessagesDuring(Sub() Touch(frm.txtItem),
                            Function(f) TypeOf f Is frmUserKeypadAlpha,
                            Sub(f)
                                blnKeypad = True
@@ -76,11 +76,11 @@ Public Class ControlsTests
         clsDbilnkTaskItems.Insert(guidTaskID, Database.InsertItem(Database.NewName("CT")), 0, True, Now, 0)
         Using frm As New frmJobAddEdit
             frm.Show()
-            BarButton(frm.UltraExplorerBar1, "Tasks").PerformClick()
-            Dim lstMessages As List(Of String) = MessagesDuring(Sub() DoubleClick(frm.dgTasks, 0),
+            ScreenTests.BarButton(frm.UltraExplorerBar1, "Tasks").PerformClick()
+            Dim lstMessages As List(Of String) = ScreenTests.MessagesDuring(Sub() DoubleClick(frm.dgTasks, 0),
                 Function(f) f.Contains(frm.dgEditTask),
                 Sub(f)
-                    Dim dgv As DataGridView = ShownGrid(frm.dgTaskItems)
+                    Dim dgv As DataGridView = ScreenTests.ShownGrid(frm.dgTaskItems)
                     dgv.Focus()
                     dgv.CurrentCell = dgv.Rows(0).Cells("lnkTaskItemsQuantity")
                     dgv.BeginEdit(True)
@@ -102,9 +102,9 @@ Public Class ControlsTests
         Dim strNextNumber As String = clsDbiTask.GetNextTaskNumber(gJobID)
         Using frm As New frmJobAddEdit
             frm.Show()
-            BarButton(frm.UltraExplorerBar1, "Tasks").PerformClick()
+            ScreenTests.BarButton(frm.UltraExplorerBar1, "Tasks").PerformClick()
             Dim strNumber As String = ""
-            CollectionAssert.IsEmpty(MessagesDuring(Sub() DoubleClick(frm.dgTasks, 0),
+            CollectionAssert.IsEmpty(ScreenTests.MessagesDuring(Sub() DoubleClick(frm.dgTasks, 0),
                 Function(f) f.Contains(frm.dgEditTask),
                 Sub(f)
                     strNumber = frm.ugcpTaskNumber.Text
@@ -130,8 +130,8 @@ Public Class ControlsTests
         Dim guidTaskID As Guid = InsertTask(gJobID, "Rough in")
         Using frm As New frmJobAddEdit
             frm.Show()
-            BarButton(frm.UltraExplorerBar1, "Tasks").PerformClick()
-            Dim dgv As DataGridView = ShownGrid(frm.dgTasks)
+            ScreenTests.BarButton(frm.UltraExplorerBar1, "Tasks").PerformClick()
+            Dim dgv As DataGridView = ScreenTests.ShownGrid(frm.dgTasks)
             Assert.AreEqual("Medium", dgv.Rows(0).Cells("TaskPriorityID").FormattedValue)
             dgv.Focus()
             dgv.CurrentCell = dgv.Rows(0).Cells("TaskPriorityID")
@@ -140,7 +140,7 @@ Public Class ControlsTests
             Assert.AreEqual(clsDbiTaskPriority.GetDataSetSort("TaskPriorityOrder").Tables(0).Rows.Count, cmbPicker.Items.Count)
             cmbPicker.SelectedIndex = cmbPicker.FindStringExact("High")
             dgv.EndEdit()
-            CollectionAssert.IsEmpty(MessagesDuring(Sub() DoubleClick(frm.dgTasks, 0),
+            CollectionAssert.IsEmpty(ScreenTests.MessagesDuring(Sub() DoubleClick(frm.dgTasks, 0),
                 Function(f) f.Contains(frm.dgEditTask),
                 Sub(f) frm.btnTemplateOk.PerformClick()))
             frm.Close()
@@ -154,7 +154,7 @@ Public Class ControlsTests
     Public Sub MYOBCardSearchListsOnlyMatchingCards()
         Call New MYOBTests().OpenTheCompanyFile()
         Using frm As New frmMYOBContactSelect(frmMYOBContactSelect.enType.Customers)
-            CollectionAssert.IsEmpty(MessagesDuring(AddressOf frm.Show))
+            CollectionAssert.IsEmpty(ScreenTests.MessagesDuring(AddressOf frm.Show))
             Assert.Greater(frm.dg.Rows.Count, 1)
             frm.txtName.Text = "plumb"
             frm.btnSearch.PerformClick()
@@ -169,45 +169,9 @@ Public Class ControlsTests
                                  clsDbiTaskStatus.GetID(clsDbiTaskStatus.Status.Active), Now, Now, Nothing, 0, "", False, 1, 0, False, Nothing, "", Nothing)
     End Function
 
-    ''' <summary>
-    ''' Runs act, closing every message box shown meanwhile; returns each one's caption and text. A
-    ''' dialog that isDialog picks, when it opens meanwhile, gets answer once (after the timer's tick, so
-    ''' that message boxes it brings up are closed too).
-    ''' </summary>
-    Private Shared Function MessagesDuring(ByVal act As Action, Optional ByVal isDialog As Func(Of Form, Boolean) = Nothing, _
-                                           Optional ByVal answer As Action(Of Form) = Nothing) As List(Of String)
-        Dim lstMessages As New List(Of String)
-        Dim blnAnswered As Boolean
-        Using tmr As New Timer With {.Interval = 100}
-            AddHandler tmr.Tick, Sub()
-                                     For Each frm As Form In New ArrayList(Application.OpenForms)
-                                         If frm.GetType().Name = "MessageBoxForm" Then
-                                             lstMessages.Add(frm.Text & ": " & CStr(frm.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(frm)))
-                                             frm.Close()
-                                         ElseIf isDialog IsNot Nothing AndAlso Not blnAnswered AndAlso frm.Visible AndAlso isDialog(frm) Then
-                                             blnAnswered = True
-                                             Dim frmDialog As Form = frm
-                                             frmDialog.BeginInvoke(Sub() answer(frmDialog))
-                                         End If
-                                     Next
-                                 End Sub
-            tmr.Start()
-            act()
-        End Using
-        Return lstMessages
-    End Function
-
-    ''' <summary>The table a grid shows on screen (its band 0).</summary>
-    Private Shared Function ShownGrid(ByVal ctl As Control) As DataGridView
-        For Each c As Control In ctl.Controls
-            If TypeOf c Is DataGridView Then Return CType(c, DataGridView)
-        Next
-        Return Nothing
-    End Function
-
     ''' <summary>Double-clicks a row of the grid as the mouse would (the new-row line is the row after the last).</summary>
     Private Shared Sub DoubleClick(ByVal ctl As Control, ByVal intRow As Integer)
-        Dim dgv As DataGridView = ShownGrid(ctl)
+        Dim dgv As DataGridView = ScreenTests.ShownGrid(ctl)
         Dim intColumn As Integer
         While Not dgv.Columns(intColumn).Visible
             intColumn += 1
@@ -221,12 +185,5 @@ Public Class ControlsTests
         GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(ctl, {EventArgs.Empty})
     End Sub
 
-    ''' <summary>The side bar's button showing strText (a group header or an item).</summary>
-    Private Shared Function BarButton(ByVal bar As Control, ByVal strText As String) As Button
-        For Each ctl As Control In bar.Controls
-            If ctl.Text = strText Then Return CType(ctl, Button)
-        Next
-        Return Nothing
-    End Function
 
 End Class

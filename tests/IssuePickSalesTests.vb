@@ -48,8 +48,8 @@ Public Class IssuePickSalesTests
 
         Using frm As New frmJobPickList(True)
             frm.Show()
-            BarButton(frm.UltraExplorerBar1, "Pick").PerformClick()
-            BarButton(frm.UltraExplorerBar1, "Pick").PerformClick()
+            ScreenTests.BarButton(frm.UltraExplorerBar1, "Pick").PerformClick()
+            ScreenTests.BarButton(frm.UltraExplorerBar1, "Pick").PerformClick()
             Dim drLine As DataRow = CType(frm.dg.DataSource, DataSet).Tables(0).Rows(0)
             Assert.AreEqual(3, drLine("Picked"))
             Assert.AreEqual(0, drLine("To Pick"))
@@ -96,7 +96,7 @@ Public Class IssuePickSalesTests
                                                                        Dim frmSelect As frmCustomerSelect = CType(dlg, frmCustomerSelect)
                                                                        frmSelect.txtName.Text = strCustomer
                                                                        frmSelect.btnSearch.PerformClick()
-                                                                       BarButton(frmSelect.UltraExplorerBar1, "Select").PerformClick()
+                                                                       ScreenTests.BarButton(frmSelect.UltraExplorerBar1, "Select").PerformClick()
                                                                    End Sub)
             Assert.AreEqual(strCustomer, frm.txtCustomer.Text)
             frm.Close()
@@ -152,10 +152,6 @@ Public Class IssuePickSalesTests
                                  clsDbiTaskStatus.GetID(clsDbiTaskStatus.Status.Active), Now, Nothing, Nothing, 0, "", False, 1, 0, False, Nothing, "", Nothing)
     End Function
 
-    ''' <summary>The side bar's button showing strText.</summary>
-    Friend Shared Function BarButton(ByVal bar As Control, ByVal strText As String) As Button
-        Return bar.Controls.OfType(Of Button)().First(Function(b) b.Text = strText)
-    End Function
 
 End Class
 

@@ -95,16 +95,23 @@ Public Class ScreenTests
 
     ''' <summary>
     ''' Runs act, closing every message box shown meanwhile (a modal box would hold the test);
-    ''' returns each one's caption and text.
+    ''' returns each one's caption and text. A dialog that isDialog picks, when it opens meanwhile,
+    ''' gets answer once (after the timer's tick, so that message boxes it brings up are closed too).
     ''' </summary>
-    Friend Shared Function MessagesDuring(ByVal act As Action) As List(Of String)
+    Friend Shared Function MessagesDuring(ByVal act As Action, Optional ByVal isDialog As Func(Of Form, Boolean) = Nothing, _
+                                          Optional ByVal answer As Action(Of Form) = Nothing) As List(Of String)
         Dim lstMessages As New List(Of String)
+        Dim blnAnswered As Boolean
         Using tmr As New Timer With {.Interval = 100}
             AddHandler tmr.Tick, Sub()
                                      For Each frm As Form In New ArrayList(Application.OpenForms)
                                          If frm.GetType().Name = "MessageBoxForm" Then
                                              lstMessages.Add(frm.Text & ": " & CStr(frm.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(frm)))
                                              frm.Close()
+                                         ElseIf isDialog IsNot Nothing AndAlso Not blnAnswered AndAlso frm.Visible AndAlso isDialog(frm) Then
+                                             blnAnswered = True
+                                             Dim frmDialog As Form = frm
+                                             frmDialog.BeginInvoke(Sub() answer(frmDialog))
                                          End If
                                      Next
                                  End Sub
