@@ -1,7 +1,7 @@
 ''' <summary>
 ''' Picks a stock row (item at a location) of the current site gSiteID. Select leaves it in gItemID,
-''' gInventoryID and gLocationID; Exit leaves gItemID at 0. Opened from a job (the main window's
-''' "Job" screen), the item is also added to job gJobID with the quantity asked for.
+''' gInventoryID and gLocationID; Exit leaves gItemID at 0. Opened from the job screen, the quantity
+''' asked for is also taken from that stock row and issued to job gJobID.
 ''' </summary>
 Public Class frmInventorySelect
 
@@ -65,16 +65,42 @@ Public Class frmInventorySelect
         gInventoryID = CLng(dg.ActiveRow.Cells("InventoryID").Value)
         gLocationID = CLng(dg.ActiveRow.Cells("LocationID").Value)
 
-        ' Like frmItemSelect for a purchase order: the screen open in the main window says where
-        ' the pick goes.
-        If LCase(gSelectedInventoryManagerItem) = "job" AndAlso gJobID > 0 Then
+        ' Opened from the job screen (a modal dialog, so still open), the pick goes to its job; the
+        ' screen open in the main window tells nothing of that (the remove screen opens this too).
+        If gJobID > 0 AndAlso Application.OpenForms.OfType(Of frmJobAddEdit)().Any() Then
             Me.TopMost = False
             Dim frmQuantity As New frmQuantityDialog
             frmQuantity.ShowDialog()
             If g_intQuantity <= 0 Then Exit Sub
-            clsDatabaseFunctions.JobItemInsert(gJobID, gItemID, g_intQuantity)
+            If Not IssueToJob(g_intQuantity) Then
+                MessageBox.Show("Not enough stock in one place at this location for:" & vbCrLf & dg.ActiveRow.Cells("ItemNo").Value.ToString, _
+                                "Inventory Select", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                Exit Sub
+            End If
         End If
         Me.Close()
     End Sub
+
+    ''' <summary>
+    ''' As the job's pick list does: takes intQty off one tracking row of the picked stock row
+    ''' (gInventoryID) that holds enough, logs the removal and issues it to job gJobID, with the
+    ''' row's serial number if it has one. False when no tracking row holds enough.
+    ''' </summary>
+    Private Function IssueToJob(ByVal intQty As Integer) As Boolean
+        For Each dr As DataRow In clsDatabaseFunctions.InventoryItemTrackingGetDatasetByInventoryID(gInventoryID).Tables(0).Rows
+            Dim intInStock As Integer = If(IsDBNull(dr("Quantity")), 0, CInt(dr("Quantity")))
+            If intInStock < intQty Then Continue For
+
+            Dim lngTrackingID As Long = CLng(dr("InventoryItemTrackingID"))
+            Dim strSerial As String = dr("SerialNumber").ToString
+            clsGeneralMethods.UpdateInventoryItemTrackingQty(lngTrackingID, intInStock - intQty)
+            clsGeneralMethods.UpdateInventoryTotalQty(gInventoryID, clsGeneralMethods.GetInventoryTotalQty(gInventoryID))
+            clsDbiInventoryRemove.Insert(Now, gFullName, lngTrackingID, intQty, "", "", clsGeneralMethods.getSiteName(gSiteID), _
+                                         clsGeneralMethods.getLocationName(gLocationID), clsDbiJob.GetNumber(gJobID), "Job items add")
+            clsDbiJobItem.Insert(gJobID, gItemID, intQty, If(strSerial = "", Nothing, strSerial))
+            Return True
+        Next
+        Return False
+    End Function
 
 End Class
