@@ -26,6 +26,7 @@ Partial Class frmInventoryAddEdit
         Me.txtItemNo = New Infragistics.Win.UltraWinEditors.UltraTextEditor()
         Me.UltraLabel2 = New Infragistics.Win.Misc.UltraLabel()
         Me.txtLocation = New Infragistics.Win.UltraWinEditors.UltraTextEditor()
+        Me.cmbLocation = New Infragistics.Win.UltraWinGrid.UltraCombo()
         Me.UltraLabel3 = New Infragistics.Win.Misc.UltraLabel()
         Me.txtQuantity = New Infragistics.Win.UltraWinEditors.UltraNumericEditor()
         Me.UltraLabel4 = New Infragistics.Win.Misc.UltraLabel()
@@ -40,6 +41,7 @@ Partial Class frmInventoryAddEdit
         Me.btnExit = New Infragistics.Win.Misc.UltraButton()
         CType(Me.txtItemNo, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.txtLocation, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.cmbLocation, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.txtQuantity, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.txtMinStockQty, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.txtMaxStockQty, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -76,8 +78,15 @@ Partial Class frmInventoryAddEdit
         Me.txtLocation.Location = New System.Drawing.Point(148, 39)
         Me.txtLocation.Name = "txtLocation"
         Me.txtLocation.ReadOnly = True
-        Me.txtLocation.Size = New System.Drawing.Size(282, 21)
+        Me.txtLocation.Size = New System.Drawing.Size(138, 21)
         Me.txtLocation.TabIndex = 3
+        '
+        'cmbLocation
+        '
+        Me.cmbLocation.Location = New System.Drawing.Point(292, 39)
+        Me.cmbLocation.Name = "cmbLocation"
+        Me.cmbLocation.Size = New System.Drawing.Size(138, 21)
+        Me.cmbLocation.TabIndex = 4
         '
         'UltraLabel3
         '
@@ -194,6 +203,7 @@ Partial Class frmInventoryAddEdit
         Me.Controls.Add(Me.UltraLabel4)
         Me.Controls.Add(Me.txtQuantity)
         Me.Controls.Add(Me.UltraLabel3)
+        Me.Controls.Add(Me.cmbLocation)
         Me.Controls.Add(Me.txtLocation)
         Me.Controls.Add(Me.UltraLabel2)
         Me.Controls.Add(Me.txtItemNo)
@@ -206,6 +216,7 @@ Partial Class frmInventoryAddEdit
         Me.Text = "Inventory Add"
         CType(Me.txtItemNo, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.txtLocation, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.cmbLocation, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.txtQuantity, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.txtMinStockQty, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.txtMaxStockQty, System.ComponentModel.ISupportInitialize).EndInit()
@@ -219,6 +230,7 @@ Partial Class frmInventoryAddEdit
     Friend WithEvents txtItemNo As Infragistics.Win.UltraWinEditors.UltraTextEditor
     Friend WithEvents UltraLabel2 As Infragistics.Win.Misc.UltraLabel
     Friend WithEvents txtLocation As Infragistics.Win.UltraWinEditors.UltraTextEditor
+    Friend WithEvents cmbLocation As Infragistics.Win.UltraWinGrid.UltraCombo
     Friend WithEvents UltraLabel3 As Infragistics.Win.Misc.UltraLabel
     Friend WithEvents txtQuantity As Infragistics.Win.UltraWinEditors.UltraNumericEditor
     Friend WithEvents UltraLabel4 As Infragistics.Win.Misc.UltraLabel

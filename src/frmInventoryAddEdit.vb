@@ -2,8 +2,9 @@ Public Class frmInventoryAddEdit
 
     ''' <summary>
     ''' Opened by frmReceiveItems when the item (gItemNo) has no stock record at the receiving site
-    ''' and location (gSiteID, gLocationID): shows them with the quantity being received (gQuantity)
-    ''' and the start levels frmItemAddEdit gives a new item's first stock record.
+    ''' (gSiteID): shows the site, offers its locations (the default location picked when it is one
+    ''' of them), the quantity being received (gQuantity) and the start levels frmItemAddEdit gives
+    ''' a new item's first stock record.
     ''' </summary>
     Private Sub frmInventoryAddEdit_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         Try
@@ -14,13 +15,25 @@ Public Class frmInventoryAddEdit
             txtReorderStockQty.Value = 5
             txtPackedQty.Value = 1
             Dim dsSite As DataSet = clsDatabaseFunctions.SiteBySiteIDGetDataset(gSiteID)
-            Dim dsLocation As DataSet = clsDatabaseFunctions.LocationByLocationIDGetDataset(gLocationID)
-            If dsSite.Tables(0).Rows.Count > 0 AndAlso dsLocation.Tables(0).Rows.Count > 0 Then
-                txtLocation.Text = CStr(dsSite.Tables(0).Rows(0)("SiteName")) & " / " & CStr(dsLocation.Tables(0).Rows(0)("LocationName"))
+            If dsSite.Tables(0).Rows.Count > 0 Then txtLocation.Text = CStr(dsSite.Tables(0).Rows(0)("SiteName"))
+            Dim dsLocation As DataSet = clsDatabaseFunctions.LocationGetDatasetBySiteID(gSiteID, True)
+            cmbLocation.DataSource = dsLocation
+            cmbLocation.ValueMember = "LocationID"
+            cmbLocation.DisplayMember = "LocationName"
+            cmbLocation.DataBind()
+            Dim dsDefault As DataSet = clsDatabaseFunctions.DefaultGetDatasetByDefaultKey("Location")
+            If dsDefault.Tables(0).Rows.Count > 0 AndAlso IsNumeric(dsDefault.Tables(0).Rows(0)("DefaultValue")) AndAlso _
+                dsLocation.Tables(0).Select("LocationID = " & CLng(dsDefault.Tables(0).Rows(0)("DefaultValue"))).Length > 0 Then
+                cmbLocation.Value = CLng(dsDefault.Tables(0).Rows(0)("DefaultValue"))
             End If
         Catch ex As Exception
             MessageBox.Show("Error Populating Form " & ex.Message)
         End Try
+    End Sub
+
+    Private Sub cmbLocation_InitializeLayout(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs) Handles cmbLocation.InitializeLayout
+        cmbLocation.DisplayLayout.Bands(0).Columns(0).Hidden = True
+        cmbLocation.DisplayLayout.Bands(0).Columns(2).Hidden = True
     End Sub
 
     Private Sub btnExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExit.Click
@@ -28,13 +41,14 @@ Public Class frmInventoryAddEdit
     End Sub
 
     ''' <summary>
-    ''' Receives the quantity into the item's stock record at the location, created first when
-    ''' there is none (its ID goes to gInventoryID), as the receive screen counts it received once
-    ''' this closes.
+    ''' Receives the quantity into the item's stock record at the location picked (gLocationID),
+    ''' created first when there is none (its ID goes to gInventoryID), as the receive screen counts
+    ''' it received once this closes.
     ''' </summary>
     Private Sub btnSaveExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSaveExit.Click
         Try
             Dim lngItemID As Long = clsDbiItem.GetID(gItemNo)
+            gLocationID = CLng(Val(cmbLocation.Value))
             If lngItemID = 0 OrElse gLocationID = 0 Then
                 MsgBox("The item or the location is not known.", MsgBoxStyle.OkOnly, "Data Error")
                 Exit Sub
