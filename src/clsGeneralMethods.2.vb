@@ -234,11 +234,19 @@ Partial Public Class clsGeneralMethods
 
             Dim blnSerialNumber, blnPallet, blnLot, blnDateCode As Boolean
             SetItemTrackedBy(lngItemID, blnSerialNumber, blnPallet, blnLot, blnDateCode)
-            If InsertInventoryItemTracking(lngInventoryID, blnSerialNumber, blnPallet, blnLot, blnDateCode, drReceive("SerialNumber").ToString, 1, 1,
-                                           drReceive("DateCode").ToString, intQuantity, 0) = 0 Then Return False
+            Dim lngTrackingID As Long = InsertInventoryItemTracking(lngInventoryID, blnSerialNumber, blnPallet, blnLot, blnDateCode, drReceive("SerialNumber").ToString, 1, 1,
+                                                                    drReceive("DateCode").ToString, intQuantity, 0)
+            If lngTrackingID = 0 Then Return False
             If drReceive("PurchaseOrderItemID") IsNot DBNull.Value Then
-                clsDbiReceivedItem.Insert(CDec(drReceive("PurchaseOrderItemID")), intQuantity, If(drReceive("ReceivedDate") Is DBNull.Value, Now, CDate(drReceive("ReceivedDate"))),
-                                          False, lngInventoryID, False)
+                Dim dtReceived As Date = If(drReceive("ReceivedDate") Is DBNull.Value, Now, CDate(drReceive("ReceivedDate")))
+                clsDbiReceivedItem.Insert(CDec(drReceive("PurchaseOrderItemID")), intQuantity, dtReceived, False, lngInventoryID, False)
+                ' Logged under the order's number and supplier as frmReceivedByPO logs a receipt: the
+                ' order's received quantity is counted from this log.
+                For Each drOrder As DataRow In SQLHelper.ExecuteDataSet(gConnectionString, CommandType.Text, "SELECT iPurchaseOrder.PurchaseOrderNo, iPurchaseOrder.PurchaseOrderSupplierName " &
+                        "FROM iPurchaseOrder INNER JOIN iPurchaseOrderItem ON iPurchaseOrder.PurchaseOrderID = iPurchaseOrderItem.PurchaseOrderID WHERE (iPurchaseOrderItem.PurchaseOrderItemID = @PurchaseOrderItemID)",
+                        New SqlClient.SqlParameter("@PurchaseOrderItemID", CLng(drReceive("PurchaseOrderItemID")))).Tables(0).Rows
+                    clsDatabaseFunctions.InventoryReceiveInsert(dtReceived, m_strDeviceMachine, lngTrackingID, intQuantity, drOrder("PurchaseOrderNo").ToString, drOrder("PurchaseOrderSupplierName").ToString, "", "Purchase Order Receive.")
+                Next
             End If
             Return True
         Catch ex As Exception

@@ -60,6 +60,7 @@ Public Class frmReceivedByPO
 
                                     Dim _frmReceivedBySerial As New frmReceivedBySerial(ApplicationVariables.gUserName, strReceivedData, _blnIsPallet, _blnIsLot, _intQuantity)
                                     _frmReceivedBySerial.ShowDialog()
+                                    Me.dg.Rows(_intCtr).Cells("ReceivingQty").Value = clsDbiInventoryReceive.GetReceivedQuantity(ApplicationVariables.gPurchaseOrderID, _lngItemID)
                                 ElseIf Me.dg.Rows(_intCtr).Cells("ItemTrackedByPallet").Value = True OrElse Me.dg.Rows(_intCtr).Cells("ItemTrackedByLot").Value = True Then
                                     'do nothing
                                 Else
@@ -291,6 +292,9 @@ Public Class frmReceivedByPO
 
             Dim _frmReceivedBySerial As New frmReceivedBySerial(_purchaseOrderItemID, ApplicationVariables.gUserName, _strItemNo, _blnIsPallet, _blnIsLot, _intQtyToBeReceived, _lngInventoryID)
             _frmReceivedBySerial.ShowDialog()
+            ' The dialog may receive only some of the serials: the line's received quantity is read
+            ' again, so the next click offers only what is still outstanding.
+            e.Cell.Row.Cells("ReceivingQty").Value = clsDbiInventoryReceive.GetReceivedQuantity(ApplicationVariables.gPurchaseOrderID, e.Cell.Row.Cells("ItemID").Value)
 
 
         ElseIf e.Cell.Row.Cells("ItemTrackedByPallet").Value = True OrElse e.Cell.Row.Cells("ItemTrackedByLot").Value = True Then

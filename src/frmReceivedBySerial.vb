@@ -129,8 +129,8 @@ Public Class frmReceivedBySerial
     End Sub
 
     ''' <summary>
-    ''' Every entry must hold a serial that is neither entered twice nor already in stock, and
-    ''' matches the lot; then each is received and the dialog closes.
+    ''' Each serial entered must be neither entered twice nor already in stock, and match the lot;
+    ''' then each is received and the dialog closes. Empty entries stay to be received later.
     ''' </summary>
     Private Sub btnReceive_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnReceive.Click
         Dim lstSerials As New List(Of String)
@@ -150,8 +150,7 @@ Public Class frmReceivedBySerial
         For Each dr As DataRow In m_dtSerials.Rows
             Dim strSerial As String = Trim(dr("SerialNumber").ToString())
             If strSerial = "" Then
-                MessageBox.Show("Please enter all " & m_dtSerials.Rows.Count & " serial numbers.", "Serial Number", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                Exit Sub
+                Continue For
             ElseIf lstSerials.Contains(strSerial) Then
                 MessageBox.Show("Serial number, " & strSerial & " is entered twice.", "Serial Number", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Exit Sub
@@ -164,6 +163,10 @@ Public Class frmReceivedBySerial
             End If
             lstSerials.Add(strSerial)
         Next
+        If lstSerials.Count = 0 Then
+            MessageBox.Show("Please enter a serial number.", "Serial Number", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Exit Sub
+        End If
 
         For Each strSerial As String In lstSerials
             Dim lngTrackingID As Long = clsGeneralMethods.InsertInventoryItemTracking(m_lngInventoryID, True, m_blnTrackedByPallet, m_blnTrackedByLot, False, strSerial, lngPalletID, lngLotID, "", 1, 0)
