@@ -12,10 +12,8 @@ Public Class frmAuthentication
             Exit Sub
         End If
 
-        Dim lngContactID As Long = clsDatabaseFunctions.UserGetContactIDByUserName(txtUserName.Text)
-        For Each drUser As DataRow In clsDatabaseFunctions.UserGetDatasetByContactID(lngContactID).Tables(0).Rows
-            If String.Equals(drUser("UserName").ToString, txtUserName.Text, StringComparison.OrdinalIgnoreCase) Then gUserID = CLng(drUser("UserID"))
-        Next
+        gUserID = CLng(BizScalar("SELECT UserID FROM xUsers WHERE (UserName = @UserName) AND (UserPassword = @UserPassword) AND (UserIsActive = 1)", "@UserName", txtUserName.Text, "@UserPassword", txtPassword.Text))
+        Dim lngContactID As Long = CLng(clsDatabaseFunctions.UserGetDatasetByUserID(gUserID).Tables(0).Rows(0)("ContactID"))
         gUserName = txtUserName.Text
         gContactID = lngContactID
         g_lngContactID = lngContactID

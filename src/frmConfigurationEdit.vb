@@ -29,7 +29,10 @@ Public Class frmConfigurationEdit
             Exit Sub
         End If
         If String.IsNullOrEmpty(gConfigurationKey) Then
-            clsDatabaseFunctions.ConfigurationInsert(txtKey.Text, txtValue.Text, txtPC.Text)
+            If Not clsDatabaseFunctions.ConfigurationInsert(txtKey.Text, txtValue.Text, txtPC.Text) Then
+                MsgBox("Key already exists, not saved.", MsgBoxStyle.OkOnly, "Data Error")
+                Exit Sub
+            End If
         Else
             clsDatabaseFunctions.ConfigurationUpdate(gConfigurationKey, txtValue.Text, txtPC.Text)
         End If

@@ -9,7 +9,7 @@ Public Class frmUserKeypadAlpha
         lblCaption.Text = strCaption
         If blnPassword Then txtValue.PasswordChar = "*"c
         ' One button per key; each row of the keyboard ends in a flow break.
-        For Each strRow As String In New String() {"1234567890", "qwertyuiop", "asdfghjkl", "zxcvbnm"}
+        For Each strRow As String In New String() {"1234567890", "qwertyuiop", "asdfghjkl", "zxcvbnm-.@"}
             Dim btnKey As Infragistics.Win.Misc.UltraButton = Nothing
             For Each chrKey As Char In strRow
                 btnKey = New Infragistics.Win.Misc.UltraButton
