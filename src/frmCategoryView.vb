@@ -141,6 +141,7 @@ Public Class frmCategoryView
 
         Dim ShowfrmCategoryEdit As New frmCategoryEdit
         ShowfrmCategoryEdit.ShowDialog()
+        Call PopulateDG()
     End Sub
 
 

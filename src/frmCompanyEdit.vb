@@ -134,6 +134,9 @@ Public Class frmCompanyEdit
         cmbState.Value = e.Row.Cells("StateID").Value
         cmbPostcode.Value = e.Row.Cells("PostcodeID").Value
         cmbCountry.Value = e.Row.Cells("CountryID").Value
+        For Each cmb As Infragistics.Win.UltraWinGrid.UltraCombo In New Infragistics.Win.UltraWinGrid.UltraCombo() {cmbAddressType, cmbSuburb, cmbState, cmbPostcode, cmbCountry}
+            If ListID(cmb) = 0 Then cmb.Value = Nothing
+        Next
     End Sub
 
     ''' <summary>

@@ -191,6 +191,7 @@ Public Class frmCompanyView
 
         Dim f As New frmCompanyEdit
         f.ShowDialog()
+        PopulateDG(txtCode.Text, txtName.Text, cmbTypes.Text, chkIsActive.Checked)
     End Sub
 
     Private Sub UltraExplorerBar1_ItemClick(ByVal sender As System.Object, ByVal e As Infragistics.Win.UltraWinExplorerBar.ItemEventArgs) Handles UltraExplorerBar1.ItemClick

@@ -192,6 +192,7 @@ Public Class frmUsersView
         frm = New frmUserEdit
         frm.ShowDialog()
         ApplicationVariables.gUserID = lngSignedInUserID
+        PopulateDG(txtUserName.Text, cmbPrivileges.Text, chkIsActive.Checked)
     End Sub
 
     ''' <summary>
