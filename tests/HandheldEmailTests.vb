@@ -86,7 +86,7 @@ Public Class HandheldEmailTests
     End Sub
 
     ''' <summary>Runs the handheld's program on the handheld (Handheld.exe DEVICE ...).</summary>
-    Private Shared Sub Handheld(ByVal ParamArray astrArgs As String())
+    Friend Shared Sub Handheld(ByVal ParamArray astrArgs As String())
         Dim lstArgs As New List(Of String) From {IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Device")}
         lstArgs.AddRange(astrArgs)
         Dim twOut As IO.TextWriter = Console.Out

@@ -61,9 +61,9 @@ Public Class ReceivePartTests
         Dim lngLineID As Long = clsDbiPurchaseOrderItem.Insert(gPurchaseOrderID, 3, lngItemID, 0, Now, 1D, Nothing, Nothing)
         Dim strDevice As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Device")
         If IO.Directory.Exists(strDevice) Then IO.Directory.Delete(strDevice, True)
-        Handheld(strDevice)
+        HandheldEmailTests.Handheld()
         clsGeneralMethods.SynchToMobileDeviceData(True, strItemNo, lngSiteID, lngLocationID)
-        Handheld(strDevice, "receive", strItemNo, "2", lngLineID.ToString())
+        HandheldEmailTests.Handheld("receive", strItemNo, "2", lngLineID.ToString())
 
         Assert.IsTrue(clsGeneralMethods.SynchFromMobileDeviceData(lngLocationID))
 
@@ -78,17 +78,6 @@ Public Class ReceivePartTests
     Private Shared Sub ClickLine(ByVal dg As Control)
         Dim dgv As DataGridView = ScreenTests.ShownGrid(dg)
         GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(dgv, {New DataGridViewCellEventArgs(dgv.Columns("ItemNo").Index, 0)})
-    End Sub
-
-    ''' <summary>Runs the handheld's program (Handheld.exe DEVICE ...), its listing left unshown.</summary>
-    Private Shared Sub Handheld(ByVal ParamArray astrArgs As String())
-        Dim twOut As IO.TextWriter = Console.Out
-        Console.SetOut(IO.TextWriter.Null)
-        Try
-            Assert.AreEqual(0, AppDomain.CurrentDomain.ExecuteAssembly(IO.Path.Combine(TestContext.CurrentContext.TestDirectory, "Handheld.exe"), astrArgs))
-        Finally
-            Console.SetOut(twOut)
-        End Try
     End Sub
 
 End Class

@@ -81,15 +81,17 @@ Public Class ReceivingTests
     ' that stock record, on no pallet and no lot.
     <Test>
     Public Sub InventoryAddReceivesIntoTheItemsStockAtTheLocation()
-        Dim lngLocationID As Long = Database.InsertLocation()
+        Dim lngSiteID As Long
+        Dim lngLocationID As Long = Database.InsertLocation(lngSiteID)
         Dim strItemNo As String = Database.NewName("RA")
         Dim lngInventoryID As Long = Database.InsertStock(Database.InsertItem(strItemNo), lngLocationID, 2)
         gItemNo = strItemNo
         gQuantity = 3
-        gLocationID = lngLocationID
+        gSiteID = lngSiteID
 
         Using frm As New frmInventoryAddEdit
             frm.Show()
+            frm.cmbLocation.Value = lngLocationID
             CollectionAssert.IsEmpty(MessagesDuring(AddressOf frm.btnSaveExit.PerformClick))
         End Using
 
