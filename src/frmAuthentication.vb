@@ -6,13 +6,14 @@
 Public Class frmAuthentication
 
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
-        If Not clsDbxUsers.CheckUserNameAndPassword(txtUserName.Text, txtPassword.Text) Then
+        Dim lngUserID As Long = clsDbxUsers.GetUserID(txtUserName.Text, txtPassword.Text)
+        If lngUserID = 0 Then
             MessageBox.Show("The user name or password is not correct.", "Log In", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             txtPassword.Text = ""
             Exit Sub
         End If
 
-        gUserID = CLng(BizScalar("SELECT UserID FROM xUsers WHERE (UserName = @UserName) AND (UserPassword = @UserPassword) AND (UserIsActive = 1)", "@UserName", txtUserName.Text, "@UserPassword", txtPassword.Text))
+        gUserID = lngUserID
         Dim lngContactID As Long = CLng(clsDatabaseFunctions.UserGetDatasetByUserID(gUserID).Tables(0).Rows(0)("ContactID"))
         gUserName = txtUserName.Text
         gContactID = lngContactID

@@ -72,7 +72,7 @@ Public Class frmInventorySelect
             Dim frmQuantity As New frmQuantityDialog
             frmQuantity.ShowDialog()
             If g_intQuantity <= 0 Then Exit Sub
-            If Not IssueToJob(g_intQuantity) Then
+            If Not frmJobPickList.IssueToJob(gInventoryID, gItemID, "", g_intQuantity, "Job items add") Then
                 MessageBox.Show("Not enough stock in one place at this location for:" & vbCrLf & dg.ActiveRow.Cells("ItemNo").Value.ToString, _
                                 "Inventory Select", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Exit Sub
@@ -80,27 +80,5 @@ Public Class frmInventorySelect
         End If
         Me.Close()
     End Sub
-
-    ''' <summary>
-    ''' As the job's pick list does: takes intQty off one tracking row of the picked stock row
-    ''' (gInventoryID) that holds enough, logs the removal and issues it to job gJobID, with the
-    ''' row's serial number if it has one. False when no tracking row holds enough.
-    ''' </summary>
-    Private Function IssueToJob(ByVal intQty As Integer) As Boolean
-        For Each dr As DataRow In clsDatabaseFunctions.InventoryItemTrackingGetDatasetByInventoryID(gInventoryID).Tables(0).Rows
-            Dim intInStock As Integer = If(IsDBNull(dr("Quantity")), 0, CInt(dr("Quantity")))
-            If intInStock < intQty Then Continue For
-
-            Dim lngTrackingID As Long = CLng(dr("InventoryItemTrackingID"))
-            Dim strSerial As String = dr("SerialNumber").ToString
-            clsGeneralMethods.UpdateInventoryItemTrackingQty(lngTrackingID, intInStock - intQty)
-            clsGeneralMethods.UpdateInventoryTotalQty(gInventoryID, clsGeneralMethods.GetInventoryTotalQty(gInventoryID))
-            clsDbiInventoryRemove.Insert(Now, gFullName, lngTrackingID, intQty, "", "", clsGeneralMethods.getSiteName(gSiteID), _
-                                         clsGeneralMethods.getLocationName(gLocationID), clsDbiJob.GetNumber(gJobID), "Job items add")
-            clsDbiJobItem.Insert(gJobID, gItemID, intQty, If(strSerial = "", Nothing, strSerial))
-            Return True
-        Next
-        Return False
-    End Function
 
 End Class

@@ -96,24 +96,33 @@ Public Class frmJobPickList
     End Sub
 
     ''' <summary>
-    ''' Takes intQty of the item (the serial strSerial when given) off one tracking row of its stock
-    ''' at the site that holds enough, logs the removal and issues it to the job. False when no row
-    ''' holds enough.
+    ''' Issues intQty of the item (the serial strSerial when given) from its stock at the site to the
+    ''' job, and counts it picked on the request. False when no tracking row holds enough.
     ''' </summary>
     Private Function PickItem(ByVal lngItemID As Long, ByVal strSerial As String, ByVal intQty As Integer) As Boolean
-        Dim lngInventoryID As Long = clsDbiInventory.GetInventoryID(lngItemID, gSiteID)
+        If Not IssueToJob(clsDbiInventory.GetInventoryID(lngItemID, gSiteID), lngItemID, strSerial, intQty, "Job pick list") Then Return False
+        If m_blnIsRequest Then RecordRequestPick(lngItemID, intQty)
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' Takes intQty off one tracking row of stock record lngInventoryID that holds enough (the row of
+    ''' serial strSerial when one is given), logs the removal with strNote and issues it to job gJobID
+    ''' with the row's serial number. False when no row holds enough. Also used by frmInventorySelect.
+    ''' </summary>
+    Friend Shared Function IssueToJob(ByVal lngInventoryID As Long, ByVal lngItemID As Long, ByVal strSerial As String, ByVal intQty As Integer, ByVal strNote As String) As Boolean
         For Each dr As DataRow In clsDatabaseFunctions.InventoryItemTrackingGetDatasetByInventoryID(lngInventoryID).Tables(0).Rows
             Dim intInStock As Integer = If(IsDBNull(dr("Quantity")), 0, CInt(dr("Quantity")))
             If intInStock < intQty OrElse (strSerial <> "" AndAlso dr("SerialNumber").ToString <> strSerial) Then Continue For
 
             Dim lngTrackingID As Long = CLng(dr("InventoryItemTrackingID"))
+            strSerial = dr("SerialNumber").ToString
             clsGeneralMethods.UpdateInventoryItemTrackingQty(lngTrackingID, intInStock - intQty)
             clsGeneralMethods.UpdateInventoryTotalQty(lngInventoryID, clsGeneralMethods.GetInventoryTotalQty(lngInventoryID))
             clsDbiInventoryRemove.Insert(Now, gFullName, lngTrackingID, intQty, "", "", clsGeneralMethods.getSiteName(gSiteID), _
                                          clsGeneralMethods.getLocationName(clsDbiInventory.GetLocationIDByInventoryID(lngInventoryID)), _
-                                         clsDbiJob.GetNumber(gJobID), "Job pick list")
+                                         clsDbiJob.GetNumber(gJobID), strNote)
             clsDbiJobItem.Insert(gJobID, lngItemID, intQty, If(strSerial = "", Nothing, strSerial))
-            If m_blnIsRequest Then RecordRequestPick(lngItemID, intQty)
             Return True
         Next
         Return False
