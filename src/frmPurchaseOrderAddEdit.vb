@@ -187,8 +187,8 @@ Public Class frmPurchaseOrderAddEdit
         Dim cn As New clsDatabaseFunctions
         strNum = clsDbxConfigurations.GetValue("PurchaseOrderNumber")
         If String.IsNullOrEmpty(strNum) Then
-            ' On first use the counter is seeded with 1000000 and that value is returned as is.
-            clsDbxConfigurations.Insert("PurchaseOrderNumber", "1000000", "Purchase Order Auto Number numeric value ONLY")
+            ' On first use 1000000 is returned and the counter is stored as the next number, 1000001.
+            clsDbxConfigurations.Insert("PurchaseOrderNumber", "1000001", "Purchase Order Auto Number numeric value ONLY")
             strNum = "1000000"
         Else
             Try

@@ -93,4 +93,22 @@ Public Class PurchasingTests
         Assert.IsFalse(clsDbiPurchaseOrder.GetDataRow(alngOrderIDs(1)).PurchaseOrderIsClosed)
     End Sub
 
+    ' The new-order screen numbers orders from the stored counter: the first use hands out R1000000
+    ' and leaves the next number stored, so each later order gets a number of its own.
+    <Test, Apartment(System.Threading.ApartmentState.STA)>
+    Public Sub NewOrderScreensNumberOrdersOneAfterAnotherFromTheFirst()
+        Using cn As New SqlConnection(gConnectionString), cmd As New SqlCommand("DELETE FROM xConfigurations WHERE ConfigurationKey = @Key", cn)
+            cmd.Parameters.AddWithValue("@Key", "PurchaseOrderNumber")
+            cn.Open()
+            cmd.ExecuteNonQuery()
+        End Using
+        gPurchaseOrderID = 0
+        For Each strExpected As String In {"R1000000", "R1000001", "R1000002"}
+            Using frm As New frmPurchaseOrderAddEdit
+                frm.Show()
+                Assert.AreEqual(strExpected, frm.txtPONo.Text)
+            End Using
+        Next
+    End Sub
+
 End Class
