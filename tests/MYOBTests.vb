@@ -108,10 +108,9 @@ Public Class MYOBTests
                             lstDockets.Add(CType(dlg, frmDeliveryDocket).lblJobDescription.Text)
                             dlg.Close()
                         ElseIf TypeOf dlg Is frmMYOBSynch Then
-                            Do Until CType(dlg, frmMYOBSynch).btnClose.Enabled
-                                Application.DoEvents()
-                            Loop
-                            dlg.Close()
+                            ' The synch runs in Shown, which may still be under this call: close once it enables Close.
+                            Dim btnClose As Button = CType(dlg, frmMYOBSynch).btnClose
+                            If btnClose.Enabled Then dlg.Close() Else AddHandler btnClose.EnabledChanged, Sub() dlg.BeginInvoke(New MethodInvoker(AddressOf dlg.Close))
                         Else
                             Dialogs.Click(dlg, If(strJob = "", "No", "Yes"))
                         End If
