@@ -560,4 +560,19 @@ Partial Public Class clsGeneralMethods
 
 #End Region
 
+#Region "Side bars"
+
+    ''' <summary>
+    ''' The side bar item that F1 (New) or F2 (Edit) runs in a list screen's group, as its filter box
+    ''' says, when the user may see it; Nothing for another key or a hidden or disabled item.
+    ''' </summary>
+    Friend Shared Function SideBarKeyItem(ByVal grpBar As Infragistics.Win.UltraWinExplorerBar.UltraExplorerBarGroup, ByVal keyCode As Keys) As Infragistics.Win.UltraWinExplorerBar.UltraExplorerBarItem
+        If keyCode <> Keys.F1 AndAlso keyCode <> Keys.F2 Then Return Nothing
+        Dim item As Infragistics.Win.UltraWinExplorerBar.UltraExplorerBarItem = grpBar.Items(If(keyCode = Keys.F1, "New", "Edit"))
+        If item.Visible AndAlso grpBar.Enabled AndAlso grpBar.Visible Then Return item
+        Return Nothing
+    End Function
+
+#End Region
+
 End Class

@@ -468,9 +468,8 @@ Public Class frmJobsView
     ''' F1 and F2 run the side bar's New and Edit, as the filter box says, while the user may see them.
     ''' </summary>
     Private Sub frmJobsView_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
-        If e.KeyCode <> Keys.F1 AndAlso e.KeyCode <> Keys.F2 Then Exit Sub
-        Dim item As Infragistics.Win.UltraWinExplorerBar.UltraExplorerBarItem = UltraExplorerBar1.Groups("Job").Items(If(e.KeyCode = Keys.F1, "New", "Edit"))
-        If item.Visible AndAlso item.Group.Enabled AndAlso item.Group.Visible Then UltraExplorerBar1_ItemClick(UltraExplorerBar1, New Infragistics.Win.UltraWinExplorerBar.ItemEventArgs(item))
+        Dim item As Infragistics.Win.UltraWinExplorerBar.UltraExplorerBarItem = clsGeneralMethods.SideBarKeyItem(UltraExplorerBar1.Groups("Job"), e.KeyCode)
+        If item IsNot Nothing Then UltraExplorerBar1_ItemClick(UltraExplorerBar1, New Infragistics.Win.UltraWinExplorerBar.ItemEventArgs(item))
     End Sub
 
     ''' <summary>
