@@ -91,8 +91,9 @@ Public Class frmPartialInvoice
 
         strLine = Trim(txtDescription.Text)
 
-        xfrmMYOBSynch = New frmMYOBSynch("Invoice Job", m_strCustomer, txtDescription.Text, 1, txtAmount.Value, m_strInvoiceNumber, m_strShipToAddress)
+        xfrmMYOBSynch = New frmMYOBSynch("Invoice Job", m_strCustomer, strLine, 1, txtAmount.Value, m_strInvoiceNumber, m_strShipToAddress)
         xfrmMYOBSynch.ShowDialog()
+        xfrmMYOBSynch.Dispose()
 
         ' ShowDialog blocks until the sync dialog closes, so the invoiced total and the history
         ' are re-read only afterwards, whatever the dialog's result was.
