@@ -129,6 +129,32 @@ Public Class MYOBTests
         Assert.AreEqual(6, clsDbiInventory.GetDataRow(lngInventoryID).InventoryInStockQty)
     End Sub
 
+    ' A part invoice sends its one line, description trimmed, to MYOB and adds it to the job's invoiced total.
+    <Test, Apartment(Threading.ApartmentState.STA)>
+    Public Sub PartInvoiceSendsItsLineAndAddsToTheInvoicedTotal()
+        ApplicationVariables.gJobID = Database.InsertJob(Database.NewName("J"))
+        Dim strInvoiceNo As String = Database.NewName("PI")
+
+        Using frm As New frmPartialInvoice("Harbour Constructions", 100, strInvoiceNo, "1 Quay St")
+            frm.Show()
+            frm.txtDescription.Text = "  Stage one  "
+            frm.txtAmount.Value = 40
+            Dialogs.During(AddressOf frm.btnCreateInvoice.PerformClick, _
+                Sub(dlg)
+                    Dim btnClose As Button = CType(dlg, frmMYOBSynch).btnClose
+                    If btnClose.Enabled Then dlg.Close() Else AddHandler btnClose.EnabledChanged, Sub() dlg.BeginInvoke(New MethodInvoker(AddressOf dlg.Close))
+                End Sub)
+            Assert.AreEqual(40, CDec(frm.txtInvoiced.Value))
+            frm.Close()
+        End Using
+
+        Dim strError As String = ""
+        Dim drSales() As DataRow = m_myob.GetMYOBDataset("SELECT CustomerPONumber, Description, UnitPrice FROM Sales", strError).Tables(0).Select("CustomerPONumber = '" & strInvoiceNo & "'")
+        Assert.AreEqual(1, drSales.Length)
+        Assert.AreEqual("Stage one", drSales(0)("Description"))
+        Assert.AreEqual(40.0, CDbl(drSales(0)("UnitPrice")))
+    End Sub
+
     ' Each receipt sent to MYOB is logged under its order, and the order's MYOB log lists the
     ' receipt's item and quantity under it.
     <Test, Apartment(Threading.ApartmentState.STA)>
