@@ -1,7 +1,7 @@
 ''' <summary>
 ''' Helpers the screens share: stock quantity updates, lookups of names and IDs, item tracking
 ''' flags, text and image clean-up, log and file exports. The exports and the handheld transfer
-''' are in clsGeneralMethods.2.vb.
+''' are in clsGeneralMethods.PurchaseOrderPdfAndHandheldSync.vb.
 ''' </summary>
 Partial Public Class clsGeneralMethods
 
