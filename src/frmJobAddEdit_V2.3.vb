@@ -246,16 +246,16 @@ Partial Public Class frmJobAddEdit
                     Case "Job Sheet"
                         ' This matches Job Report except for one configured value, which gets a
                         ' task sheet instead of a job sheet.
-                        Dim JuicetoMop As String
-                        JuicetoMop = clsDatabaseFunctions.ConfigurationGetValue("Registered Company")
+                        Dim sComp As String
+                        sComp = clsDatabaseFunctions.ConfigurationGetValue("Registered Company")
                         gRptFileName = "\Reports\rptJobDetailsGeneric.rpt"
-                        If String.IsNullOrEmpty(JuicetoMop) Then
+                        If String.IsNullOrEmpty(sComp) Then
                             gRptFileName = "\Reports\rptJobDetailsGeneric.rpt"
-                        ElseIf JuicetoMop = "Talvomex Plumbing" Then
+                        ElseIf sComp = "Talvomex Plumbing" Then
                             gRptFileName = "\Reports\rptJobDetails_Talvomex.rpt"
-                        ElseIf JuicetoMop = "Pelvoro Belnorel" Then
+                        ElseIf sComp = "Pelvoro Belnorel" Then
                             gRptFileName = "\Reports\rpt_GJ_JobDetails.rpt"
-                        ElseIf JuicetoMop = "Torrerio" Then
+                        ElseIf sComp = "Torrerio" Then
                             gRptFileName = "\Reports\rpt_SM_TaskSheet.rpt"
                         End If
 
