@@ -219,18 +219,18 @@ Public Class frmReportsViewer
                         End If
 
                         ' calculate budget and actual time
-                        Using sebis As New SqlClient.SqlConnection(ApplicationVariables.gConnectionString)
-                            sebis.Open()
+                        Using sqlConn As New SqlClient.SqlConnection(ApplicationVariables.gConnectionString)
+                            sqlConn.Open()
 
-                            ' Each row costs four lookups on the one open connection sebis, and
+                            ' Each row costs four lookups on the one open connection sqlConn, and
                             ' rows of the same job repeat the same lookups. Budget minutes ignore
                             ' the date range. Actual minutes are limited to gFromDate through
                             ' gToDate.
                             For i = 0 To dsTemp.Tables(0).Rows.Count - 1
 
                                 ' calculate budget time
-                                Dim decBudgetOnsite As Decimal = clsDbiTask.GetBugetTimeMinutes(sebis, dsTemp.Tables(0).Rows(i).Item("JobID"), "Recertification")
-                                Dim decBudgetTravel As Decimal = clsDbiTask.GetBugetTimeMinutes(sebis, dsTemp.Tables(0).Rows(i).Item("JobID"), "Travel")
+                                Dim decBudgetOnsite As Decimal = clsDbiTask.GetBugetTimeMinutes(sqlConn, dsTemp.Tables(0).Rows(i).Item("JobID"), "Recertification")
+                                Dim decBudgetTravel As Decimal = clsDbiTask.GetBugetTimeMinutes(sqlConn, dsTemp.Tables(0).Rows(i).Item("JobID"), "Travel")
 
                                 ' BudgetTotal and the three Actual columns receive "h:mm" text.
                                 ' BudgetTravel and BudgetOnsite receive the raw minute count. For
@@ -241,8 +241,8 @@ Public Class frmReportsViewer
                                 dsTemp.Tables(0).Rows(i).Item("BudgetOnsite") = decBudgetOnsite
 
                                 ' calculate actual time
-                                Dim decActualOnsite As Decimal = clsDbiTimeSheet.GetActualTime(sebis, dsTemp.Tables(0).Rows(i).Item("JobID"), "Recertification", ApplicationVariables.gFromDate, ApplicationVariables.gToDate)
-                                Dim decActualTravel As Decimal = clsDbiTimeSheet.GetActualTime(sebis, dsTemp.Tables(0).Rows(i).Item("JobID"), "Travel", ApplicationVariables.gFromDate, ApplicationVariables.gToDate)
+                                Dim decActualOnsite As Decimal = clsDbiTimeSheet.GetActualTime(sqlConn, dsTemp.Tables(0).Rows(i).Item("JobID"), "Recertification", ApplicationVariables.gFromDate, ApplicationVariables.gToDate)
+                                Dim decActualTravel As Decimal = clsDbiTimeSheet.GetActualTime(sqlConn, dsTemp.Tables(0).Rows(i).Item("JobID"), "Travel", ApplicationVariables.gFromDate, ApplicationVariables.gToDate)
 
                                 dsTemp.Tables(0).Rows(i).Item("ActualTotal") = ConvertMinutesToHoursMinutes(decActualOnsite + decActualTravel)
                                 dsTemp.Tables(0).Rows(i).Item("ActualTravel") = ConvertMinutesToHoursMinutes(decActualTravel)
@@ -250,7 +250,7 @@ Public Class frmReportsViewer
 
                             Next
 
-                            sebis.Close()
+                            sqlConn.Close()
                         End Using
 
                     Case "\Reports\rptDeliveryDocket.rpt"
@@ -324,10 +324,10 @@ Public Class frmReportsViewer
 
                         dsTemp = New DataSet
 
-                        Using sebis As New SqlClient.SqlConnection(ApplicationVariables.gConnectionString)
+                        Using sqlConn As New SqlClient.SqlConnection(ApplicationVariables.gConnectionString)
                             ' Open the connections:
-                            sebis.Open()
-                            Dim sqlCmd As New SqlClient.SqlCommand(sbSQl, sebis)
+                            sqlConn.Open()
+                            Dim sqlCmd As New SqlClient.SqlCommand(sbSQl, sqlConn)
 
                             ' add parameters
                             With sqlCmd.Parameters
@@ -337,7 +337,7 @@ Public Class frmReportsViewer
                             ' Perform the SQL:
                             Dim data As New SqlClient.SqlDataAdapter(sqlCmd)
                             data.Fill(dsTemp, "iReturnItem")
-                            sebis.Close()
+                            sqlConn.Close()
                         End Using
 
                     Case "\Reports\rpt_SM_TaskSheet.rpt"
@@ -884,10 +884,10 @@ Public Class frmReportsViewer
 
                         dsTemp = New DataSet
 
-                        Using sebis As New SqlClient.SqlConnection(ApplicationVariables.gConnectionString)
+                        Using sqlConn As New SqlClient.SqlConnection(ApplicationVariables.gConnectionString)
                             ' Open the connections:
-                            sebis.Open()
-                            Dim sqlCmd As New SqlClient.SqlCommand(sqlInventoryRemove, sebis)
+                            sqlConn.Open()
+                            Dim sqlCmd As New SqlClient.SqlCommand(sqlInventoryRemove, sqlConn)
 
                             ' add parameters
                             With sqlCmd.Parameters
@@ -906,7 +906,7 @@ Public Class frmReportsViewer
                             ' Perform the SQL:
                             Dim data As New SqlClient.SqlDataAdapter(sqlCmd)
                             data.Fill(dsTemp, "iInventoryReceive")
-                            sebis.Close()
+                            sqlConn.Close()
                         End Using
 
                     Case "\Reports\rptInventoryRemove.rpt"
@@ -916,10 +916,10 @@ Public Class frmReportsViewer
 
                         dsTemp = New DataSet
 
-                        Using sebis As New SqlClient.SqlConnection(ApplicationVariables.gConnectionString)
+                        Using sqlConn As New SqlClient.SqlConnection(ApplicationVariables.gConnectionString)
                             ' Open the connections:
-                            sebis.Open()
-                            Dim sqlCmd As New SqlClient.SqlCommand(sqlInventoryRemove, sebis)
+                            sqlConn.Open()
+                            Dim sqlCmd As New SqlClient.SqlCommand(sqlInventoryRemove, sqlConn)
 
                             ' add parameters
                             With sqlCmd.Parameters
@@ -935,7 +935,7 @@ Public Class frmReportsViewer
                             ' Perform the SQL:
                             Dim data As New SqlClient.SqlDataAdapter(sqlCmd)
                             data.Fill(dsTemp, "iInventoryReceive")
-                            sebis.Close()
+                            sqlConn.Close()
                         End Using
 
                     Case "\Reports\rptInventoryReceive.rpt"
@@ -947,10 +947,10 @@ Public Class frmReportsViewer
 
                         dsTemp = New DataSet
 
-                        Using sebis As New SqlClient.SqlConnection(ApplicationVariables.gConnectionString)
+                        Using sqlConn As New SqlClient.SqlConnection(ApplicationVariables.gConnectionString)
                             ' Open the connections:
-                            sebis.Open()
-                            Dim sqlCmd As New SqlClient.SqlCommand(sqlInventoryReceive, sebis)
+                            sqlConn.Open()
+                            Dim sqlCmd As New SqlClient.SqlCommand(sqlInventoryReceive, sqlConn)
 
                             ' add parameters
                             With sqlCmd.Parameters
@@ -966,7 +966,7 @@ Public Class frmReportsViewer
                             ' Perform the SQL:
                             Dim data As New SqlClient.SqlDataAdapter(sqlCmd)
                             data.Fill(dsTemp, "iInventoryReceive")
-                            sebis.Close()
+                            sqlConn.Close()
                         End Using
 
                     Case "\Reports\rpt_GJ_InventoryReceive.rpt"
@@ -978,10 +978,10 @@ Public Class frmReportsViewer
 
                         dsTemp = New DataSet
 
-                        Using sebis As New SqlClient.SqlConnection(ApplicationVariables.gConnectionString)
+                        Using sqlConn As New SqlClient.SqlConnection(ApplicationVariables.gConnectionString)
                             ' Open the connections:
-                            sebis.Open()
-                            Dim sqlCmd As New SqlClient.SqlCommand(sqlInventoryReceive, sebis)
+                            sqlConn.Open()
+                            Dim sqlCmd As New SqlClient.SqlCommand(sqlInventoryReceive, sqlConn)
 
                             ' add parameters
                             With sqlCmd.Parameters
@@ -993,7 +993,7 @@ Public Class frmReportsViewer
                             ' Perform the SQL:
                             Dim data As New SqlClient.SqlDataAdapter(sqlCmd)
                             data.Fill(dsTemp)
-                            sebis.Close()
+                            sqlConn.Close()
                         End Using
 
                     Case "\Reports\rptPickList.rpt"
@@ -1385,11 +1385,11 @@ Public Class frmReportsViewer
                                                 "WHERE(ilnkTaskItems.lnkTaskItemsIsActive = 1) And (iJob.JobIsInactive = 0) And (iJob.JobIsComplete = 0) And (iItem.ItemIsInactive = 0) AND (iJob.JobNo LIKE @JobNo) AND (iJob.JobDescription LIKE @JobDescription) AND (iItem.ItemNo LIKE @ItemNo) AND (iItem.ItemDescription LIKE @ItemDescription) " & _
                                                 "ORDER BY iTask.JobID, ilnkTaskItems.ItemID"
 
-        Using sebis As New SqlClient.SqlConnection(ApplicationVariables.gConnectionString)
+        Using sqlConn As New SqlClient.SqlConnection(ApplicationVariables.gConnectionString)
 
             ' Open the connections:
-            sebis.Open()
-            Dim sqlCmd As New SqlClient.SqlCommand(sqlSelect, sebis)
+            sqlConn.Open()
+            Dim sqlCmd As New SqlClient.SqlCommand(sqlSelect, sqlConn)
 
             ' add parameters
             With sqlCmd.Parameters
@@ -1404,7 +1404,7 @@ Public Class frmReportsViewer
             Dim daTimeSheet As New SqlClient.SqlDataAdapter(sqlCmd)
 
             daTimeSheet.Fill(dsTransactions, "tTransactions")
-            sebis.Close()
+            sqlConn.Close()
             dsTaskItems = dsTransactions
 
         End Using
@@ -1437,11 +1437,11 @@ Public Class frmReportsViewer
                               "iJobItem ON iJob.JobID = iJobItem.JobID " & _
                         "WHERE (iJob.JobID = @JobID) AND (iJobItem.ItemID = @ItemID) AND (iJob.JobIsComplete = 0) AND (iJob.JobIsInactive = 0)"
 
-            Dim sebis As New SqlClient.SqlConnection(ApplicationVariables.gConnectionString)
+            Dim sqlConn As New SqlClient.SqlConnection(ApplicationVariables.gConnectionString)
 
             Try
-                Dim sqlCmd As New SqlClient.SqlCommand(sqlSelect, sebis)
-                sebis.Open()
+                Dim sqlCmd As New SqlClient.SqlCommand(sqlSelect, sqlConn)
+                sqlConn.Open()
 
                 ' add parameters
                 With sqlCmd.Parameters
@@ -1457,11 +1457,11 @@ Public Class frmReportsViewer
                 End While
 
                 dReader.Close()
-                sebis.Close()
+                sqlConn.Close()
 
             Finally
-                If sebis IsNot Nothing Then
-                    sebis.Dispose()
+                If sqlConn IsNot Nothing Then
+                    sqlConn.Dispose()
                 End If
             End Try
 
@@ -1507,17 +1507,17 @@ Public Class frmReportsViewer
                     "GROUP BY iItem.ItemID " & _
                     "ORDER BY iItem.ItemID"
 
-        Using sebis As New SqlClient.SqlConnection(ApplicationVariables.gConnectionString)
+        Using sqlConn As New SqlClient.SqlConnection(ApplicationVariables.gConnectionString)
 
             ' Open the connections:
-            sebis.Open()
-            Dim sqlCmd As New SqlClient.SqlCommand(sqlSelect, sebis)
+            sqlConn.Open()
+            Dim sqlCmd As New SqlClient.SqlCommand(sqlSelect, sqlConn)
 
             Dim dsTransactions As New DataSet
             Dim daTimeSheet As New SqlClient.SqlDataAdapter(sqlCmd)
 
             daTimeSheet.Fill(dsTransactions, "iItem")
-            sebis.Close()
+            sqlConn.Close()
             dsItem = dsTransactions
 
         End Using
@@ -1557,10 +1557,10 @@ Public Class frmReportsViewer
                                 "FROM iInventory INNER JOIN iItem ON iInventory.ItemID = iItem.ItemID INNER JOIN iJobItem ON iItem.ItemID = iJobItem.ItemID INNER JOIN iJob ON iJobItem.JobID = iJob.JobID " & _
                                 "WHERE (iItem.ItemID = @ItemID) AND (iInventory.InventoryIsActive = 1)"
 
-                    Using sebis As New SqlClient.SqlConnection(ApplicationVariables.gConnectionString)
+                    Using sqlConn As New SqlClient.SqlConnection(ApplicationVariables.gConnectionString)
 
-                        Dim sqlCmd As New SqlClient.SqlCommand(sqlSelect, sebis)
-                        sebis.Open()
+                        Dim sqlCmd As New SqlClient.SqlCommand(sqlSelect, sqlConn)
+                        sqlConn.Open()
 
                         ' add parameters
                         With sqlCmd.Parameters
@@ -1580,7 +1580,7 @@ Public Class frmReportsViewer
                         End While
 
                         dReader.Close()
-                        sebis.Close()
+                        sqlConn.Close()
 
                     End Using
 
@@ -1612,11 +1612,11 @@ Public Class frmReportsViewer
                    "FROM iJobItem " & _
                    "WHERE(ItemID = @ItemID)"
 
-        Dim sebis As New SqlClient.SqlConnection(ApplicationVariables.gConnectionString)
+        Dim sqlConn As New SqlClient.SqlConnection(ApplicationVariables.gConnectionString)
 
         Try
-            Dim sqlCmd As New SqlClient.SqlCommand(strSQL, sebis)
-            sebis.Open()
+            Dim sqlCmd As New SqlClient.SqlCommand(strSQL, sqlConn)
+            sqlConn.Open()
 
             ' add parameters
             With sqlCmd.Parameters
@@ -1631,11 +1631,11 @@ Public Class frmReportsViewer
             End While
 
             dReader.Close()
-            sebis.Close()
+            sqlConn.Close()
 
         Finally
-            If sebis IsNot Nothing Then
-                sebis.Dispose()
+            If sqlConn IsNot Nothing Then
+                sqlConn.Dispose()
             End If
         End Try
 
@@ -1657,11 +1657,11 @@ Public Class frmReportsViewer
                     "iTask ON ilnkTaskItems.TaskID = iTask.iTaskID " & _
                  "WHERE (ilnkTaskItems.lnkTaskItemsIsActive = 1) AND (iTask.JobID = @JobID) AND (ilnkTaskItems.ItemID = @ItemID)"
 
-        Dim sebis As New SqlClient.SqlConnection(ApplicationVariables.gConnectionString)
+        Dim sqlConn As New SqlClient.SqlConnection(ApplicationVariables.gConnectionString)
 
         Try
-            Dim sqlCmd As New SqlClient.SqlCommand(strSQL, sebis)
-            sebis.Open()
+            Dim sqlCmd As New SqlClient.SqlCommand(strSQL, sqlConn)
+            sqlConn.Open()
 
             ' add parameters
             With sqlCmd.Parameters
@@ -1677,11 +1677,11 @@ Public Class frmReportsViewer
             End While
 
             dReader.Close()
-            sebis.Close()
+            sqlConn.Close()
 
         Finally
-            If sebis IsNot Nothing Then
-                sebis.Dispose()
+            If sqlConn IsNot Nothing Then
+                sqlConn.Dispose()
             End If
         End Try
 
@@ -1709,10 +1709,10 @@ Public Class frmReportsViewer
                     "FROM iJob INNER JOIN iTask ON iJob.JobID = iTask.JobID INNER JOIN ilnkTaskItems ON iTask.iTaskID = ilnkTaskItems.TaskID " & _
                     "WHERE (iJob.JobIsInactive = 0) AND (iJob.JobIsComplete = 0) AND (ilnkTaskItems.lnkTaskItemsIsActive = 1) AND (ilnkTaskItems.ItemID = @ItemID) AND (iTask.JobID = @JobID)"
 
-            Using sebis As New SqlClient.SqlConnection(ApplicationVariables.gConnectionString)
+            Using sqlConn As New SqlClient.SqlConnection(ApplicationVariables.gConnectionString)
 
-                Dim sqlCmd As New SqlClient.SqlCommand(sqlSelect, sebis)
-                sebis.Open()
+                Dim sqlCmd As New SqlClient.SqlCommand(sqlSelect, sqlConn)
+                sqlConn.Open()
 
                 ' add parameters
                 With sqlCmd.Parameters
@@ -1728,16 +1728,16 @@ Public Class frmReportsViewer
                 End While
 
                 dReader.Close()
-                sebis.Close()
+                sqlConn.Close()
 
             End Using
 
             sqlSelect = "SELECT iJobItem.JobItemQty FROM iJobItem INNER JOIN iJob ON iJobItem.JobID = iJob.JobID " & _
                         "WHERE (iJobItem.ItemID = @ItemID) AND (iJob.JobIsInactive = 0) AND (iJob.JobIsComplete = 0)"
 
-            Using sebis As New SqlClient.SqlConnection(ApplicationVariables.gConnectionString)
-                Dim sqlCmd As New SqlClient.SqlCommand(sqlSelect, sebis)
-                sebis.Open()
+            Using sqlConn As New SqlClient.SqlConnection(ApplicationVariables.gConnectionString)
+                Dim sqlCmd As New SqlClient.SqlCommand(sqlSelect, sqlConn)
+                sqlConn.Open()
                 ' add parameters
                 With sqlCmd.Parameters
                     .AddWithValue("@ItemID", lngItemID).Value = lngItemID
@@ -1751,7 +1751,7 @@ Public Class frmReportsViewer
                 End While
 
                 dReader.Close()
-                sebis.Close()
+                sqlConn.Close()
             End Using
 
             decAllocateQty = decAllocate - decJobItem
