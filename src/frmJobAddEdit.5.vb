@@ -183,13 +183,13 @@ Partial Public Class frmJobAddEdit
                 Dim blnCheckSentToMYOB As Boolean = MYOBInterface.CheckSetToMYOB(gJobID)
 
                 If blnCheckSentToMYOB = False Then
-                    Dim intTestMYOBID As Integer = MessageBox.Show("Job is complete do you want to send to MYOB.", "Send Invoice to MYOB", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
+                    Dim intAnswer As Integer = MessageBox.Show("Job is complete do you want to send to MYOB.", "Send Invoice to MYOB", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
 
-                    Select Case intTestMYOBID
+                    Select Case intAnswer
                         Case Windows.Forms.DialogResult.Yes
                             'MYOB Export form
-                            Dim SynchUpdate3 = New frmMYOBSynch("Invoice Job", Now, "", txtCustomer.Text, False)
-                            SynchUpdate3.ShowDialog()
+                            Dim frmSynch = New frmMYOBSynch("Invoice Job", Now, "", txtCustomer.Text, False)
+                            frmSynch.ShowDialog()
 
                             ' The job is flagged once the export dialog closes, so later saves of
                             ' this job skip the question.

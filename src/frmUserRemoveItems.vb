@@ -485,7 +485,7 @@ Public Class frmUserRemoveItems
     Private Sub SynchMYOB()
         Dim mRes As DialogResult
         Dim strCustomerName As String
-        Dim tis As frmMYOBSynch
+        Dim frmSynch As frmMYOBSynch
 
         mRes = MessageBox.Show("Do you want to create invoices in MYOB?", _
                                 "Export To MYOB", _
@@ -494,8 +494,8 @@ Public Class frmUserRemoveItems
                                 MessageBoxDefaultButton.Button1)
         If mRes = Windows.Forms.DialogResult.Yes Then
             strCustomerName = txtFirstName.Text
-            tis = New frmMYOBSynch("Invoice", Now, "", strCustomerName, False)
-            tis.ShowDialog()
+            frmSynch = New frmMYOBSynch("Invoice", Now, "", strCustomerName, False)
+            frmSynch.ShowDialog()
             If String.IsNullOrEmpty(ApplicationVariables.g_strError) Then
                 Me.lblMessage.Text = "Invoice was successfully exported to MYOB"
             Else
