@@ -33,7 +33,7 @@ Partial Public Class frmJobAddEdit
             Dim dblAssignToID As Double
             Dim targetStartDate As Object
             Dim targetCompleteDate As Object
-            Dim compAct As Integer
+            Dim intPercentageComplete As Integer
             Dim IsFabrication As Boolean
             Dim decFixCost As Nullable(Of Decimal)
 
@@ -49,9 +49,9 @@ Partial Public Class frmJobAddEdit
             guidTaskPriority = New Guid(ugcpTaskPriorityID.Text)
             intOrder = CInt(ugcpTaskOrder.Text)
             guidTaskStatus = New Guid(ugcpTaskStatusID.Text)
-            compAct = CInt(ugcpTaskPercentageComplete1.Text)
+            intPercentageComplete = CInt(ugcpTaskPercentageComplete1.Text)
             IsFabrication = CBool(ugcpTaskIsFabrication.Text)
-            Dim t_estHH As Double
+            Dim dblTaskDuration As Double
 
             If String.IsNullOrEmpty(Me.ugcpTaskDurationHours.Text) = True Then
                 lngDurationHours = 0
@@ -66,7 +66,7 @@ Partial Public Class frmJobAddEdit
             End If
             ' Holds total minutes, not hours: 2 hours and 30 minutes gives 150. GetTotalJobTime
             ' divides the job total by 60 for display.
-            t_estHH = ((lngDurationHours * 60) + lngDurationMins)
+            dblTaskDuration = ((lngDurationHours * 60) + lngDurationMins)
 
 
             ' An empty invoiced cell saves as False, because Nothing assigned to a Boolean is
@@ -111,7 +111,7 @@ Partial Public Class frmJobAddEdit
             ' An empty start date is stamped with the current time once progress is above 0. A
             ' date the user entered is kept as is.
             If String.IsNullOrEmpty(ugcpTaskStartDate.Text) Then
-                If compAct > 0 Then
+                If intPercentageComplete > 0 Then
                     targetStartDate = Now
                 Else
                     targetStartDate = Nothing
@@ -123,7 +123,7 @@ Partial Public Class frmJobAddEdit
             ' An empty complete date is stamped only when progress is exactly 100. Any value below
             ' 100 leaves it empty.
             If String.IsNullOrEmpty(ugcpTaskCompleteDate.Text) Then
-                If compAct = 100 Then
+                If intPercentageComplete = 100 Then
                     targetCompleteDate = Now
                 Else
                     targetCompleteDate = Nothing
@@ -143,7 +143,7 @@ Partial Public Class frmJobAddEdit
                 Me.ugcpiTaskID.Update()
                 Me.m_guidTaskID = thisTaskID
 
-                clsDbiTask.Insert(thisTaskID, strTaskNumber, CDate(strTask), gJobID, strDescription, guidTaskPriority, intOrder, t_estHH, guidTaskStatus, targetStartDate, targetCompleteDate, dblAssignToID, compAct, userComment, userIsInvoiced, lngDurationHours, lngDurationMins, IsFabrication, Nothing, "", decFixCost)
+                clsDbiTask.Insert(thisTaskID, strTaskNumber, CDate(strTask), gJobID, strDescription, guidTaskPriority, intOrder, dblTaskDuration, guidTaskStatus, targetStartDate, targetCompleteDate, dblAssignToID, intPercentageComplete, userComment, userIsInvoiced, lngDurationHours, lngDurationMins, IsFabrication, Nothing, "", decFixCost)
             Else
                 thisTaskID = New Guid(ugcpiTaskID.Text)
                 Me.m_guidTaskID = thisTaskID
@@ -153,10 +153,10 @@ Partial Public Class frmJobAddEdit
                 If clsDbiTask.CheckID(thisTaskID) = True Then
                     'Update
                     ' The note is kept as stored: frmTaskNote writes it on its own.
-                    clsDbiTask.Update(thisTaskID, strTaskNumber, CDate(strTask), gJobID, strDescription, guidTaskPriority, intOrder, t_estHH, guidTaskStatus, targetStartDate, targetCompleteDate, dblAssignToID, compAct, userComment, userIsInvoiced, lngDurationHours, lngDurationMins, IsFabrication, Nothing, clsDbiTask.GetDataSet(thisTaskID).Tables(0).Rows(0)("TaskNote").ToString, decFixCost)
+                    clsDbiTask.Update(thisTaskID, strTaskNumber, CDate(strTask), gJobID, strDescription, guidTaskPriority, intOrder, dblTaskDuration, guidTaskStatus, targetStartDate, targetCompleteDate, dblAssignToID, intPercentageComplete, userComment, userIsInvoiced, lngDurationHours, lngDurationMins, IsFabrication, Nothing, clsDbiTask.GetDataSet(thisTaskID).Tables(0).Rows(0)("TaskNote").ToString, decFixCost)
                 Else
                     'Insert
-                    clsDbiTask.Insert(thisTaskID, strTaskNumber, CDate(strTask), gJobID, strDescription, guidTaskPriority, intOrder, t_estHH, guidTaskStatus, targetStartDate, targetCompleteDate, dblAssignToID, compAct, userComment, userIsInvoiced, lngDurationHours, lngDurationMins, IsFabrication, Nothing, "", decFixCost)
+                    clsDbiTask.Insert(thisTaskID, strTaskNumber, CDate(strTask), gJobID, strDescription, guidTaskPriority, intOrder, dblTaskDuration, guidTaskStatus, targetStartDate, targetCompleteDate, dblAssignToID, intPercentageComplete, userComment, userIsInvoiced, lngDurationHours, lngDurationMins, IsFabrication, Nothing, "", decFixCost)
                 End If
             End If
 
