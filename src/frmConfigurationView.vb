@@ -160,9 +160,9 @@ Public Class frmConfigurationView
 
         ' The first cell is taken as the configuration key. The edit dialog reads it from
         ' gConfigurationKey, not from a parameter.
-        Dim obProcessCode As Object = dg.ActiveRow.Cells(0).Value
+        Dim objConfigurationKey As Object = dg.ActiveRow.Cells(0).Value
         Try
-            gConfigurationKey = CType(obProcessCode, String)
+            gConfigurationKey = CType(objConfigurationKey, String)
         Catch ex As Exception
             ' A value that cannot be converted leaves an empty key, the same value Insert sets.
             gConfigurationKey = ""
@@ -182,9 +182,9 @@ Public Class frmConfigurationView
                     Dim frmConfigEdit As New frmConfigurationEdit()
                     frmConfigEdit.ShowDialog()
                 Case "Update"
-                    Dim obProcessCode As Object = dg.ActiveRow.Cells(0).Value
+                    Dim objConfigurationKey As Object = dg.ActiveRow.Cells(0).Value
                     Try
-                        gConfigurationKey = CType(obProcessCode, String)
+                        gConfigurationKey = CType(objConfigurationKey, String)
                     Catch ex As Exception
                         gConfigurationKey = ""
                     End Try

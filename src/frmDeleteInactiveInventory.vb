@@ -34,7 +34,7 @@ Public Class frmDeleteInactiveInventory
             Application.DoEvents()
 
             Dim intID As Long
-            Dim intIDR As Long
+            Dim lngTrackingID As Long
             Dim inventDataset As New DataSet
             Dim trackingDataSet As New DataSet
             Dim strSQL As String
@@ -86,13 +86,13 @@ Public Class frmDeleteInactiveInventory
                     ' items run.
                     Try
 
-                        intIDR = trackingDataSet.Tables(0).Rows(y).Item("InventoryItemTrackingID")
+                        lngTrackingID = trackingDataSet.Tables(0).Rows(y).Item("InventoryItemTrackingID")
 
                         strSQL = "DELETE FROM iInventoryRemove WHERE InventoryItemTrackingID = @InventoryItemTrackingID"
                         Using connDatabase As New SqlConnection(gConnectionString)
                             connDatabase.Open()
                             Using databaseCommand As New SqlCommand(strSQL, connDatabase)
-                                databaseCommand.Parameters.AddWithValue("@InventoryItemTrackingID", intIDR)
+                                databaseCommand.Parameters.AddWithValue("@InventoryItemTrackingID", lngTrackingID)
                                 databaseCommand.ExecuteNonQuery()
                             End Using
                             connDatabase.Close()
@@ -109,7 +109,7 @@ Public Class frmDeleteInactiveInventory
                         Using connDatabase As New SqlConnection(gConnectionString)
                             connDatabase.Open()
                             Using databaseCommand As New SqlCommand(strSQL, connDatabase)
-                                databaseCommand.Parameters.AddWithValue("@InventoryItemTrackingID", intIDR)
+                                databaseCommand.Parameters.AddWithValue("@InventoryItemTrackingID", lngTrackingID)
                                 databaseCommand.ExecuteNonQuery()
                             End Using
                             connDatabase.Close()
@@ -123,7 +123,7 @@ Public Class frmDeleteInactiveInventory
                         Using connDatabase As New SqlConnection(gConnectionString)
                             connDatabase.Open()
                             Using databaseCommand As New SqlCommand(strSQL, connDatabase)
-                                databaseCommand.Parameters.AddWithValue("@InventoryItemTrackingID", intIDR)
+                                databaseCommand.Parameters.AddWithValue("@InventoryItemTrackingID", lngTrackingID)
                                 databaseCommand.ExecuteNonQuery()
                             End Using
                             connDatabase.Close()

@@ -29,19 +29,19 @@ Public Class frmLocationEdit
 
             Using sqlConnection As New SqlClient.SqlConnection(gConnectionString)
                 Dim sqlCommand As SqlClient.SqlCommand = New SqlClient.SqlCommand(stSelect, sqlConnection)
-                Dim sdrWrkOrder As SqlClient.SqlDataReader
+                Dim sdrLocation As SqlClient.SqlDataReader
                 sqlConnection.Open()
 
                 With sqlCommand.Parameters
                     .AddWithValue("@LocationID", intLocationID).Value = intLocationID
                 End With
 
-                sdrWrkOrder = sqlCommand.ExecuteReader()
+                sdrLocation = sqlCommand.ExecuteReader()
                 ' If no row matches, the name box stays empty.
-                While sdrWrkOrder.Read
-                    txtLocation.Text = sdrWrkOrder("LocationName")
+                While sdrLocation.Read
+                    txtLocation.Text = sdrLocation("LocationName")
                 End While
-                sdrWrkOrder.Close()
+                sdrLocation.Close()
                 sqlConnection.Close()
             End Using
 

@@ -57,11 +57,11 @@ Partial Public Class frmReceiveItems
                     Me.txtQty.Focus()
                     txtSerialNumber.Text = ""
                 Else
-                    Dim selexp As Boolean
+                    Dim blnAlreadyReceived As Boolean
                     ' True means this barcode is already recorded as received, so it is reported
                     ' as a duplicate serial.
-                    selexp = clsDbiReceivedItem.Check(strReceivedData)
-                    If selexp = False Then
+                    blnAlreadyReceived = clsDbiReceivedItem.Check(strReceivedData)
+                    If blnAlreadyReceived = False Then
                         Dim dsInventory As DataSet = clsDbiInventory.GetDataSet(strReceivedData, 0)
 
                         If dsInventory.Tables(0).Rows.Count <= 0 Then
