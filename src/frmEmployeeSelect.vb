@@ -1,13 +1,13 @@
 Public Class frmEmployeeSelect
     Private Sub PopulateDG(ByVal strFirstName As String, ByVal strLastName As String)
-        Dim adVManage As CyrofenInventory.vwEmployeeFilterByNameDataAdapter
-        Dim dsVManage As CyrofenInventory.vwEmployeeFilterByNameDataSet = New CyrofenInventory.vwEmployeeFilterByNameDataSet
-        adVManage = New CyrofenInventory.vwEmployeeFilterByNameDataAdapter
+        Dim adEmployee As CyrofenInventory.vwEmployeeFilterByNameDataAdapter
+        Dim dsEmployee As CyrofenInventory.vwEmployeeFilterByNameDataSet = New CyrofenInventory.vwEmployeeFilterByNameDataSet
+        adEmployee = New CyrofenInventory.vwEmployeeFilterByNameDataAdapter
         Try
-            adVManage.Fill(dsVManage, strFirstName, strLastName)
-            dg.DataSource = dsVManage
+            adEmployee.Fill(dsEmployee, strFirstName, strLastName)
+            dg.DataSource = dsEmployee
             ' The navigation bar is hidden when the filter matches nothing.
-            If dsVManage.Tables(0).Rows.Count > 0 Then
+            If dsEmployee.Tables(0).Rows.Count > 0 Then
                 gridNav.Visible = True
             Else
                 gridNav.Visible = False
