@@ -436,14 +436,14 @@ Public Class frmAutoPO
     End Function
     Private Function ParseSignatureContents(ByVal contents As String, ByVal strBody As String) As String
         Dim strbuilder As StringBuilder = New StringBuilder(contents)
-        Dim Store As StringBuilder
-        Store = New StringBuilder
-        Store.Append("<font style='font-family: tahoma;font-size: 10pt'>" + gFullName + "</font>")
+        Dim sigText As StringBuilder
+        sigText = New StringBuilder
+        sigText.Append("<font style='font-family: tahoma;font-size: 10pt'>" + gFullName + "</font>")
         ' The signature file is a template. The message body replaces !MessageBody! and the
         ' sender's name replaces !EmployeeName!, so the body only reaches the email through that
         ' placeholder.
         strbuilder.Replace("!MessageBody!", strBody)
-        strbuilder.Replace("!EmployeeName!", Store.ToString)
+        strbuilder.Replace("!EmployeeName!", sigText.ToString)
         Return strbuilder.ToString
     End Function
 

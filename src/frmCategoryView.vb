@@ -21,7 +21,7 @@ Public Class frmCategoryView
 
     End Sub
     Private Sub ResizeSplitContainer()
-        Dim g_intFormSizeTemp As Integer
+        Dim intFormSizeTemp As Integer
         ' ReadSetting is compared with Nothing, which in VB also matches an empty string. Both
         ' mean no saved position.
         If clsAppconfigSettings.ReadSetting("frmCategoryView1") = Nothing Then
@@ -37,10 +37,10 @@ Public Class frmCategoryView
             Else
                 ' The value already in memory always wins. The saved setting only seeds it when it
                 ' is 0, so a moved splitter survives later resizes.
-                g_intFormSizeTemp = g_intCategoryViewSplitterSize1
+                intFormSizeTemp = g_intCategoryViewSplitterSize1
                 g_intCategoryViewSplitterSize1 = CInt(clsAppconfigSettings.ReadSetting("frmCategoryView1"))
-                If Not g_intCategoryViewSplitterSize1 = g_intFormSizeTemp Then
-                    g_intCategoryViewSplitterSize1 = g_intFormSizeTemp
+                If Not g_intCategoryViewSplitterSize1 = intFormSizeTemp Then
+                    g_intCategoryViewSplitterSize1 = intFormSizeTemp
                 End If
 
             End If

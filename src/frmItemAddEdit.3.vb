@@ -275,18 +275,18 @@ Partial Public Class frmItemAddEdit
     ''' Lets the user pick an image file, previews it and stores its bytes for the current item.
     ''' </summary>
     Private Sub AddPicture()
-        Dim strLoadFile As New OpenFileDialog
+        Dim fdLoadFile As New OpenFileDialog
         Dim filePath As String = ""
         Try
-            strLoadFile.Title = "Add Picture"
-            strLoadFile.InitialDirectory = "c:\"
-            strLoadFile.Filter = "All files (*.*)|*.*|All files (*.*)|*.*"
-            strLoadFile.FilterIndex = 2
-            strLoadFile.RestoreDirectory = True
+            fdLoadFile.Title = "Add Picture"
+            fdLoadFile.InitialDirectory = "c:\"
+            fdLoadFile.Filter = "All files (*.*)|*.*|All files (*.*)|*.*"
+            fdLoadFile.FilterIndex = 2
+            fdLoadFile.RestoreDirectory = True
             ' When the dialog is cancelled, no file is read, but the stored picture is still
             ' rewritten below with whatever g_bytItemPicture already holds.
-            If strLoadFile.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
-                filePath = strLoadFile.FileName
+            If fdLoadFile.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
+                filePath = fdLoadFile.FileName
                 g_bytItemPicture = clsGeneralMethods.ReadImageToByteArray(filePath)
                 ' The limit is 1,000,000 bytes; a larger file is neither previewed nor written to
                 ' the item.

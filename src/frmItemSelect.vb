@@ -248,7 +248,7 @@ Public Class frmItemSelect
 
         If m_blnCheckStock Then
             Dim intQty As Integer
-            Dim blnStockExists As Long = clsDbiInventory.GetID(gSiteID, gItemID, intQty)
+            Dim lngInventoryID As Long = clsDbiInventory.GetID(gSiteID, gItemID, intQty)
 
         End If
 

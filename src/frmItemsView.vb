@@ -13,10 +13,10 @@ Public Class frmItemsView
 #Region "Splitter"
 
     Private Sub ResizeSplitContainer()
-        Dim Difference As Integer
+        Dim intPreviousSize As Integer
         ' A splitter distance read from settings is used only while the global for it is still 0.
         ' Once the global is set, it wins over the stored value for the rest of the session.
-        ' Difference only holds the previous global so that it can be put back.
+        ' intPreviousSize only holds the previous global so that it can be put back.
         If clsAppconfigSettings.ReadSetting("frmItemsView1") = Nothing Then
             If g_intItemsViewSplitterSize1 <> 0 Then
                 ' With no stored setting, a global of 0 leaves the designer distance (692) in
@@ -27,10 +27,10 @@ Public Class frmItemsView
             If g_intItemsViewSplitterSize1 = 0 Then
                 g_intItemsViewSplitterSize1 = CType(clsAppconfigSettings.ReadSetting("frmItemsView1"), Integer)
             Else
-                Difference = g_intItemsViewSplitterSize1
+                intPreviousSize = g_intItemsViewSplitterSize1
                 g_intItemsViewSplitterSize1 = CType(clsAppconfigSettings.ReadSetting("frmItemsView1"), Integer)
-                If g_intItemsViewSplitterSize1 <> Difference Then
-                    g_intItemsViewSplitterSize1 = Difference
+                If g_intItemsViewSplitterSize1 <> intPreviousSize Then
+                    g_intItemsViewSplitterSize1 = intPreviousSize
                 End If
             End If
             SplitContainer1.SplitterDistance = g_intItemsViewSplitterSize1
@@ -45,10 +45,10 @@ Public Class frmItemsView
             If g_intItemsViewSplitterSize2 = 0 Then
                 g_intItemsViewSplitterSize2 = CType(clsAppconfigSettings.ReadSetting("frmItemsView2"), Integer)
             Else
-                Difference = g_intItemsViewSplitterSize2
+                intPreviousSize = g_intItemsViewSplitterSize2
                 g_intItemsViewSplitterSize2 = CType(clsAppconfigSettings.ReadSetting("frmItemsView2"), Integer)
-                If g_intItemsViewSplitterSize2 <> Difference Then
-                    g_intItemsViewSplitterSize2 = Difference
+                If g_intItemsViewSplitterSize2 <> intPreviousSize Then
+                    g_intItemsViewSplitterSize2 = intPreviousSize
                 End If
             End If
             SplitContainer2.SplitterDistance = g_intItemsViewSplitterSize2
