@@ -136,7 +136,7 @@ Public Class frmMYOBContactSelect
         Dim sbName As New System.Text.StringBuilder
         ' Quotes are doubled because the pattern sits inside a single-quoted literal, and *, %, [
         ' and ] are bracketed so they match literally rather than as wildcards.
-        For Each ch As Char In CStr(txtName.Text)
+        For Each ch As Char In txtName.Text
             Select Case ch
                 Case "'"c
                     sbName.Append("''")
