@@ -433,7 +433,7 @@ Partial Public Class frmReceiveItems
                 lngMessageReturnNo = MsgBox("Item does not exist in the item table. Would you like to create new item?", MsgBoxStyle.OkCancel, "New Item")
 
                 Select Case lngMessageReturnNo
-                    Case 1
+                    Case MsgBoxResult.Ok
                         scScanner.Unload()
 
                         ' if OK then pop up the item table so that user can add item to the table
@@ -443,7 +443,7 @@ Partial Public Class frmReceiveItems
                         ' load plasma screen
                         scScanner.Load(2000)
                         Exit Sub
-                    Case 2
+                    Case MsgBoxResult.Cancel
                         MsgBox("Item cannot be found.", MsgBoxStyle.Exclamation, "Item")
                         Exit Sub
                 End Select
@@ -468,7 +468,7 @@ Partial Public Class frmReceiveItems
                     lngMessageReturnNo = MsgBox("Inventory does not exist. Would you like to create a new inventory?", MsgBoxStyle.OkCancel, "New Item")
 
                     Select Case lngMessageReturnNo
-                        Case 1
+                        Case MsgBoxResult.Ok
                             ' if OK then pop up the inventory table so that user can add inventory to the table
                             gInventoryID = 0
                             gItemNo = Me.txtItem.Text
@@ -484,7 +484,7 @@ Partial Public Class frmReceiveItems
 
                             boolReceiveRecorded = True
                             Exit Sub
-                        Case 2
+                        Case MsgBoxResult.Cancel
                             boolReceiveRecorded = False
                             Exit Sub
                     End Select
