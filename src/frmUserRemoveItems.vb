@@ -251,8 +251,8 @@ Public Class frmUserRemoveItems
         Me.lblMessage.Visible = False
         '*** Remove item from inventory ***
         Dim blnSuccess As Boolean
-        Dim lngPreviousID As Integer
-        Dim lngPreviousPickingID As Integer
+        Dim intQtyPicked As Integer
+        Dim intRequestedQty As Integer
         Dim lngInventoryItemTrackingQty As Integer
         Dim ds As DataSet
         Dim dsTempPicking As DataSet
@@ -359,12 +359,12 @@ Public Class frmUserRemoveItems
                                     dsTempPicking = clsDbiRequestPicking.GetPickingDataSet(lngJobID, lngItemID)
                                     If dsTempPicking.Tables(0).Rows.Count >= 1 Then
                                         Dim requestPickingID As Guid = CType(dsTempPicking.Tables(0).Rows(0)("RequestPickingID"), Guid)
-                                        lngPreviousPickingID = CType(dsTempPicking.Tables(0).Rows(0)("RequestPickingQuantity"), Integer)
+                                        intRequestedQty = CType(dsTempPicking.Tables(0).Rows(0)("RequestPickingQuantity"), Integer)
                                         ' A null picked quantity counts as 0 picked.
                                         If dsTempPicking.Tables(0).Rows(0)("RequestPickingQtyPicked") Is System.DBNull.Value Then
-                                            lngPreviousID = 0
+                                            intQtyPicked = 0
                                         Else
-                                            lngPreviousID = CType(dsTempPicking.Tables(0).Rows(0)("RequestPickingQtyPicked"), Integer)
+                                            intQtyPicked = CType(dsTempPicking.Tables(0).Rows(0)("RequestPickingQtyPicked"), Integer)
                                         End If
 
 
@@ -372,20 +372,20 @@ Public Class frmUserRemoveItems
                                         ' removal against the requested quantity. With 5 requested
                                         ' and 3 picked, removing 2 gives 5, so the request is
                                         ' marked complete with date and picker.
-                                        If (intRemoveQuantity + lngPreviousID = lngPreviousPickingID) Then
+                                        If (intRemoveQuantity + intQtyPicked = intRequestedQty) Then
                                             Dim spParameter(2) As SqlParameter
-                                            spParameter(0) = New SqlParameter("@RequestPickingQtyPicked", lngPreviousPickingID)
+                                            spParameter(0) = New SqlParameter("@RequestPickingQtyPicked", intRequestedQty)
                                             spParameter(1) = New SqlParameter("@RequestPickingCompleteDate", Now)
                                             spParameter(2) = New SqlParameter("@RequestPickingPickedBy", ApplicationVariables.gContactID)
                                             clsDbiRequestPicking.Update(requestPickingID, spParameter)
-                                        ElseIf (intRemoveQuantity + lngPreviousID < lngPreviousPickingID) Then
+                                        ElseIf (intRemoveQuantity + intQtyPicked < intRequestedQty) Then
                                             Dim spParameter(0) As SqlParameter
-                                            spParameter(0) = New SqlParameter("@RequestPickingQtyPicked", intRemoveQuantity + lngPreviousID)
+                                            spParameter(0) = New SqlParameter("@RequestPickingQtyPicked", intRemoveQuantity + intQtyPicked)
                                             clsDbiRequestPicking.Update(requestPickingID, spParameter)
 
-                                        ElseIf (intRemoveQuantity + lngPreviousID > lngPreviousPickingID) Then
+                                        ElseIf (intRemoveQuantity + intQtyPicked > intRequestedQty) Then
                                             Dim spParameter(2) As SqlParameter
-                                            spParameter(0) = New SqlParameter("@RequestPickingQtyPicked", intRemoveQuantity + lngPreviousID)
+                                            spParameter(0) = New SqlParameter("@RequestPickingQtyPicked", intRemoveQuantity + intQtyPicked)
                                             spParameter(1) = New SqlParameter("@RequestPickingCompleteDate", Now)
                                             spParameter(2) = New SqlParameter("@RequestPickingPickedBy", ApplicationVariables.gContactID)
                                             clsDbiRequestPicking.Update(requestPickingID, spParameter)
