@@ -113,7 +113,7 @@ Public Class frmImport
         Dim lngMANUFACTURER As Long
         Dim lngSUPPLIER As Long
 
-        Dim lngNewItemNum As Long
+        Dim lngNewInventoryID As Long
         Dim lngWarehouse As Long
         Dim lngLocation As Long
         Dim lngLot As Long
@@ -290,8 +290,8 @@ Public Class frmImport
                             ' its ID. The tracking record in turn takes the ID returned by
                             ' clsDbiInventory.Insert.
                             clsDbiItemPrice.Insert(lngITEMNUM, Now, dblPERPRICE, dblPERPRICE, dblSALEPRICE, dblSALEPRICE, dblSALEPRICE, dblSALEPRICE, dblSALEPRICE, dblSALEPRICE, True)
-                            lngNewItemNum = clsDbiInventory.Insert(1, 10, 5, 1, lngITEMNUM, False, 1, lngLocation, True)
-                            clsDbiInventoryItemTracking.Insert(lngNewItemNum, "", lngPallet, lngLot, 1, "", 0)
+                            lngNewInventoryID = clsDbiInventory.Insert(1, 10, 5, 1, lngITEMNUM, False, 1, lngLocation, True)
+                            clsDbiInventoryItemTracking.Insert(lngNewInventoryID, "", lngPallet, lngLot, 1, "", 0)
 
                         Else
                             'If a item has already been imported previously then just move to the next
