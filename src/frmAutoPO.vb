@@ -234,7 +234,7 @@ Public Class frmAutoPO
     End Function
     Private Function GeneratePONumber() As String
         Dim strPONo As String = ""
-        strPONo = Convert.ToDateTime(Now).ToString("yyMMdd") & Me.GetPOSequence(Convert.ToDateTime(Now).ToString("yyMMdd"))
+        strPONo = Now.ToString("yyMMdd") & Me.GetPOSequence(Now.ToString("yyMMdd"))
         GeneratePONumber = strPONo
     End Function
     Private Function GetPOSequence(ByVal strCurrentPONumber As String) As String

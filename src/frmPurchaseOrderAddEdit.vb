@@ -198,7 +198,7 @@ Public Class frmPurchaseOrderAddEdit
                 ' instead.
                 clsDbxConfigurations.Update("PurchaseOrderNumber", New SqlClient.SqlParameter("@ConfigurationValue", CInt(strNum) + 1))
             Catch ex As Exception
-                clsDbxConfigurations.Update("PurchaseOrderNumber", New SqlClient.SqlParameter("@ConfigurationValue", Convert.ToDateTime(Now).ToString("yyMMdd")))
+                clsDbxConfigurations.Update("PurchaseOrderNumber", New SqlClient.SqlParameter("@ConfigurationValue", Now.ToString("yyMMdd")))
             End Try
 
         End If
