@@ -18,7 +18,7 @@ Public Class frmConfigurationView
         ' counts as unset.
         If clsAppconfigSettings.ReadSetting("frmConfigurationView1") = Nothing Then
             If g_intConfigurationViewSplitterSize1 <> Nothing Then
-                SplitContainer1.SplitterDistance = CInt(g_intConfigurationViewSplitterSize1)
+                SplitContainer1.SplitterDistance = g_intConfigurationViewSplitterSize1
             End If
         Else
             If g_intConfigurationViewSplitterSize1 = Nothing Then
@@ -40,7 +40,7 @@ Public Class frmConfigurationView
         ' Same rules as above, for the horizontal splitter between the filter box and the grid.
         If clsAppconfigSettings.ReadSetting("frmConfigurationView2") = Nothing Then
             If g_intConfigurationViewSplitterSize2 <> Nothing Then
-                SplitContainer2.SplitterDistance = CInt(g_intConfigurationViewSplitterSize2)
+                SplitContainer2.SplitterDistance = g_intConfigurationViewSplitterSize2
             End If
         Else
             If g_intConfigurationViewSplitterSize2 = Nothing Then
