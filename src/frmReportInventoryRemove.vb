@@ -76,8 +76,8 @@ Public Class frmReportInventoryRemove
             ApplicationVariables.gRptFileName = "\Reports\rptInventoryRemoveJob.rpt"
         End If
 
-        Dim x As New frmReportsViewer
-        x.ShowDialog()
+        Dim frm As New frmReportsViewer
+        frm.ShowDialog()
     End Sub
 
 End Class
