@@ -18,7 +18,7 @@ Public Class frmConfigurationView
         ' counts as unset.
         If clsAppconfigSettings.ReadSetting("frmConfigurationView1") = Nothing Then
             If g_intConfigurationViewSplitterSize1 <> Nothing Then
-                SplitContainer1.SplitterDistance = CInt(g_intConfigurationViewSplitterSize1)
+                SplitContainer1.SplitterDistance = g_intConfigurationViewSplitterSize1
             End If
         Else
             If g_intConfigurationViewSplitterSize1 = Nothing Then
@@ -40,7 +40,7 @@ Public Class frmConfigurationView
         ' Same rules as above, for the horizontal splitter between the filter box and the grid.
         If clsAppconfigSettings.ReadSetting("frmConfigurationView2") = Nothing Then
             If g_intConfigurationViewSplitterSize2 <> Nothing Then
-                SplitContainer2.SplitterDistance = CInt(g_intConfigurationViewSplitterSize2)
+                SplitContainer2.SplitterDistance = g_intConfigurationViewSplitterSize2
             End If
         Else
             If g_intConfigurationViewSplitterSize2 = Nothing Then
@@ -160,9 +160,9 @@ Public Class frmConfigurationView
 
         ' The first cell is taken as the configuration key. The edit dialog reads it from
         ' gConfigurationKey, not from a parameter.
-        Dim obProcessCode As Object = dg.ActiveRow.Cells(0).Value
+        Dim objConfigurationKey As Object = dg.ActiveRow.Cells(0).Value
         Try
-            gConfigurationKey = CType(obProcessCode, String)
+            gConfigurationKey = CType(objConfigurationKey, String)
         Catch ex As Exception
             ' A value that cannot be converted leaves an empty key, the same value Insert sets.
             gConfigurationKey = ""
@@ -182,9 +182,9 @@ Public Class frmConfigurationView
                     Dim frmConfigEdit As New frmConfigurationEdit()
                     frmConfigEdit.ShowDialog()
                 Case "Update"
-                    Dim obProcessCode As Object = dg.ActiveRow.Cells(0).Value
+                    Dim objConfigurationKey As Object = dg.ActiveRow.Cells(0).Value
                     Try
-                        gConfigurationKey = CType(obProcessCode, String)
+                        gConfigurationKey = CType(objConfigurationKey, String)
                     Catch ex As Exception
                         gConfigurationKey = ""
                     End Try
