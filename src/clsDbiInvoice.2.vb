@@ -45,7 +45,7 @@ Partial Friend NotInheritable Class clsDbiInvoice
 
                 cnSql.Close()
             End Using
-        Catch exSql As Threading.ThreadAbortException
+        Catch exThreadAbort As Threading.ThreadAbortException
             ' This catch comes before the general one so a thread abort propagates as itself and
             ' is not wrapped in ApplicationException.
             Throw
@@ -90,7 +90,7 @@ Partial Friend NotInheritable Class clsDbiInvoice
 
                 cnSql.Close()
             End Using
-        Catch exSql As Threading.ThreadAbortException
+        Catch exThreadAbort As Threading.ThreadAbortException
             Throw
         Catch exAny As Exception
             Throw New ApplicationException("clsDbiInvoice.GetDataTable: " & _
@@ -134,7 +134,7 @@ Partial Friend NotInheritable Class clsDbiInvoice
 
                 cnSql.Close()
             End Using
-        Catch exSql As Threading.ThreadAbortException
+        Catch exThreadAbort As Threading.ThreadAbortException
             Throw
         Catch exAny As Exception
             Throw New ApplicationException("clsDbiInvoice.GetDataTable: " & _
@@ -209,7 +209,7 @@ Partial Friend NotInheritable Class clsDbiInvoice
 
                 cnSql.Close()
             End Using
-        Catch exSql As Threading.ThreadAbortException
+        Catch exThreadAbort As Threading.ThreadAbortException
             Throw
         Catch exAny As Exception
             Throw New ApplicationException("clsDbiInvoice.GetDataTable: " & _
@@ -275,7 +275,7 @@ Partial Friend NotInheritable Class clsDbiInvoice
 
                 cnSql.Close()
             End Using
-        Catch exSql As Threading.ThreadAbortException
+        Catch exThreadAbort As Threading.ThreadAbortException
             Throw
         Catch exAny As Exception
             Throw New ApplicationException("clsDbiInvoice.GetDataTable: " & _
@@ -349,7 +349,7 @@ Partial Friend NotInheritable Class clsDbiInvoice
 
                 cnSql.Close()
             End Using
-        Catch exSql As Threading.ThreadAbortException
+        Catch exThreadAbort As Threading.ThreadAbortException
             Throw
         Catch exAny As Exception
             Throw New ApplicationException("clsDbiInvoice.GetDataTable: " & _
@@ -424,7 +424,7 @@ Partial Friend NotInheritable Class clsDbiInvoice
 
                 cnSql.Close()
             End Using
-        Catch exSql As Threading.ThreadAbortException
+        Catch exThreadAbort As Threading.ThreadAbortException
             Throw
         Catch exAny As Exception
             Throw New ApplicationException("clsDbiInvoice.GetDataTable: " & _
@@ -471,7 +471,7 @@ Partial Friend NotInheritable Class clsDbiInvoice
 
                 cnSql.Close()
             End Using
-        Catch exSql As Threading.ThreadAbortException
+        Catch exThreadAbort As Threading.ThreadAbortException
             Throw
         Catch exAny As Exception
             Throw New ApplicationException("clsDbiInvoice.GetDataTable: " & _
@@ -519,7 +519,7 @@ Partial Friend NotInheritable Class clsDbiInvoice
 
                 cnSql.Close()
             End Using
-        Catch exSql As Threading.ThreadAbortException
+        Catch exThreadAbort As Threading.ThreadAbortException
             Throw
         Catch exAny As Exception
             Throw New ApplicationException("clsDbiInvoice.GetDataTable: " & _
@@ -561,7 +561,7 @@ Partial Friend NotInheritable Class clsDbiInvoice
 
                 cnSql.Close()
             End Using
-        Catch exSql As Threading.ThreadAbortException
+        Catch exThreadAbort As Threading.ThreadAbortException
             Throw
         Catch exAny As Exception
             Throw New ApplicationException("clsDbiInvoice.GetDataSet: " & _
@@ -603,7 +603,7 @@ Partial Friend NotInheritable Class clsDbiInvoice
 
                 cnSql.Close()
             End Using
-        Catch exSql As Threading.ThreadAbortException
+        Catch exThreadAbort As Threading.ThreadAbortException
             Throw
         Catch exAny As Exception
             Throw New ApplicationException("clsDbiInvoice.GetDataSet: " & _
@@ -669,7 +669,7 @@ Partial Friend NotInheritable Class clsDbiInvoice
 
                 cnSql.Close()
             End Using
-        Catch exSql As Threading.ThreadAbortException
+        Catch exThreadAbort As Threading.ThreadAbortException
             Throw
         Catch exAny As Exception
             Throw New ApplicationException("clsDbiInvoice.GetDataSet: " & _

@@ -91,7 +91,7 @@ Partial Friend NotInheritable Class clsDbiItem
             End Using
 
 
-        Catch tax As Threading.ThreadAbortException
+        Catch exThreadAbort As Threading.ThreadAbortException
             ' Ignore - this is a normal      exception.
             Throw
         Catch excError As Exception
@@ -166,7 +166,7 @@ Partial Friend NotInheritable Class clsDbiItem
                 scConnection.Close()
             End Using
 
-        Catch tax As Threading.ThreadAbortException
+        Catch exThreadAbort As Threading.ThreadAbortException
             ' Ignore - this is a normal exception.
             Throw
         Catch excError As Exception
@@ -251,7 +251,7 @@ Partial Friend NotInheritable Class clsDbiItem
                 scConnection.Close()
             End Using
 
-        Catch tax As Threading.ThreadAbortException
+        Catch exThreadAbort As Threading.ThreadAbortException
             ' Ignore - this is a normal exception.
             Throw
         Catch excError As Exception
@@ -295,7 +295,7 @@ Partial Friend NotInheritable Class clsDbiItem
                 scConnection.Close()
             End Using
 
-        Catch tax As Threading.ThreadAbortException
+        Catch exThreadAbort As Threading.ThreadAbortException
             ' Ignore - this is a normal exception.
             Throw
         Catch excError As Exception
@@ -349,7 +349,7 @@ Partial Friend NotInheritable Class clsDbiItem
                 scConnection.Close()
             End Using
 
-        Catch tax As Threading.ThreadAbortException
+        Catch exThreadAbort As Threading.ThreadAbortException
             ' Ignore - this is a normal exception.
             Throw
         Catch excError As Exception
@@ -394,7 +394,7 @@ Partial Friend NotInheritable Class clsDbiItem
                 scConnection.Close()
             End Using
 
-        Catch tax As Threading.ThreadAbortException
+        Catch exThreadAbort As Threading.ThreadAbortException
             ' Ignore - this is a normal exception.
             Throw
         Catch excError As Exception
@@ -453,7 +453,7 @@ Partial Friend NotInheritable Class clsDbiItem
             End Using
 
 
-        Catch tax As Threading.ThreadAbortException
+        Catch exThreadAbort As Threading.ThreadAbortException
             ' Ignore - this is a normal exception.
             Throw
         Catch excError As Exception
@@ -523,7 +523,7 @@ Partial Friend NotInheritable Class clsDbiItem
                 scConnection.Close()
             End Using
 
-        Catch tax As Threading.ThreadAbortException
+        Catch exThreadAbort As Threading.ThreadAbortException
             ' Ignore - this is a normal exception.
             Throw
         Catch excError As Exception
@@ -576,7 +576,7 @@ Partial Friend NotInheritable Class clsDbiItem
                 End Using
             End Using
 
-        Catch tax As Threading.ThreadAbortException
+        Catch exThreadAbort As Threading.ThreadAbortException
             ' Ignore - this is a normal exception.
             Throw
         Catch excError As Exception
@@ -641,7 +641,7 @@ Partial Friend NotInheritable Class clsDbiItem
                 End Using
             End Using
 
-        Catch tax As Threading.ThreadAbortException
+        Catch exThreadAbort As Threading.ThreadAbortException
             ' Ignore - this is a normal exception.
             Throw
         Catch excError As Exception

@@ -85,7 +85,7 @@ Partial Friend NotInheritable Class clsDbiItemCertify
 
       End Using
 
-    Catch exSqlClient As System.Threading.ThreadAbortException
+    Catch exThreadAbort As System.Threading.ThreadAbortException
       ' Do nothing, we were asked to abort
       Throw
 
@@ -151,7 +151,7 @@ Partial Friend NotInheritable Class clsDbiItemCertify
 
       End Using
 
-    Catch exSqlClient As System.Threading.ThreadAbortException
+    Catch exThreadAbort As System.Threading.ThreadAbortException
       ' Do nothing, we were asked to abort
       Throw
 
@@ -242,7 +242,7 @@ Partial Friend NotInheritable Class clsDbiItemCertify
 
       End Using
 
-    Catch exSqlClient As System.Threading.ThreadAbortException
+    Catch exThreadAbort As System.Threading.ThreadAbortException
       ' Do nothing, we were asked to abort
       Throw
 
@@ -303,7 +303,7 @@ Partial Friend NotInheritable Class clsDbiItemCertify
 
       End Using
 
-    Catch exSqlClient As System.Threading.ThreadAbortException
+    Catch exThreadAbort As System.Threading.ThreadAbortException
       ' Do nothing, we were asked to abort
       Throw
 
@@ -356,7 +356,7 @@ Partial Friend NotInheritable Class clsDbiItemCertify
         cnConnection.Close()
       End Using
 
-    Catch exSqlClient As System.Threading.ThreadAbortException
+    Catch exThreadAbort As System.Threading.ThreadAbortException
       ' Do nothing, we were asked to abort
       Throw
 
@@ -427,7 +427,7 @@ Partial Friend NotInheritable Class clsDbiItemCertify
         cnConnection.Close()
       End Using
 
-    Catch exSqlClient As System.Threading.ThreadAbortException
+    Catch exThreadAbort As System.Threading.ThreadAbortException
       ' Do nothing, we were asked to abort
       Throw
 
@@ -502,7 +502,7 @@ Partial Friend NotInheritable Class clsDbiItemCertify
         cnConnection.Close()
       End Using
 
-    Catch exSqlClient As System.Threading.ThreadAbortException
+    Catch exThreadAbort As System.Threading.ThreadAbortException
       ' Do nothing, we were asked to abort
       Throw
 
@@ -552,7 +552,7 @@ Partial Friend NotInheritable Class clsDbiItemCertify
         cnConnection.Close()
       End Using
 
-    Catch exSqlClient As System.Threading.ThreadAbortException
+    Catch exThreadAbort As System.Threading.ThreadAbortException
       ' Do nothing, we were asked to abort
       Throw
 
@@ -597,7 +597,7 @@ Partial Friend NotInheritable Class clsDbiItemCertify
         cnConnection.Close()
       End Using
 
-    Catch exSqlClient As System.Threading.ThreadAbortException
+    Catch exThreadAbort As System.Threading.ThreadAbortException
       ' Do nothing, we were asked to abort
       Throw
 
@@ -658,7 +658,7 @@ Partial Friend NotInheritable Class clsDbiItemCertify
         cnConnection.Close()
       End Using
 
-    Catch exSqlClient As System.Threading.ThreadAbortException
+    Catch exThreadAbort As System.Threading.ThreadAbortException
       ' Do nothing, we were asked to abort
       Throw
 
@@ -717,7 +717,7 @@ Partial Friend NotInheritable Class clsDbiItemCertify
         cnConnection.Close()
       End Using
 
-    Catch exSqlClient As System.Threading.ThreadAbortException
+    Catch exThreadAbort As System.Threading.ThreadAbortException
       ' Do nothing, we were asked to abort
       Throw
 

@@ -80,7 +80,7 @@ Partial Friend NotInheritable Class clsDbiItemPrice
                 cnSql.Close()
             End Using
 
-        Catch expArg As Threading.ThreadAbortException
+        Catch exThreadAbort As Threading.ThreadAbortException
 
             ' Rethrown as it is, so a thread abort is not reported as a retrieval error.
             Throw
@@ -160,7 +160,7 @@ Partial Friend NotInheritable Class clsDbiItemPrice
                 cnSql.Close()
             End Using
 
-        Catch expArg As Threading.ThreadAbortException
+        Catch exThreadAbort As Threading.ThreadAbortException
 
             Throw
 
@@ -238,7 +238,7 @@ Partial Friend NotInheritable Class clsDbiItemPrice
                 cnSql.Close()
             End Using
 
-        Catch expArg As Threading.ThreadAbortException
+        Catch exThreadAbort As Threading.ThreadAbortException
 
             Throw
 
@@ -290,7 +290,7 @@ Partial Friend NotInheritable Class clsDbiItemPrice
                 cnSql.Close()
             End Using
 
-        Catch expArg As Threading.ThreadAbortException
+        Catch exThreadAbort As Threading.ThreadAbortException
 
             Throw
 
@@ -341,7 +341,7 @@ Partial Friend NotInheritable Class clsDbiItemPrice
                 cnSql.Close()
             End Using
 
-        Catch expArg As Threading.ThreadAbortException
+        Catch exThreadAbort As Threading.ThreadAbortException
 
             Throw
 
@@ -389,7 +389,7 @@ Partial Friend NotInheritable Class clsDbiItemPrice
                 cnSql.Close()
             End Using
 
-        Catch expArg As Threading.ThreadAbortException
+        Catch exThreadAbort As Threading.ThreadAbortException
 
             Throw
 
@@ -436,7 +436,7 @@ Partial Friend NotInheritable Class clsDbiItemPrice
                 cnSql.Close()
             End Using
 
-        Catch expArg As Threading.ThreadAbortException
+        Catch exThreadAbort As Threading.ThreadAbortException
 
             Throw
 
@@ -507,7 +507,7 @@ Partial Friend NotInheritable Class clsDbiItemPrice
                 cnSql.Close()
             End Using
 
-        Catch expArg As Threading.ThreadAbortException
+        Catch exThreadAbort As Threading.ThreadAbortException
 
             Throw
 
@@ -582,7 +582,7 @@ Partial Friend NotInheritable Class clsDbiItemPrice
                 cnSql.Close()
             End Using
 
-        Catch expArg As Threading.ThreadAbortException
+        Catch exThreadAbort As Threading.ThreadAbortException
 
             Throw
 
@@ -657,7 +657,7 @@ Partial Friend NotInheritable Class clsDbiItemPrice
                 cnSql.Close()
             End Using
 
-        Catch expArg As Threading.ThreadAbortException
+        Catch exThreadAbort As Threading.ThreadAbortException
 
             Throw
 
@@ -736,7 +736,7 @@ Partial Friend NotInheritable Class clsDbiItemPrice
                 cnSql.Close()
             End Using
 
-        Catch expArg As Threading.ThreadAbortException
+        Catch exThreadAbort As Threading.ThreadAbortException
 
             Throw
 

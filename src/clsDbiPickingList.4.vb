@@ -55,7 +55,7 @@ Partial Friend NotInheritable Class clsDbiPickingList
                 End Using
             End Using
 
-        Catch tax As Threading.ThreadAbortException
+        Catch exThreadAbort As Threading.ThreadAbortException
             ' This must stay ahead of the general catch. VB tries Catch clauses in order, and this
             ' one lets a thread abort pass on as itself rather than being wrapped in an
             ' ApplicationException.
@@ -118,7 +118,7 @@ Partial Friend NotInheritable Class clsDbiPickingList
                     Return dti
                 End Using
             End Using
-        Catch tax As Threading.ThreadAbortException
+        Catch exThreadAbort As Threading.ThreadAbortException
             Throw
 
         Catch ex As Exception
@@ -167,7 +167,7 @@ Partial Friend NotInheritable Class clsDbiPickingList
                     Return dti
                 End Using
             End Using
-        Catch tax As Threading.ThreadAbortException
+        Catch exThreadAbort As Threading.ThreadAbortException
             Throw
 
         Catch ex As Exception
@@ -224,7 +224,7 @@ Partial Friend NotInheritable Class clsDbiPickingList
                     Return dti
                 End Using
             End Using
-        Catch tax As Threading.ThreadAbortException
+        Catch exThreadAbort As Threading.ThreadAbortException
             Throw
 
         Catch ex As Exception
@@ -275,7 +275,7 @@ Partial Friend NotInheritable Class clsDbiPickingList
                     Return dti
                 End Using
             End Using
-        Catch tax As Threading.ThreadAbortException
+        Catch exThreadAbort As Threading.ThreadAbortException
             Throw
 
         Catch ex As Exception
@@ -316,7 +316,7 @@ Partial Friend NotInheritable Class clsDbiPickingList
                 End Using
             End Using
 
-        Catch tax As Threading.ThreadAbortException
+        Catch exThreadAbort As Threading.ThreadAbortException
             Throw
 
         Catch ex As Exception
@@ -352,7 +352,7 @@ Partial Friend NotInheritable Class clsDbiPickingList
                 End Using
             End Using
 
-        Catch tax As Threading.ThreadAbortException
+        Catch exThreadAbort As Threading.ThreadAbortException
             Throw
 
         Catch ex As Exception
@@ -396,7 +396,7 @@ Partial Friend NotInheritable Class clsDbiPickingList
                 End Using
             End Using
 
-        Catch tax As Threading.ThreadAbortException
+        Catch exThreadAbort As Threading.ThreadAbortException
             Throw
 
         Catch ex As Exception
@@ -430,7 +430,7 @@ Partial Friend NotInheritable Class clsDbiPickingList
                 End Using
             End Using
 
-        Catch tax As Threading.ThreadAbortException
+        Catch exThreadAbort As Threading.ThreadAbortException
             Throw
 
         Catch ex As Exception
@@ -478,7 +478,7 @@ Partial Friend NotInheritable Class clsDbiPickingList
                 End Using
             End Using
 
-        Catch tax As Threading.ThreadAbortException
+        Catch exThreadAbort As Threading.ThreadAbortException
             Throw
 
         Catch ex As Exception
@@ -528,7 +528,7 @@ Partial Friend NotInheritable Class clsDbiPickingList
                 End Using
             End Using
 
-        Catch tax As Threading.ThreadAbortException
+        Catch exThreadAbort As Threading.ThreadAbortException
             Throw
 
         Catch ex As Exception
@@ -580,7 +580,7 @@ Partial Friend NotInheritable Class clsDbiPickingList
                 End Using
             End Using
 
-        Catch tax As Threading.ThreadAbortException
+        Catch exThreadAbort As Threading.ThreadAbortException
             Throw
 
         Catch ex As Exception
@@ -634,7 +634,7 @@ Partial Friend NotInheritable Class clsDbiPickingList
                 End Using
             End Using
 
-        Catch tax As Threading.ThreadAbortException
+        Catch exThreadAbort As Threading.ThreadAbortException
             Throw
 
         Catch ex As Exception
@@ -674,7 +674,7 @@ Partial Friend NotInheritable Class clsDbiPickingList
                 End Using
             End Using
 
-        Catch tax As Threading.ThreadAbortException
+        Catch exThreadAbort As Threading.ThreadAbortException
             Throw
 
         Catch ex As Exception

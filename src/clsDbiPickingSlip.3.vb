@@ -54,7 +54,7 @@ Partial NotInheritable Friend Class clsDbiPickingSlip
 
         scConnection.Close()
       End Using
-    Catch big As System.Threading.ThreadAbortException
+    Catch exThreadAbort As System.Threading.ThreadAbortException
       'Do not log error, just re-throw
       Throw
     Catch ex As Exception
@@ -107,7 +107,7 @@ Partial NotInheritable Friend Class clsDbiPickingSlip
 
         scConnection.Close()
       End Using
-    Catch big As System.Threading.ThreadAbortException
+    Catch exThreadAbort As System.Threading.ThreadAbortException
       'Do not log error, just re-throw
       Throw
     Catch ex As Exception
@@ -165,7 +165,7 @@ Partial NotInheritable Friend Class clsDbiPickingSlip
 
         scConnection.Close()
       End Using
-    Catch big As System.Threading.ThreadAbortException
+    Catch exThreadAbort As System.Threading.ThreadAbortException
       'Do not log error, just re-throw
       Throw
     Catch ex As Exception
@@ -220,7 +220,7 @@ Partial NotInheritable Friend Class clsDbiPickingSlip
 
         scConnection.Close()
       End Using
-    Catch big As System.Threading.ThreadAbortException
+    Catch exThreadAbort As System.Threading.ThreadAbortException
       'Do not log error, just re-throw
       Throw
     Catch ex As Exception
@@ -257,7 +257,7 @@ Partial NotInheritable Friend Class clsDbiPickingSlip
 
         scConnection.Close()
       End Using
-    Catch big As System.Threading.ThreadAbortException
+    Catch exThreadAbort As System.Threading.ThreadAbortException
       'Do not log error, just re-throw
       Throw
     Catch ex As Exception
@@ -293,7 +293,7 @@ Partial NotInheritable Friend Class clsDbiPickingSlip
 
         scConnection.Close()
       End Using
-    Catch big As System.Threading.ThreadAbortException
+    Catch exThreadAbort As System.Threading.ThreadAbortException
       'Do not log error, just re-throw
       Throw
     Catch ex As Exception
@@ -332,7 +332,7 @@ Partial NotInheritable Friend Class clsDbiPickingSlip
 
         scConnection.Close()
       End Using
-    Catch big As System.Threading.ThreadAbortException
+    Catch exThreadAbort As System.Threading.ThreadAbortException
       'Do not log error, just re-throw
       Throw
     Catch ex As Exception
@@ -380,7 +380,7 @@ Partial NotInheritable Friend Class clsDbiPickingSlip
 
         scConnection.Close()
       End Using
-    Catch big As System.Threading.ThreadAbortException
+    Catch exThreadAbort As System.Threading.ThreadAbortException
       'Do not log error, just re-throw
       Throw
     Catch ex As Exception
@@ -432,7 +432,7 @@ Partial NotInheritable Friend Class clsDbiPickingSlip
 
         scConnection.Close()
       End Using
-    Catch big As System.Threading.ThreadAbortException
+    Catch exThreadAbort As System.Threading.ThreadAbortException
       'Do not log error, just re-throw
       Throw
     Catch ex As Exception
@@ -473,7 +473,7 @@ Partial NotInheritable Friend Class clsDbiPickingSlip
         End Using
 
       End Using
-    Catch big As System.Threading.ThreadAbortException
+    Catch exThreadAbort As System.Threading.ThreadAbortException
       'Do not log error, just re-throw
       Throw
     Catch ex As Exception
@@ -525,7 +525,7 @@ Partial NotInheritable Friend Class clsDbiPickingSlip
           End Using
         End Using
       End Using
-    Catch big As System.Threading.ThreadAbortException
+    Catch exThreadAbort As System.Threading.ThreadAbortException
       'Do not log error, just re-throw
       Throw
     Catch ex As Exception
@@ -581,7 +581,7 @@ Partial NotInheritable Friend Class clsDbiPickingSlip
         End Using
 
       End Using
-    Catch big As System.Threading.ThreadAbortException
+    Catch exThreadAbort As System.Threading.ThreadAbortException
       'Do not log error, just re-throw
       Throw
     Catch ex As Exception

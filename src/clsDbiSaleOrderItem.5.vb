@@ -67,7 +67,7 @@ Partial Friend NotInheritable Class clsDbiSaleOrderItem
                 End Using
             End Using
 
-        Catch exSql As Threading.ThreadAbortException
+        Catch exThreadAbort As Threading.ThreadAbortException
             ' ThreadAbortException is rethrown as is, so it is not wrapped in the
             ' ApplicationException below.
             Throw
@@ -132,7 +132,7 @@ Partial Friend NotInheritable Class clsDbiSaleOrderItem
                 End Using
             End Using
 
-        Catch exSql As Threading.ThreadAbortException
+        Catch exThreadAbort As Threading.ThreadAbortException
             Throw
         Catch ex As Exception
 
@@ -198,7 +198,7 @@ Partial Friend NotInheritable Class clsDbiSaleOrderItem
                 End Using
             End Using
 
-        Catch exSql As Threading.ThreadAbortException
+        Catch exThreadAbort As Threading.ThreadAbortException
             Throw
         Catch ex As Exception
 
@@ -240,7 +240,7 @@ Partial Friend NotInheritable Class clsDbiSaleOrderItem
                 End Using
             End Using
 
-        Catch exSql As Threading.ThreadAbortException
+        Catch exThreadAbort As Threading.ThreadAbortException
             Throw
         Catch ex As Exception
 
@@ -286,7 +286,7 @@ Partial Friend NotInheritable Class clsDbiSaleOrderItem
                 End Using
             End Using
 
-        Catch exSql As Threading.ThreadAbortException
+        Catch exThreadAbort As Threading.ThreadAbortException
             Throw
         Catch ex As Exception
 
@@ -330,7 +330,7 @@ Partial Friend NotInheritable Class clsDbiSaleOrderItem
                 End Using
             End Using
 
-        Catch exSql As Threading.ThreadAbortException
+        Catch exThreadAbort As Threading.ThreadAbortException
             Throw
         Catch ex As Exception
 
@@ -380,7 +380,7 @@ Partial Friend NotInheritable Class clsDbiSaleOrderItem
                 End Using
             End Using
 
-        Catch exSql As Threading.ThreadAbortException
+        Catch exThreadAbort As Threading.ThreadAbortException
             Throw
         Catch ex As Exception
 
@@ -432,7 +432,7 @@ Partial Friend NotInheritable Class clsDbiSaleOrderItem
                 End Using
             End Using
 
-        Catch exSql As Threading.ThreadAbortException
+        Catch exThreadAbort As Threading.ThreadAbortException
             Throw
         Catch ex As Exception
 
@@ -488,7 +488,7 @@ Partial Friend NotInheritable Class clsDbiSaleOrderItem
                 End Using
             End Using
 
-        Catch exSql As Threading.ThreadAbortException
+        Catch exThreadAbort As Threading.ThreadAbortException
             Throw
         Catch ex As Exception
 
@@ -548,7 +548,7 @@ Partial Friend NotInheritable Class clsDbiSaleOrderItem
                     End Try
                 End Using
             End Using
-        Catch exSql As Threading.ThreadAbortException
+        Catch exThreadAbort As Threading.ThreadAbortException
             Throw
         Catch ex As Exception
 
@@ -610,7 +610,7 @@ Partial Friend NotInheritable Class clsDbiSaleOrderItem
                     End Try
                 End Using
             End Using
-        Catch exSql As Threading.ThreadAbortException
+        Catch exThreadAbort As Threading.ThreadAbortException
             Throw
         Catch ex As Exception
 
@@ -662,7 +662,7 @@ Partial Friend NotInheritable Class clsDbiSaleOrderItem
                 End Using
             End Using
 
-        Catch exSql As Threading.ThreadAbortException
+        Catch exThreadAbort As Threading.ThreadAbortException
             Throw
         Catch ex As Exception
 

@@ -48,7 +48,7 @@ Partial Friend NotInheritable Class clsDbiTempInventory
                 End Using
                 scConnection.Close()
             End Using
-        Catch xx As Threading.ThreadAbortException
+        Catch exThreadAbort As Threading.ThreadAbortException
             ' A thread abort passes through unchanged instead of being reported as a
             ' data-retrieval error.
             Throw
@@ -103,7 +103,7 @@ Partial Friend NotInheritable Class clsDbiTempInventory
                 End Using
                 scConnection.Close()
             End Using
-        Catch xx As Threading.ThreadAbortException
+        Catch exThreadAbort As Threading.ThreadAbortException
             Throw
         Catch x As Exception
             Throw New ApplicationException("clsDbiTempInventory.GetDataSet: Error retrieving data from table ""iTempInventory"": " & x.Message, x)
@@ -133,7 +133,7 @@ Partial Friend NotInheritable Class clsDbiTempInventory
                 End Using
                 scConnection.Close()
             End Using
-        Catch xx As Threading.ThreadAbortException
+        Catch exThreadAbort As Threading.ThreadAbortException
             Throw
         Catch x As Exception
             Throw New ApplicationException("clsDbiTempInventory.GetDataSet: Error retrieving data from table ""iTempInventory"": " & x.Message, x)
@@ -168,7 +168,7 @@ Partial Friend NotInheritable Class clsDbiTempInventory
                 End Using
                 scConnection.Close()
             End Using
-        Catch xx As Threading.ThreadAbortException
+        Catch exThreadAbort As Threading.ThreadAbortException
             Throw
         Catch x As Exception
             Throw New ApplicationException("clsDbiTempInventory.GetDataSet: Error retrieving data from table ""iTempInventory"": " & x.Message, x)
@@ -197,7 +197,7 @@ Partial Friend NotInheritable Class clsDbiTempInventory
                 End Using
                 scConnection.Close()
             End Using
-        Catch xx As Threading.ThreadAbortException
+        Catch exThreadAbort As Threading.ThreadAbortException
             Throw
         Catch x As Exception
             Throw New ApplicationException("clsDbiTempInventory.GetRecord: Error retrieving data from table ""iTempInventory"": " & x.Message, x)
@@ -238,7 +238,7 @@ Partial Friend NotInheritable Class clsDbiTempInventory
                 End Using
                 scConnection.Close()
             End Using
-        Catch xx As Threading.ThreadAbortException
+        Catch exThreadAbort As Threading.ThreadAbortException
             Throw
         Catch x As Exception
             Throw New ApplicationException("clsDbiTempInventory.GetRecord: Error retrieving data from table ""iTempInventory"": " & x.Message, x)
@@ -280,7 +280,7 @@ Partial Friend NotInheritable Class clsDbiTempInventory
                 End Using
                 scConnection.Close()
             End Using
-        Catch xx As Threading.ThreadAbortException
+        Catch exThreadAbort As Threading.ThreadAbortException
             Throw
         Catch x As Exception
             Throw New ApplicationException("clsDbiTempInventory.GetRecord: Error retrieving data from table ""iTempInventory"": " & x.Message, x)
@@ -312,7 +312,7 @@ Partial Friend NotInheritable Class clsDbiTempInventory
                     End Using
                 End Using
             End Using
-        Catch xx As Threading.ThreadAbortException
+        Catch exThreadAbort As Threading.ThreadAbortException
             Throw
         Catch x As Exception
             Throw New ApplicationException("clsDbiTempInventory.GetDataRow: Error retrieving data from table ""iTempInventory"": " & x.Message, x)
@@ -353,7 +353,7 @@ Partial Friend NotInheritable Class clsDbiTempInventory
                     End Using
                 End Using
             End Using
-        Catch xx As Threading.ThreadAbortException
+        Catch exThreadAbort As Threading.ThreadAbortException
             Throw
         Catch x As Exception
             Throw New ApplicationException("clsDbiTempInventory.GetDataRow: Error retrieving data from table ""iTempInventory"": " & x.Message, x)
@@ -394,7 +394,7 @@ Partial Friend NotInheritable Class clsDbiTempInventory
                     End Using
                 End Using
             End Using
-        Catch xx As Threading.ThreadAbortException
+        Catch exThreadAbort As Threading.ThreadAbortException
             Throw
         Catch x As Exception
             Throw New ApplicationException("clsDbiTempInventory.GetDataRow: Error retrieving data from table ""iTempInventory"": " & x.Message, x)
@@ -423,7 +423,7 @@ Partial Friend NotInheritable Class clsDbiTempInventory
                     End Using
                 End Using
             End Using
-        Catch xx As Threading.ThreadAbortException
+        Catch exThreadAbort As Threading.ThreadAbortException
             Throw
         Catch x As Exception
             Throw New ApplicationException("clsDbiTempInventory.GetDataRow: Error retrieving data from table ""iTempInventory"": " & x.Message, x)
@@ -448,7 +448,7 @@ Partial Friend NotInheritable Class clsDbiTempInventory
                     Return dtDataTable
                 End Using
             End Using
-        Catch xx As Threading.ThreadAbortException
+        Catch exThreadAbort As Threading.ThreadAbortException
             Throw
         Catch x As Exception
             Throw New ApplicationException("clsDbiTempInventory.GetDataTable: Error retrieving data from table ""iTempInventory"": " & x.Message, x)
@@ -478,7 +478,7 @@ Partial Friend NotInheritable Class clsDbiTempInventory
                     Return dtDataTable
                 End Using
             End Using
-        Catch xx As Threading.ThreadAbortException
+        Catch exThreadAbort As Threading.ThreadAbortException
             Throw
         Catch x As Exception
             Throw New ApplicationException("clsDbiTempInventory.GetDataTable: Error retrieving data from table ""iTempInventory"": " & x.Message, x)

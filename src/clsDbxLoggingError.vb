@@ -80,7 +80,7 @@ Partial Friend NotInheritable Class clsDbxLoggingError
 
             Return guidLoggingErrorID
 
-        Catch exSQL As System.Threading.ThreadAbortException
+        Catch exThreadAbort As System.Threading.ThreadAbortException
             Throw
         Catch exSQL As Exception
             ' Every other failure becomes an ApplicationException naming this method and the
@@ -152,7 +152,7 @@ Partial Friend NotInheritable Class clsDbxLoggingError
 
             End Using
 
-        Catch exSQL As System.Threading.ThreadAbortException
+        Catch exThreadAbort As System.Threading.ThreadAbortException
             Throw
         Catch exSQL As Exception
             Throw New ApplicationException("clsDbxLoggingError.Insert: Error inserting record to table ""xLoggingError"": " & exSQL.Message, exSQL)
@@ -221,7 +221,7 @@ Partial Friend NotInheritable Class clsDbxLoggingError
 
             Return guidLoggingErrorID
 
-        Catch exSQL As System.Threading.ThreadAbortException
+        Catch exThreadAbort As System.Threading.ThreadAbortException
             Throw
         Catch exSQL As Exception
             Throw New ApplicationException("clsDbxLoggingError.Insert: Error inserting record to table ""xLoggingError"": " & exSQL.Message, exSQL)
@@ -284,7 +284,7 @@ Partial Friend NotInheritable Class clsDbxLoggingError
 
             End Using
 
-        Catch exSQL As System.Threading.ThreadAbortException
+        Catch exThreadAbort As System.Threading.ThreadAbortException
             Throw
         Catch exSQL As Exception
             Throw New ApplicationException("clsDbxLoggingError.Insert: Error inserting record to table ""xLoggingError"": " & exSQL.Message, exSQL)
@@ -352,7 +352,7 @@ Partial Friend NotInheritable Class clsDbxLoggingError
 
             Return guidLoggingErrorID
 
-        Catch exSQL As System.Threading.ThreadAbortException
+        Catch exThreadAbort As System.Threading.ThreadAbortException
             Throw
         Catch exSQL As Exception
             Throw New ApplicationException("clsDbxLoggingError.Insert: Error inserting record to table ""xLoggingError"": " & exSQL.Message, exSQL)
@@ -416,7 +416,7 @@ Partial Friend NotInheritable Class clsDbxLoggingError
 
             End Using
 
-        Catch exSQL As System.Threading.ThreadAbortException
+        Catch exThreadAbort As System.Threading.ThreadAbortException
             Throw
         Catch exSQL As Exception
             Throw New ApplicationException("clsDbxLoggingError.Insert: Error inserting record to table ""xLoggingError"": " & exSQL.Message, exSQL)
@@ -487,7 +487,7 @@ Partial Friend NotInheritable Class clsDbxLoggingError
 
             End Using
 
-        Catch exSQL As System.Threading.ThreadAbortException
+        Catch exThreadAbort As System.Threading.ThreadAbortException
             Throw
         Catch exSQL As Exception
             Throw New ApplicationException("clsDbxLoggingError.Update: Error updating record in table ""xLoggingError"": " & exSQL.Message, exSQL)
@@ -552,7 +552,7 @@ Partial Friend NotInheritable Class clsDbxLoggingError
 
             End Using
 
-        Catch exSQL As System.Threading.ThreadAbortException
+        Catch exThreadAbort As System.Threading.ThreadAbortException
             Throw
         Catch exSQL As Exception
             Throw New ApplicationException("clsDbxLoggingError.Update: Error updating record in table ""xLoggingError"": " & exSQL.Message, exSQL)
@@ -614,7 +614,7 @@ Partial Friend NotInheritable Class clsDbxLoggingError
 
             End Using
 
-        Catch exSQL As System.Threading.ThreadAbortException
+        Catch exThreadAbort As System.Threading.ThreadAbortException
             Throw
         Catch exSQL As Exception
             Throw New ApplicationException("clsDbxLoggingError.Update: Error updating record in table ""xLoggingError"": " & exSQL.Message, exSQL)
@@ -666,7 +666,7 @@ Partial Friend NotInheritable Class clsDbxLoggingError
 
             End Using
 
-        Catch exSQL As System.Threading.ThreadAbortException
+        Catch exThreadAbort As System.Threading.ThreadAbortException
             Throw
         Catch exSQL As Exception
             Throw New ApplicationException("clsDbxLoggingError.Update: Error updating record in table ""xLoggingError"": " & exSQL.Message, exSQL)

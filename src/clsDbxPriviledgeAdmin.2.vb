@@ -53,7 +53,7 @@ ParamArray ByVal aspParams() As SqlParameter)
             scConnection.Close()
         End Using
 
-    Catch sqlException As System.Threading.ThreadAbortException
+    Catch exThreadAbort As System.Threading.ThreadAbortException
         ' A thread abort is rethrown as it is, so it is not wrapped in ApplicationException like
         ' other errors.
         Throw
@@ -122,7 +122,7 @@ ByVal blnPriviledgeAdminVisible As Nullable(Of Boolean))
             scCommand.ExecuteNonQuery()
         End Using
 
-    Catch sqlException As System.Threading.ThreadAbortException
+    Catch exThreadAbort As System.Threading.ThreadAbortException
         Throw
     Catch ex As Exception
         Throw New ApplicationException("clsDbxPriviledgeAdmin.Update: Error updating record in table ""xPriviledgeAdmin"": " & ex.Message, ex)
@@ -159,7 +159,7 @@ ParamArray ByVal aspParams() As SqlParameter)
             scCommand.ExecuteNonQuery()
         End Using
 
-    Catch sqlException As System.Threading.ThreadAbortException
+    Catch exThreadAbort As System.Threading.ThreadAbortException
         Throw
     Catch ex As Exception
         Throw New ApplicationException("clsDbxPriviledgeAdmin.Update: Error updating record in table ""xPriviledgeAdmin"": " & ex.Message, ex)
@@ -223,7 +223,7 @@ ByVal blnPriviledgeAdminVisible As Nullable(Of Boolean))
             scCommand.ExecuteNonQuery()
         End Using
 
-    Catch sqlException As System.Threading.ThreadAbortException
+    Catch exThreadAbort As System.Threading.ThreadAbortException
         Throw
     Catch ex As Exception
         Throw New ApplicationException("clsDbxPriviledgeAdmin.Update: Error updating record in table ""xPriviledgeAdmin"": " & ex.Message, ex)
@@ -261,7 +261,7 @@ ParamArray ByVal aspParams() As SqlParameter)
             scCommand.ExecuteNonQuery()
         End Using
 
-    Catch sqlException As System.Threading.ThreadAbortException
+    Catch exThreadAbort As System.Threading.ThreadAbortException
         Throw
     Catch ex As Exception
         Throw New ApplicationException("clsDbxPriviledgeAdmin.Update: Error updating record in table ""xPriviledgeAdmin"": " & ex.Message, ex)
@@ -300,7 +300,7 @@ Friend Shared Function GetDataRow() As clsDrxPriviledgeAdmin
             scConnection.Close()
         End Using
 
-    Catch sqlException As System.Threading.ThreadAbortException
+    Catch exThreadAbort As System.Threading.ThreadAbortException
         Throw
     Catch ex As Exception
         Throw New ApplicationException("clsDbxPriviledgeAdmin.GetDataRow: Error retrieving data from table ""xPriviledgeAdmin"": " & ex.Message, ex)
@@ -355,7 +355,7 @@ ByVal ParamArray aspParams() As SqlParameter) As clsDrxPriviledgeAdmin
             scConnection.Close()
         End Using
 
-    Catch sqlException As System.Threading.ThreadAbortException
+    Catch exThreadAbort As System.Threading.ThreadAbortException
         Throw
     Catch ex As Exception
         Throw New ApplicationException("clsDbxPriviledgeAdmin.GetDataRow: Error retrieving data from table ""xPriviledgeAdmin"": " & ex.Message, ex)
@@ -411,7 +411,7 @@ ByVal ParamArray aspParams() As SqlParameter) As clsDrxPriviledgeAdmin
             scConnection.Close()
         End Using
 
-    Catch sqlException As System.Threading.ThreadAbortException
+    Catch exThreadAbort As System.Threading.ThreadAbortException
         Throw
     Catch ex As Exception
         Throw New ApplicationException("clsDbxPriviledgeAdmin.GetDataRow: Error retrieving data from table ""xPriviledgeAdmin"": " & ex.Message, ex)
@@ -452,7 +452,7 @@ ByVal guidPriviledgeAdminID As Guid) As clsDrxPriviledgeAdmin
             scConnection.Close()
         End Using
 
-    Catch sqlException As System.Threading.ThreadAbortException
+    Catch exThreadAbort As System.Threading.ThreadAbortException
         Throw
     Catch ex As Exception
         Throw New ApplicationException("clsDbxPriviledgeAdmin.GetDataRow: Error retrieving data from table ""xPriviledgeAdmin"": " & ex.Message, ex)
@@ -486,7 +486,7 @@ Friend Shared Function GetDataTable() As clsDtxPriviledgeAdmin
             scConnection.Close()
         End Using
 
-    Catch sqlException As System.Threading.ThreadAbortException
+    Catch exThreadAbort As System.Threading.ThreadAbortException
         Throw
     Catch ex As Exception
         Throw New ApplicationException("clsDbxPriviledgeAdmin.GetDataTable: Error retrieving data from table ""xPriviledgeAdmin"": " & ex.Message, ex)
@@ -535,7 +535,7 @@ ByVal strOrderBy As String) As clsDtxPriviledgeAdmin
             scConnection.Close()
         End Using
 
-    Catch sqlException As System.Threading.ThreadAbortException
+    Catch exThreadAbort As System.Threading.ThreadAbortException
         Throw
     Catch ex As Exception
         Throw New ApplicationException("clsDbxPriviledgeAdmin.GetDataTable: Error retrieving data from table ""xPriviledgeAdmin"": " & ex.Message, ex)

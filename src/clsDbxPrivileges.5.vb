@@ -93,7 +93,7 @@ Partial Friend NotInheritable Class clsDbxPrivileges
                 End Using
             End Using
 
-        Catch tax As Threading.ThreadAbortException
+        Catch exThreadAbort As Threading.ThreadAbortException
             ' Do not report on ThreadAbortExceptions
             Throw
 
@@ -162,7 +162,7 @@ Partial Friend NotInheritable Class clsDbxPrivileges
                 End Using
             End Using
 
-        Catch tax As Threading.ThreadAbortException
+        Catch exThreadAbort As Threading.ThreadAbortException
             ' Do not report on ThreadAbortExceptions
             Throw
 
@@ -206,7 +206,7 @@ Partial Friend NotInheritable Class clsDbxPrivileges
                 End Using
             End Using
 
-        Catch tax As Threading.ThreadAbortException
+        Catch exThreadAbort As Threading.ThreadAbortException
             ' Do not report on ThreadAbortExceptions
             Throw
 
@@ -249,7 +249,7 @@ Partial Friend NotInheritable Class clsDbxPrivileges
                 End Using
             End Using
 
-        Catch tax As Threading.ThreadAbortException
+        Catch exThreadAbort As Threading.ThreadAbortException
             ' Do not report on ThreadAbortExceptions
             Throw
 
@@ -291,7 +291,7 @@ Partial Friend NotInheritable Class clsDbxPrivileges
                 End Using
             End Using
 
-        Catch tax As Threading.ThreadAbortException
+        Catch exThreadAbort As Threading.ThreadAbortException
             ' Do not report on ThreadAbortExceptions
             Throw
 
@@ -350,7 +350,7 @@ Partial Friend NotInheritable Class clsDbxPrivileges
                 End Using
             End Using
 
-        Catch tax As Threading.ThreadAbortException
+        Catch exThreadAbort As Threading.ThreadAbortException
             ' Do not report on ThreadAbortExceptions
             Throw
 
@@ -413,7 +413,7 @@ Partial Friend NotInheritable Class clsDbxPrivileges
                 End Using
             End Using
 
-        Catch tax As Threading.ThreadAbortException
+        Catch exThreadAbort As Threading.ThreadAbortException
             ' Do not report on ThreadAbortExceptions
             Throw
 
@@ -451,7 +451,7 @@ Partial Friend NotInheritable Class clsDbxPrivileges
                 End Using
             End Using
 
-        Catch tax As Threading.ThreadAbortException
+        Catch exThreadAbort As Threading.ThreadAbortException
             ' Do not report on ThreadAbortExceptions
             Throw
 
@@ -504,7 +504,7 @@ Partial Friend NotInheritable Class clsDbxPrivileges
                 End Using
             End Using
 
-        Catch tax As Threading.ThreadAbortException
+        Catch exThreadAbort As Threading.ThreadAbortException
             ' Do not report on ThreadAbortExceptions
             Throw
 
@@ -563,7 +563,7 @@ Partial Friend NotInheritable Class clsDbxPrivileges
                 End Using
             End Using
 
-        Catch tax As Threading.ThreadAbortException
+        Catch exThreadAbort As Threading.ThreadAbortException
             ' Do not report on ThreadAbortExceptions
             Throw
 
@@ -601,7 +601,7 @@ Partial Friend NotInheritable Class clsDbxPrivileges
                 End Using
             End Using
 
-        Catch tax As Threading.ThreadAbortException
+        Catch exThreadAbort As Threading.ThreadAbortException
             ' Do not report on ThreadAbortExceptions
             Throw
 
@@ -637,7 +637,7 @@ Partial Friend NotInheritable Class clsDbxPrivileges
                 End Using
             End Using
 
-        Catch tax As Threading.ThreadAbortException
+        Catch exThreadAbort As Threading.ThreadAbortException
             ' Do not report on ThreadAbortExceptions
             Throw
 
@@ -667,7 +667,7 @@ Partial Friend NotInheritable Class clsDbxPrivileges
                 End Using
             End Using
 
-        Catch tax As Threading.ThreadAbortException
+        Catch exThreadAbort As Threading.ThreadAbortException
             ' Do not report on ThreadAbortExceptions
             Throw
 
