@@ -78,7 +78,7 @@ Partial Friend NotInheritable Class clsDbiInventory
 	''' </param>
 	''' <returns>clsDbiInventory.clsDtiInventory</returns>
 	Friend Shared Function GetDataTableLikeSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlParameter) As clsDbiInventory.clsDtiInventory
-		Dim daTable As clsDbiInventory.clsDtiInventory
+		Dim dtTable As clsDbiInventory.clsDtiInventory
 		Dim astrCriteria As New List(Of String)
 		Dim pParameter As SqlParameter
 		Dim strSQL As String
@@ -131,8 +131,8 @@ Partial Friend NotInheritable Class clsDbiInventory
 					' objects on each call.
 					cmTable.Parameters.AddRange(aspParams)
 					Using daCurrentItemAdapter As New SqlDataAdapter(cmTable)
-						daTable = New clsDbiInventory.clsDtiInventory()
-						daCurrentItemAdapter.Fill(daTable)
+						dtTable = New clsDbiInventory.clsDtiInventory()
+						daCurrentItemAdapter.Fill(dtTable)
 					End Using
 				End Using
 				cnTable.Close()
@@ -144,9 +144,9 @@ Partial Friend NotInheritable Class clsDbiInventory
 			Throw New ApplicationException("clsDbiInventory.GetDataTable: Error retrieving data from table ""iInventory"": " & ex.Message, ex)
 		End Try
 
-		' Any failure above throws, so daTable is always set here. If nothing matches, the table
+		' Any failure above throws, so dtTable is always set here. If nothing matches, the table
 		' is empty, not Nothing.
-		Return daTable
+		Return dtTable
 
 	End Function
 
@@ -154,7 +154,7 @@ Partial Friend NotInheritable Class clsDbiInventory
 	''' <param name="lngInventoryID">Long (Int64) value containing the record identifier</param>
 	''' <returns>clsDbiInventory.clsDtiInventory</returns>
 	Friend Shared Function GetDataTable(ByVal lngInventoryID As Long) As clsDbiInventory.clsDtiInventory
-		Dim daTable As clsDbiInventory.clsDtiInventory
+		Dim dtTable As clsDbiInventory.clsDtiInventory
 		Dim strSQL As String
 
 		Try
@@ -179,8 +179,8 @@ Partial Friend NotInheritable Class clsDbiInventory
 					' Passing a Long makes the parameter a bigint.
 					cmTable.Parameters.AddWithValue("@InventoryID", lngInventoryID)
 					Using daCurrentItemAdapter As New SqlDataAdapter(cmTable)
-						daTable = New clsDbiInventory.clsDtiInventory()
-						daCurrentItemAdapter.Fill(daTable)
+						dtTable = New clsDbiInventory.clsDtiInventory()
+						daCurrentItemAdapter.Fill(dtTable)
 					End Using
 				End Using
 				cnTable.Close()
@@ -192,7 +192,7 @@ Partial Friend NotInheritable Class clsDbiInventory
 			Throw New ApplicationException("clsDbiInventory.GetDataTable: Error retrieving data from table ""iInventory"": " & ex.Message, ex)
 		End Try
 
-		Return daTable
+		Return dtTable
 
 	End Function
 
@@ -200,7 +200,7 @@ Partial Friend NotInheritable Class clsDbiInventory
 	''' <param name="lngInventoryID">Long (Int64) value containing the record identifier</param>
 	''' <returns>clsDbiInventory.clsDtiInventory</returns>
 	Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal lngInventoryID As Long) As clsDbiInventory.clsDtiInventory
-		Dim daTable As clsDbiInventory.clsDtiInventory
+		Dim dtTable As clsDbiInventory.clsDtiInventory
 		Dim strSQL As String
 
 		Try
@@ -225,8 +225,8 @@ Partial Friend NotInheritable Class clsDbiInventory
 				Using cmTable As New SqlCommand(strSQL, cnTable)
 					cmTable.Parameters.AddWithValue("@InventoryID", lngInventoryID)
 					Using daCurrentItemAdapter As New SqlDataAdapter(cmTable)
-						daTable = New clsDbiInventory.clsDtiInventory()
-						daCurrentItemAdapter.Fill(daTable)
+						dtTable = New clsDbiInventory.clsDtiInventory()
+						daCurrentItemAdapter.Fill(dtTable)
 					End Using
 				End Using
 				cnTable.Close()
@@ -238,7 +238,7 @@ Partial Friend NotInheritable Class clsDbiInventory
 			Throw New ApplicationException("clsDbiInventory.GetDataTable: Error retrieving data from table ""iInventory"": " & ex.Message, ex)
 		End Try
 
-		Return daTable
+		Return dtTable
 
 	End Function
 

@@ -16,30 +16,30 @@ Partial Friend NotInheritable Class clsDbiRecertificationSignage
         Try
 
             Dim lstWhere As New List(Of String)
-            Dim cmParam As Data.SqlClient.SqlParameter
+            Dim spParam As Data.SqlClient.SqlParameter
 
             Dim strSqlSelect As String = "SELECT [RecertificationSignageID], [RecertificationSignage], [RecertificationSignageOrder], [RecertificationSignageIsActive] FROM [iRecertificationSignage]"
 
-            For Each cmParam In aspParams
+            For Each spParam In aspParams
                 ' The name must start with '@' because it is used as-is as the placeholder in the
                 ' SQL text. This exception is raised inside the Try, so callers receive it as the
                 ' InnerException of the ApplicationException thrown by the general Catch below.
-                If Not cmParam.ParameterName.StartsWith("@") Then
+                If Not spParam.ParameterName.StartsWith("@") Then
                     Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & _
-                                                   cmParam.ParameterName)
+                                                   spParam.ParameterName)
                 End If
                 ' The operator follows the .NET type of Value, not SqlDbType. A String value gets
                 ' LIKE, so the caller supplies any % or _ wildcards; for example, "Exit%" matches
                 ' every text starting with "Exit". Any other value, including DBNull.Value, gets
                 ' "=", and "= NULL" matches no row while ANSI_NULLS is on.
-                If TypeOf cmParam.Value Is String Then
+                If TypeOf spParam.Value Is String Then
                     ' The parameter name without its '@' becomes the column name, so
                     ' "@RecertificationSignage" yields "[RecertificationSignage] LIKE
                     ' @RecertificationSignage". Every name must match a column of
                     ' iRecertificationSignage or the query fails.
-                    lstWhere.Add("[" & cmParam.ParameterName.Trim("@"c) & "] LIKE " & cmParam.ParameterName)
+                    lstWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] LIKE " & spParam.ParameterName)
                 Else
-                    lstWhere.Add("[" & cmParam.ParameterName.Trim("@"c) & "] = " & cmParam.ParameterName)
+                    lstWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
                 End If
             Next
             ' With no parameters no WHERE clause is added and every row of the table is read.
@@ -229,19 +229,19 @@ Partial Friend NotInheritable Class clsDbiRecertificationSignage
         Try
 
             Dim lstWhere As New List(Of String)
-            Dim cmParam As Data.SqlClient.SqlParameter
+            Dim spParam As Data.SqlClient.SqlParameter
 
             Dim strSqlSelect As String = "SELECT [RecertificationSignageID], [RecertificationSignage], [RecertificationSignageOrder], [RecertificationSignageIsActive] FROM [iRecertificationSignage]"
 
-            For Each cmParam In aspParams
-                If Not cmParam.ParameterName.StartsWith("@") Then
+            For Each spParam In aspParams
+                If Not spParam.ParameterName.StartsWith("@") Then
                     Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & _
-                                                   cmParam.ParameterName)
+                                                   spParam.ParameterName)
                 End If
                 ' Unlike the Like variants, every parameter here is compared with "=", string
                 ' values included, so % and _ in a value are matched literally rather than as
                 ' wildcards.
-                lstWhere.Add("[" & cmParam.ParameterName.Trim("@"c) & "] = " & cmParam.ParameterName)
+                lstWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
             Next
             If lstWhere.Count > 0 Then
                 strSqlSelect &= " WHERE " & Join(lstWhere.ToArray, " AND ")
@@ -290,16 +290,16 @@ Partial Friend NotInheritable Class clsDbiRecertificationSignage
         Try
 
             Dim lstWhere As New List(Of String)
-            Dim cmParam As Data.SqlClient.SqlParameter
+            Dim spParam As Data.SqlClient.SqlParameter
 
             Dim strSqlSelect As String = "SELECT [RecertificationSignageID], [RecertificationSignage], [RecertificationSignageOrder], [RecertificationSignageIsActive] FROM [iRecertificationSignage]"
 
-            For Each cmParam In aspParams
-                If Not cmParam.ParameterName.StartsWith("@") Then
+            For Each spParam In aspParams
+                If Not spParam.ParameterName.StartsWith("@") Then
                     Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & _
-                                                   cmParam.ParameterName)
+                                                   spParam.ParameterName)
                 End If
-                lstWhere.Add("[" & cmParam.ParameterName.Trim("@"c) & "] = " & cmParam.ParameterName)
+                lstWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
             Next
             If lstWhere.Count > 0 Then
                 strSqlSelect &= " WHERE " & Join(lstWhere.ToArray, " AND ")
@@ -348,19 +348,19 @@ Partial Friend NotInheritable Class clsDbiRecertificationSignage
         Try
 
             Dim lstWhere As New List(Of String)
-            Dim cmParam As Data.SqlClient.SqlParameter
+            Dim spParam As Data.SqlClient.SqlParameter
 
             Dim strSqlSelect As String = "SELECT [RecertificationSignageID], [RecertificationSignage], [RecertificationSignageOrder], [RecertificationSignageIsActive] FROM [iRecertificationSignage]"
 
-            For Each cmParam In aspParams
-                If Not cmParam.ParameterName.StartsWith("@") Then
+            For Each spParam In aspParams
+                If Not spParam.ParameterName.StartsWith("@") Then
                     Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & _
-                                                   cmParam.ParameterName)
+                                                   spParam.ParameterName)
                 End If
-                If TypeOf cmParam.Value Is String Then
-                    lstWhere.Add("[" & cmParam.ParameterName.Trim("@"c) & "] LIKE " & cmParam.ParameterName)
+                If TypeOf spParam.Value Is String Then
+                    lstWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] LIKE " & spParam.ParameterName)
                 Else
-                    lstWhere.Add("[" & cmParam.ParameterName.Trim("@"c) & "] = " & cmParam.ParameterName)
+                    lstWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
                 End If
             Next
             If lstWhere.Count > 0 Then
@@ -409,19 +409,19 @@ Partial Friend NotInheritable Class clsDbiRecertificationSignage
         Try
 
             Dim lstWhere As New List(Of String)
-            Dim cmParam As Data.SqlClient.SqlParameter
+            Dim spParam As Data.SqlClient.SqlParameter
 
             Dim strSqlSelect As String = "SELECT [RecertificationSignageID], [RecertificationSignage], [RecertificationSignageOrder], [RecertificationSignageIsActive] FROM [iRecertificationSignage]"
 
-            For Each cmParam In aspParams
-                If Not cmParam.ParameterName.StartsWith("@") Then
+            For Each spParam In aspParams
+                If Not spParam.ParameterName.StartsWith("@") Then
                     Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & _
-                                                   cmParam.ParameterName)
+                                                   spParam.ParameterName)
                 End If
-                If TypeOf cmParam.Value Is String Then
-                    lstWhere.Add("[" & cmParam.ParameterName.Trim("@"c) & "] LIKE " & cmParam.ParameterName)
+                If TypeOf spParam.Value Is String Then
+                    lstWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] LIKE " & spParam.ParameterName)
                 Else
-                    lstWhere.Add("[" & cmParam.ParameterName.Trim("@"c) & "] = " & cmParam.ParameterName)
+                    lstWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
                 End If
             Next
             If lstWhere.Count > 0 Then

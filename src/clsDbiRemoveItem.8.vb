@@ -882,7 +882,7 @@ Partial Friend Class clsDbiRemoveItem
     Friend Shared Function CheckDataToSentToMYOB() As Boolean
 
         'set flag
-        Dim strMYOBImagename As Boolean = False
+        Dim blnDataToSend As Boolean = False
 
         'sql statement
         Dim strSql As String = "SELECT TOP (1) RemoveItemID FROM iRemoveItem WHERE(RemoveItemIsActive = @RemoveItemIsActive)"
@@ -904,7 +904,7 @@ Partial Friend Class clsDbiRemoveItem
             ' TOP (1) returns at most one row, so the first read settles the flag and the loop
             ' stops there.
             While rd.Read
-                strMYOBImagename = True
+                blnDataToSend = True
                 Exit While
             End While
             ' The reader is closed before the connection, and the result is False when no active
@@ -913,7 +913,7 @@ Partial Friend Class clsDbiRemoveItem
             cnn.Close()
 
             'return the flag
-            Return strMYOBImagename
+            Return blnDataToSend
 
         End Using
 

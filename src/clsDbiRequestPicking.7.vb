@@ -189,12 +189,12 @@ Partial Friend NotInheritable Class clsDbiRequestPicking
 				'Create a dataadapted to retrieve data and fill a datatable
 				Using daTrans As New SqlClient.SqlDataAdapter(cmdSelect)
 					'Instantiate a new DataTable
-					Dim dtiData As New clsDsiRequestPicking
+					Dim dsiData As New clsDsiRequestPicking
 
 					'Fill the datatable
-					daTrans.Fill(dtiData, "iRequestPicking")
+					daTrans.Fill(dsiData, "iRequestPicking")
 
-					Return dtiData
+					Return dsiData
 				End Using
 			End Using
 
@@ -226,12 +226,12 @@ Partial Friend NotInheritable Class clsDbiRequestPicking
 				'Create a dataadapted to retrieve data and fill a datatable
 				Using daTrans As New SqlClient.SqlDataAdapter(cmdSelect)
 					'Instantiate a new DataTable
-					Dim dtiData As New clsDsiRequestPicking
+					Dim dsiData As New clsDsiRequestPicking
 
 					'Fill the datatable
-					daTrans.Fill(dtiData, "iRequestPicking")
+					daTrans.Fill(dsiData, "iRequestPicking")
 
-					Return dtiData
+					Return dsiData
 				End Using
 			End Using
 
@@ -265,12 +265,12 @@ Partial Friend NotInheritable Class clsDbiRequestPicking
 				'Create a dataadapted to retrieve data and fill a datatable
 				Using daTrans As New SqlClient.SqlDataAdapter(cmdSelect)
 					'Instantiate a new DataTable
-					Dim dtiData As New clsDsiRequestPicking
+					Dim dsiData As New clsDsiRequestPicking
 
 					'Fill the datatable
-					daTrans.Fill(dtiData, "iRequestPicking")
+					daTrans.Fill(dsiData, "iRequestPicking")
 
-					Return dtiData
+					Return dsiData
 				End Using
 			End Using
 

@@ -487,17 +487,17 @@ Partial Friend NotInheritable Class clsDbiTaskPriority
   ''' <returns>All iTaskPriority table rows in a data transfer object.</returns>
   Friend Shared Function GetDataSet() As clsDsiTaskPriority
     Dim strSQL = "SELECT [iTaskPriorityID], [TaskPriorityOrder], [TaskPriorityDescription] FROM [iTaskPriority]"
-    Dim dtTask As clsDsiTaskPriority
+    Dim dsTask As clsDsiTaskPriority
 
     Try
       Using sscMain As New SqlConnection(ApplicationVariables.gConnectionString)
         sscMain.Open()
         Using sscCommand As New SqlCommand(strSQL, sscMain)
           Using sdaTable As New SqlDataAdapter(sscCommand)
-            dtTask = New clsDsiTaskPriority
+            dsTask = New clsDsiTaskPriority
             ' Rows are filled into the data set table named "iTaskPriority". If the data set has
             ' no table by that name, the adapter adds a new one.
-            sdaTable.Fill(dtTask, "iTaskPriority")
+            sdaTable.Fill(dsTask, "iTaskPriority")
           End Using
         End Using
         sscMain.Close()
@@ -509,7 +509,7 @@ Partial Friend NotInheritable Class clsDbiTaskPriority
       Throw New System.ApplicationException("clsDbiTaskPriority.GetDataSet: Error retrieving data from table ""iTaskPriority"": " & ex.Message, ex)
     End Try
 
-    Return dtTask
+    Return dsTask
   End Function
 
   ''' <summary>

@@ -305,7 +305,7 @@ Partial Friend NotInheritable Class clsDbxContacts
     ''' </summary>
     Friend Shared Function GetDataSet() As clsDsxContacts
 
-        Dim ldtbTable As clsDsxContacts
+        Dim ldsData As clsDsxContacts
         Try
             Dim lsSelect As String = "SELECT [ContactID], [ContactCode], [ContactPosition], [ContactFirstName], [ContactLastName], [ContactInitials], [ContactPhone1], [ContactPhone2], [ContactMobile], [ContactFax], [ContactEmail], [ContactNote], [ContactIsActive], [SalutationID], [CompanyID], [DepartmentID], [ContactPicture] FROM [xContacts]"
 
@@ -315,11 +315,11 @@ Partial Friend NotInheritable Class clsDbxContacts
                 Using lcomCommand As New SqlCommand(lsSelect, lconConnection)
 
                     Using ldadAdapter As New SqlDataAdapter(lcomCommand)
-                        ldtbTable = New clsDsxContacts
+                        ldsData = New clsDsxContacts
                         ' "xContacts" names the dataset table to fill. With no table mappings, a
                         ' different name would create a separate untyped table and leave the typed
                         ' one empty.
-                        ldadAdapter.Fill(ldtbTable, "xContacts")
+                        ldadAdapter.Fill(ldsData, "xContacts")
                     End Using
                 End Using
                 lconConnection.Close()
@@ -331,7 +331,7 @@ Partial Friend NotInheritable Class clsDbxContacts
             ' Failures are wrapped with the original exception kept as InnerException.
             Throw New ApplicationException("clsDbxContacts.GetDataSet: Error retrieving data from table ""xContacts"": " & ex.Message, ex)
         End Try
-        Return ldtbTable
+        Return ldsData
 
     End Function
 
@@ -341,7 +341,7 @@ Partial Friend NotInheritable Class clsDbxContacts
     ''' </summary>
     Friend Shared Function GetDataSetSort(ByVal strOrderBy As String) As clsDsxContacts
 
-        Dim ldtbTable As clsDsxContacts
+        Dim ldsData As clsDsxContacts
         Try
             If Not Regex.IsMatch(If(strOrderBy, ""), "^\s*\[?\w+\]?(\s+(ASC|DESC))?(\s*,\s*\[?\w+\]?(\s+(ASC|DESC))?)*\s*$", RegexOptions.IgnoreCase) Then
                 Throw New ApplicationException("Invalid sort order: " & strOrderBy)
@@ -354,10 +354,10 @@ Partial Friend NotInheritable Class clsDbxContacts
                 Using lcomCommand As New SqlCommand(lsSelect, lconConnection)
 
                     Using ldadAdapter As New SqlDataAdapter(lcomCommand)
-                        ldtbTable = New clsDsxContacts
+                        ldsData = New clsDsxContacts
                         ' The table name must stay "xContacts" for the same reason as in
                         ' GetDataSet.
-                        ldadAdapter.Fill(ldtbTable, "xContacts")
+                        ldadAdapter.Fill(ldsData, "xContacts")
                     End Using
                 End Using
                 lconConnection.Close()
@@ -368,7 +368,7 @@ Partial Friend NotInheritable Class clsDbxContacts
         Catch ex As Exception
             Throw New ApplicationException("clsDbxContacts.GetDataSet: Error retrieving data from table ""xContacts"": " & ex.Message, ex)
         End Try
-        Return ldtbTable
+        Return ldsData
 
     End Function
 
@@ -378,7 +378,7 @@ Partial Friend NotInheritable Class clsDbxContacts
     ''' </summary>
     Friend Shared Function GetDataSet(ByVal ParamArray aspParams() As SqlParameter) As clsDsxContacts
 
-        Dim ldtbTable As clsDsxContacts
+        Dim ldsData As clsDsxContacts
         Try
             Dim liParams As New List(Of String)
             Dim lsSelect As String = "SELECT [ContactID], [ContactCode], [ContactPosition], [ContactFirstName], [ContactLastName], [ContactInitials], [ContactPhone1], [ContactPhone2], [ContactMobile], [ContactFax], [ContactEmail], [ContactNote], [ContactIsActive], [SalutationID], [CompanyID], [DepartmentID], [ContactPicture] FROM [xContacts]"
@@ -404,8 +404,8 @@ Partial Friend NotInheritable Class clsDbxContacts
                     lcomCommand.Parameters.AddRange(aspParams)
 
                     Using ldadAdapter As New SqlDataAdapter(lcomCommand)
-                        ldtbTable = New clsDsxContacts
-                        ldadAdapter.Fill(ldtbTable, "xContacts")
+                        ldsData = New clsDsxContacts
+                        ldadAdapter.Fill(ldsData, "xContacts")
                     End Using
                 End Using
                 lconConnection.Close()
@@ -416,7 +416,7 @@ Partial Friend NotInheritable Class clsDbxContacts
         Catch ex As Exception
             Throw New ApplicationException("clsDbxContacts.GetDataSet: Error retrieving data from table ""xContacts"": " & ex.Message, ex)
         End Try
-        Return ldtbTable
+        Return ldsData
 
     End Function
 
@@ -426,7 +426,7 @@ Partial Friend NotInheritable Class clsDbxContacts
     ''' </summary>
     Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlParameter) As clsDsxContacts
 
-        Dim ldtbTable As clsDsxContacts
+        Dim ldsData As clsDsxContacts
         Try
             Dim liParams As New List(Of String)
             Dim lsSelect As String = "SELECT [ContactID], [ContactCode], [ContactPosition], [ContactFirstName], [ContactLastName], [ContactInitials], [ContactPhone1], [ContactPhone2], [ContactMobile], [ContactFax], [ContactEmail], [ContactNote], [ContactIsActive], [SalutationID], [CompanyID], [DepartmentID], [ContactPicture] FROM [xContacts]"
@@ -456,8 +456,8 @@ Partial Friend NotInheritable Class clsDbxContacts
                     lcomCommand.Parameters.AddRange(aspParams)
 
                     Using ldadAdapter As New SqlDataAdapter(lcomCommand)
-                        ldtbTable = New clsDsxContacts
-                        ldadAdapter.Fill(ldtbTable, "xContacts")
+                        ldsData = New clsDsxContacts
+                        ldadAdapter.Fill(ldsData, "xContacts")
                     End Using
                 End Using
                 lconConnection.Close()
@@ -468,7 +468,7 @@ Partial Friend NotInheritable Class clsDbxContacts
         Catch ex As Exception
             Throw New ApplicationException("clsDbxContacts.GetDataSet: Error retrieving data from table ""xContacts"": " & ex.Message, ex)
         End Try
-        Return ldtbTable
+        Return ldsData
 
     End Function
 
@@ -478,7 +478,7 @@ Partial Friend NotInheritable Class clsDbxContacts
     ''' </summary>
     Friend Shared Function GetDataSetLike(ByVal ParamArray aspParams() As SqlParameter) As clsDsxContacts
 
-        Dim ldtbTable As clsDsxContacts
+        Dim ldsData As clsDsxContacts
         Try
             Dim liParams As New List(Of String)
             Dim lsSelect As String = "SELECT [ContactID], [ContactCode], [ContactPosition], [ContactFirstName], [ContactLastName], [ContactInitials], [ContactPhone1], [ContactPhone2], [ContactMobile], [ContactFax], [ContactEmail], [ContactNote], [ContactIsActive], [SalutationID], [CompanyID], [DepartmentID], [ContactPicture] FROM [xContacts]"
@@ -507,10 +507,10 @@ Partial Friend NotInheritable Class clsDbxContacts
                     lcomCommand.Parameters.AddRange(aspParams)
 
                     Using ldadAdapter As New SqlDataAdapter(lcomCommand)
-                        ldtbTable = New clsDsxContacts
+                        ldsData = New clsDsxContacts
                         ' The rows go into the typed "xContacts" table. Any other name would
                         ' create a new table.
-                        ldadAdapter.Fill(ldtbTable, "xContacts")
+                        ldadAdapter.Fill(ldsData, "xContacts")
                     End Using
                 End Using
                 lconConnection.Close()
@@ -521,7 +521,7 @@ Partial Friend NotInheritable Class clsDbxContacts
         Catch ex As Exception
             Throw New ApplicationException("clsDbxContacts.GetDataSet: Error retrieving data from table ""xContacts"": " & ex.Message, ex)
         End Try
-        Return ldtbTable
+        Return ldsData
 
     End Function
 

@@ -5,7 +5,7 @@ Partial Friend NotInheritable Class clsDbxLoggingError
     ''' connection from the global connection string and returns the rows in a new data set.
     ''' </summary>
     Friend Shared Function GetRecordLike(ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDsxLoggingError
-        Dim dtDataTable As clsDsxLoggingError
+        Dim dsDataSet As clsDsxLoggingError
         Try
             Dim lstrFilters As New List(Of String)
             Dim strSQL As String = "SELECT [LoggingErrorID], [LoggingErrorDate], [LoggingErrorMessage], [LoggingErrorFunction], [LoggingErrorMachine] FROM [xLoggingError]"
@@ -42,10 +42,10 @@ Partial Friend NotInheritable Class clsDbxLoggingError
                     ' pass new parameter objects on each call.
                     scCommand.Parameters.AddRange(aspParams)
                     Using sdaDataAdapter As New SqlClient.SqlDataAdapter(scCommand)
-                        dtDataTable = New clsDsxLoggingError
+                        dsDataSet = New clsDsxLoggingError
                         ' The rows go into the data set table named "xLoggingError", so callers
                         ' read them from that table.
-                        sdaDataAdapter.Fill(dtDataTable, "xLoggingError")
+                        sdaDataAdapter.Fill(dsDataSet, "xLoggingError")
                     End Using
                 End Using
                 scConnection.Close()
@@ -58,7 +58,7 @@ Partial Friend NotInheritable Class clsDbxLoggingError
             ' appended.
             Throw New ApplicationException("clsDbxLoggingError.GetRecord: Error retrieving data from table ""xLoggingError"": " & ex.Message, ex)
         End Try
-        Return dtDataTable
+        Return dsDataSet
     End Function
     ''' <summary>
     ''' Returns the first row of the whole log, or Nothing if the table is empty. The data adapter
