@@ -231,14 +231,14 @@ Friend Class clsDsxCompanies
     Public Shared Function GetTypedDataSetSchema(ByVal xs As System.Xml.Schema.XmlSchemaSet) As System.Xml.Schema.XmlSchemaComplexType
         ' A new instance is built only to obtain its schema and namespace.
         Dim cmp As clsDsxCompanies = New clsDsxCompanies()
-        Dim xmlSe As System.Xml.Schema.XmlSchemaSequence
-        Dim XmlTn As System.Xml.Schema.XmlSchemaComplexType = New System.Xml.Schema.XmlSchemaComplexType()
-        Dim XmlAy As System.Xml.Schema.XmlSchemaAny = Nothing
-        xmlSe = New System.Xml.Schema.XmlSchemaSequence()
-        XmlAy = New System.Xml.Schema.XmlSchemaAny()
-        XmlAy.Namespace = cmp.Namespace
-        xmlSe.Items.Add(XmlAy)
-        XmlTn.Particle = xmlSe
+        Dim sequence As System.Xml.Schema.XmlSchemaSequence
+        Dim type As System.Xml.Schema.XmlSchemaComplexType = New System.Xml.Schema.XmlSchemaComplexType()
+        Dim any As System.Xml.Schema.XmlSchemaAny = Nothing
+        sequence = New System.Xml.Schema.XmlSchemaSequence()
+        any = New System.Xml.Schema.XmlSchemaAny()
+        any.Namespace = cmp.Namespace
+        sequence.Items.Add(any)
+        type.Particle = sequence
         Dim dsSchema As System.Xml.Schema.XmlSchema = cmp.GetSchemaSerializable
         ' Each schema already in the set under the same target namespace is written out and
         ' compared with this one, but only when the lengths are equal. A match returns without
@@ -263,7 +263,7 @@ Friend Class clsDsxCompanies
 
                         Loop
                         If s1.Position = s1.Length Then
-                            Return XmlTn
+                            Return type
                         End If
                     End If
 
@@ -279,7 +279,7 @@ Friend Class clsDsxCompanies
         End If
         ' The schema is added only when no matching one was found above.
         xs.Add(dsSchema)
-        Return XmlTn
+        Return type
     End Function
 
     Public Delegate Sub xCompaniesRowChangeEventHandler(ByVal sender As Object, ByVal e As clsDbxCompanies.clsDtxCompaniesRowChangeEventArgs)
