@@ -75,7 +75,7 @@ Friend NotInheritable Partial Class clsDbiAttachment
         End Try
 
         ' Return the inserted primary key.
-        Return CType(guidAttachmentID, Global.System.Guid)
+        Return guidAttachmentID
 
     End Function
 
@@ -287,7 +287,7 @@ Friend NotInheritable Partial Class clsDbiAttachment
         End Try
 
         ' Return the inserted primary key.
-        Return CType(guidAttachmentID, Global.System.Guid)
+        Return guidAttachmentID
 
     End Function
 
@@ -485,7 +485,7 @@ Friend NotInheritable Partial Class clsDbiAttachment
         End Try
 
         ' Return the inserted primary key.
-        Return CType(guidAttachmentID, Global.System.Guid)
+        Return guidAttachmentID
 
     End Function
 

@@ -24,7 +24,7 @@ Partial Friend NotInheritable Class clsDbiJobContacts
             ' The caller supplies the connection already open, and it is neither opened nor closed
             ' here, so several updates can share one connection.
             Using scCommand As New SqlCommand(strSQL, scConnection)
-                scCommand.Parameters.Add("@JobContactsID", SqlDbType.UniqueIdentifier).Value = CType(guidJobContactsID, System.Guid)
+                scCommand.Parameters.Add("@JobContactsID", SqlDbType.UniqueIdentifier).Value = guidJobContactsID
                 ' Every column is written on each call, so a Nothing argument sets that column to
                 ' NULL rather than leaving its current value. DBNull.Value is used because ADO.NET
                 ' treats a parameter whose Value is Nothing as not supplied, and the statement
@@ -100,7 +100,7 @@ Partial Friend NotInheritable Class clsDbiJobContacts
             strSQL = "UPDATE [iJobContacts] SET " & String.Join(", ", astrFieldSet.ToArray()) & " WHERE [JobContactsID] = @JobContactsID"
 
             Using scCommand As New SqlCommand(strSQL, scConnection)
-                scCommand.Parameters.Add("@JobContactsID", SqlDbType.UniqueIdentifier).Value = CType(guidJobContactsID, System.Guid)
+                scCommand.Parameters.Add("@JobContactsID", SqlDbType.UniqueIdentifier).Value = guidJobContactsID
                 ' A SqlParameter can belong to only one parameter collection, so callers must pass
                 ' new parameter objects for each call and not reuse ones already added to another
                 ' command.
@@ -133,7 +133,7 @@ Partial Friend NotInheritable Class clsDbiJobContacts
             ' that carries that transaction. The caller still owns committing or rolling it back,
             ' as well as opening and closing the connection.
             Using scCommand As New SqlCommand(strSQL, scConnection, stTransaction)
-                scCommand.Parameters.Add("@JobContactsID", SqlDbType.UniqueIdentifier).Value = CType(guidJobContactsID, System.Guid)
+                scCommand.Parameters.Add("@JobContactsID", SqlDbType.UniqueIdentifier).Value = guidJobContactsID
                 If guidJobContactTypeID Is Nothing Then
                     scCommand.Parameters.Add("@JobContactTypeID", SqlDbType.UniqueIdentifier).Value = DBNull.Value
                 Else
@@ -200,7 +200,7 @@ Partial Friend NotInheritable Class clsDbiJobContacts
             strSQL = "UPDATE [iJobContacts] SET " & String.Join(", ", astrFieldSet.ToArray()) & " WHERE [JobContactsID] = @JobContactsID"
 
             Using scCommand As New SqlCommand(strSQL, scConnection, stTransaction)
-                scCommand.Parameters.Add("@JobContactsID", SqlDbType.UniqueIdentifier).Value = CType(guidJobContactsID, System.Guid)
+                scCommand.Parameters.Add("@JobContactsID", SqlDbType.UniqueIdentifier).Value = guidJobContactsID
                 scCommand.Parameters.AddRange(aspParams)
                 scCommand.ExecuteNonQuery()
             End Using

@@ -225,7 +225,7 @@ Partial Friend NotInheritable Class clsDbiKitItems
             Using sqlComm As New SqlCommand(strSelect, scConnection)
                 ' AddWithValue infers bigint from the Int64 value. If no row has this ID, the
                 ' returned table is empty.
-                sqlComm.Parameters.AddWithValue("@KitItemID", CType(lngKitItemID, System.Int64))
+                sqlComm.Parameters.AddWithValue("@KitItemID", lngKitItemID)
                 Using sdaAdapter As New SqlDataAdapter(sqlComm)
                     Dim dtTemp As New clsDtiKitItems
                     sdaAdapter.Fill(dtTemp)
@@ -259,7 +259,7 @@ Partial Friend NotInheritable Class clsDbiKitItems
                     "FROM [iKitItems] " & _
                     "WHERE [KitItemID] = @KitItemID ORDER BY " & CheckOrderBy(strOrderBy)
             Using sqlComm As New SqlCommand(strSelect, scConnection)
-                sqlComm.Parameters.AddWithValue("@KitItemID", CType(lngKitItemID, System.Int64))
+                sqlComm.Parameters.AddWithValue("@KitItemID", lngKitItemID)
                 Using sdaAdapter As New SqlDataAdapter(sqlComm)
                     Dim dtTemp As New clsDtiKitItems
                     sdaAdapter.Fill(dtTemp)
@@ -541,7 +541,7 @@ Partial Friend NotInheritable Class clsDbiKitItems
                     "WHERE [KitItemID] = @KitItemID"
             Using sqlComm As New SqlCommand(strSelect, scConnection)
                 ' The Int64 value is sent as bigint. A missing ID leaves the table empty.
-                sqlComm.Parameters.AddWithValue("@KitItemID", CType(lngKitItemID, System.Int64))
+                sqlComm.Parameters.AddWithValue("@KitItemID", lngKitItemID)
                 Using sdaAdapter As New SqlDataAdapter(sqlComm)
                     Dim dsTemp As New clsDsiKitItems
                     sdaAdapter.Fill(dsTemp, "iKitItems")
@@ -576,7 +576,7 @@ Partial Friend NotInheritable Class clsDbiKitItems
             Using sqlComm As New SqlCommand(strSelect, scConnection)
                 ' The ID is sent as a parameter, so only the sort text is concatenated, and that
                 ' text has passed CheckOrderBy.
-                sqlComm.Parameters.AddWithValue("@KitItemID", CType(lngKitItemID, System.Int64))
+                sqlComm.Parameters.AddWithValue("@KitItemID", lngKitItemID)
                 Using sdaAdapter As New SqlDataAdapter(sqlComm)
                     Dim dsTemp As New clsDsiKitItems
                     sdaAdapter.Fill(dsTemp, "iKitItems")

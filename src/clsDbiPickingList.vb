@@ -29,15 +29,15 @@ Partial Friend NotInheritable Class clsDbiPickingList
 				Using scCommand As New SqlClient.SqlCommand(strSQL, scConnection)
 
 					'Fill the command parameters collection.
-					scCommand.Parameters.Add("@PickingSlipID", SqlDbType.BigInt).Value = CType(lngPickingSlipID, Long)
+					scCommand.Parameters.Add("@PickingSlipID", SqlDbType.BigInt).Value = lngPickingSlipID
 					' PickingListQty is sent as a 32-bit SQL int, matching the Integer argument.
-					scCommand.Parameters.Add("@PickingListQty", SqlDbType.Int).Value = CType(intPickingListQty, Integer)
+					scCommand.Parameters.Add("@PickingListQty", SqlDbType.Int).Value = intPickingListQty
 					' No size is given, so SqlClient takes the NVarChar size from the length of
 					' the string. strPickingListNote must not be Nothing: a parameter whose Value
 					' is Nothing rather than DBNull is sent as not supplied, and the statement
 					' fails.
-					scCommand.Parameters.Add("@PickingListNote", SqlDbType.NVarChar).Value = CType(strPickingListNote, String)
-					scCommand.Parameters.Add("@ItemID", SqlDbType.BigInt).Value = CType(lngItemID, Long)
+					scCommand.Parameters.Add("@PickingListNote", SqlDbType.NVarChar).Value = strPickingListNote
+					scCommand.Parameters.Add("@ItemID", SqlDbType.BigInt).Value = lngItemID
 
 					'Execute the command.
 					scCommand.ExecuteNonQuery()
@@ -98,11 +98,11 @@ Partial Friend NotInheritable Class clsDbiPickingList
                 Using scCommand As New SqlClient.SqlCommand(strSQL, scConnection)
 
 					'Fill the command parameters collection.
-					scCommand.Parameters.Add("@PickingListID", SqlDbType.BigInt).Value = CType(lngPickingListID, Long)
-					scCommand.Parameters.Add("@PickingSlipID", SqlDbType.BigInt).Value = CType(lngPickingSlipID, Long)
-					scCommand.Parameters.Add("@PickingListQty", SqlDbType.Int).Value = CType(intPickingListQty, Integer)
-					scCommand.Parameters.Add("@PickingListNote", SqlDbType.NVarChar).Value = CType(strPickingListNote, String)
-					scCommand.Parameters.Add("@ItemID", SqlDbType.BigInt).Value = CType(lngItemID, Long)
+					scCommand.Parameters.Add("@PickingListID", SqlDbType.BigInt).Value = lngPickingListID
+					scCommand.Parameters.Add("@PickingSlipID", SqlDbType.BigInt).Value = lngPickingSlipID
+					scCommand.Parameters.Add("@PickingListQty", SqlDbType.Int).Value = intPickingListQty
+					scCommand.Parameters.Add("@PickingListNote", SqlDbType.NVarChar).Value = strPickingListNote
+					scCommand.Parameters.Add("@ItemID", SqlDbType.BigInt).Value = lngItemID
 
 					'Execute the command.
 					scCommand.ExecuteNonQuery()
@@ -151,10 +151,10 @@ Partial Friend NotInheritable Class clsDbiPickingList
 			Using scCommand As New SqlClient.SqlCommand(strSQL, scConnection)
 
 				'Fill the command parameters collection.
-				scCommand.Parameters.Add("@PickingSlipID", SqlDbType.BigInt).Value = CType(lngPickingSlipID, Long)
-				scCommand.Parameters.Add("@PickingListQty", SqlDbType.Int).Value = CType(intPickingListQty, Integer)
-				scCommand.Parameters.Add("@PickingListNote", SqlDbType.NVarChar).Value = CType(strPickingListNote, String)
-				scCommand.Parameters.Add("@ItemID", SqlDbType.BigInt).Value = CType(lngItemID, Long)
+				scCommand.Parameters.Add("@PickingSlipID", SqlDbType.BigInt).Value = lngPickingSlipID
+				scCommand.Parameters.Add("@PickingListQty", SqlDbType.Int).Value = intPickingListQty
+				scCommand.Parameters.Add("@PickingListNote", SqlDbType.NVarChar).Value = strPickingListNote
+				scCommand.Parameters.Add("@ItemID", SqlDbType.BigInt).Value = lngItemID
 
 				'Execute the command.
 				scCommand.ExecuteNonQuery()
@@ -203,11 +203,11 @@ Partial Friend NotInheritable Class clsDbiPickingList
             Using scCommand As New SqlClient.SqlCommand(strSQL, scConnection)
 
 				'Fill the command parameters collection.
-				scCommand.Parameters.Add("@PickingListID", SqlDbType.BigInt).Value = CType(lngPickingListID, Long)
-				scCommand.Parameters.Add("@PickingSlipID", SqlDbType.BigInt).Value = CType(lngPickingSlipID, Long)
-				scCommand.Parameters.Add("@PickingListQty", SqlDbType.Int).Value = CType(intPickingListQty, Integer)
-				scCommand.Parameters.Add("@PickingListNote", SqlDbType.NVarChar).Value = CType(strPickingListNote, String)
-				scCommand.Parameters.Add("@ItemID", SqlDbType.BigInt).Value = CType(lngItemID, Long)
+				scCommand.Parameters.Add("@PickingListID", SqlDbType.BigInt).Value = lngPickingListID
+				scCommand.Parameters.Add("@PickingSlipID", SqlDbType.BigInt).Value = lngPickingSlipID
+				scCommand.Parameters.Add("@PickingListQty", SqlDbType.Int).Value = intPickingListQty
+				scCommand.Parameters.Add("@PickingListNote", SqlDbType.NVarChar).Value = strPickingListNote
+				scCommand.Parameters.Add("@ItemID", SqlDbType.BigInt).Value = lngItemID
 
 				'Execute the command.
 				scCommand.ExecuteNonQuery()
@@ -238,10 +238,10 @@ Partial Friend NotInheritable Class clsDbiPickingList
             Using scCommand As New SqlClient.SqlCommand(strSQL, scConnection, stTransaction)
 
 				'Fill the command parameters collection.
-				scCommand.Parameters.Add("@PickingSlipID", SqlDbType.BigInt).Value = CType(lngPickingSlipID, Long)
-				scCommand.Parameters.Add("@PickingListQty", SqlDbType.Int).Value = CType(intPickingListQty, Integer)
-				scCommand.Parameters.Add("@PickingListNote", SqlDbType.NVarChar).Value = CType(strPickingListNote, String)
-				scCommand.Parameters.Add("@ItemID", SqlDbType.BigInt).Value = CType(lngItemID, Long)
+				scCommand.Parameters.Add("@PickingSlipID", SqlDbType.BigInt).Value = lngPickingSlipID
+				scCommand.Parameters.Add("@PickingListQty", SqlDbType.Int).Value = intPickingListQty
+				scCommand.Parameters.Add("@PickingListNote", SqlDbType.NVarChar).Value = strPickingListNote
+				scCommand.Parameters.Add("@ItemID", SqlDbType.BigInt).Value = lngItemID
 
 				'Execute the command.
 				scCommand.ExecuteNonQuery()
@@ -323,11 +323,11 @@ Partial Friend NotInheritable Class clsDbiPickingList
                 Using scCommand As New SqlClient.SqlCommand(strSQL, scConnection)
 
 					'Fill the command parameters collection.
-					scCommand.Parameters.Add("@PickingListID", SqlDbType.BigInt).Value = CType(lngPickingListID, Long)
-					scCommand.Parameters.Add("@PickingSlipID", SqlDbType.BigInt).Value = CType(lngPickingSlipID, Long)
-					scCommand.Parameters.Add("@PickingListQty", SqlDbType.Int).Value = CType(intPickingListQty, Integer)
-					scCommand.Parameters.Add("@PickingListNote", SqlDbType.NVarChar).Value = CType(strPickingListNote, String)
-					scCommand.Parameters.Add("@ItemID", SqlDbType.BigInt).Value = CType(lngItemID, Long)
+					scCommand.Parameters.Add("@PickingListID", SqlDbType.BigInt).Value = lngPickingListID
+					scCommand.Parameters.Add("@PickingSlipID", SqlDbType.BigInt).Value = lngPickingSlipID
+					scCommand.Parameters.Add("@PickingListQty", SqlDbType.Int).Value = intPickingListQty
+					scCommand.Parameters.Add("@PickingListNote", SqlDbType.NVarChar).Value = strPickingListNote
+					scCommand.Parameters.Add("@ItemID", SqlDbType.BigInt).Value = lngItemID
 
 					'Execute the command
 					scCommand.ExecuteNonQuery()
@@ -391,7 +391,7 @@ Partial Friend NotInheritable Class clsDbiPickingList
                 Using scCommand As New SqlClient.SqlCommand(strSQL, scConnection)
 
 					'Fill the command parameters collection.
-					scCommand.Parameters.Add("@PickingListID", SqlDbType.BigInt).Value = CType(lngPickingListID, Long)
+					scCommand.Parameters.Add("@PickingListID", SqlDbType.BigInt).Value = lngPickingListID
 					' The callers' SqlParameter objects themselves join this command's collection.
 					' SqlClient refuses a parameter object that already belongs to another
 					' command, so each call needs fresh parameter objects.
@@ -443,13 +443,13 @@ Partial Friend NotInheritable Class clsDbiPickingList
 			Using scCommand As New SqlClient.SqlCommand(strSQL, scConnection)
 
 				'Fill the command parameters collection.
-				scCommand.Parameters.Add("@PickingListID", SqlDbType.BigInt).Value = CType(lngPickingListID, Long)
+				scCommand.Parameters.Add("@PickingListID", SqlDbType.BigInt).Value = lngPickingListID
 				' The values and types match the full-row Update above. No matching row means no
 				' change and no error.
-				scCommand.Parameters.Add("@PickingSlipID", SqlDbType.BigInt).Value = CType(lngPickingSlipID, Long)
-				scCommand.Parameters.Add("@PickingListQty", SqlDbType.Int).Value = CType(intPickingListQty, Integer)
-				scCommand.Parameters.Add("@PickingListNote", SqlDbType.NVarChar).Value = CType(strPickingListNote, String)
-				scCommand.Parameters.Add("@ItemID", SqlDbType.BigInt).Value = CType(lngItemID, Long)
+				scCommand.Parameters.Add("@PickingSlipID", SqlDbType.BigInt).Value = lngPickingSlipID
+				scCommand.Parameters.Add("@PickingListQty", SqlDbType.Int).Value = intPickingListQty
+				scCommand.Parameters.Add("@PickingListNote", SqlDbType.NVarChar).Value = strPickingListNote
+				scCommand.Parameters.Add("@ItemID", SqlDbType.BigInt).Value = lngItemID
 
 				'Execute the command
 				scCommand.ExecuteNonQuery()
@@ -503,7 +503,7 @@ Partial Friend NotInheritable Class clsDbiPickingList
 			Using scCommand As New SqlClient.SqlCommand(strSQL, scConnection)
 
 				'Fill the command parameters collection.
-				scCommand.Parameters.Add("@PickingListID", SqlDbType.BigInt).Value = CType(lngPickingListID, Long)
+				scCommand.Parameters.Add("@PickingListID", SqlDbType.BigInt).Value = lngPickingListID
 				' The parameter objects are taken into this command's collection, so they cannot
 				' be reused in another command.
 				scCommand.Parameters.AddRange(aspParams)
@@ -539,11 +539,11 @@ Partial Friend NotInheritable Class clsDbiPickingList
             Using scCommand As New SqlClient.SqlCommand(strSQL, scConnection, stTransaction)
 
 				'Fill the command parameters collection.
-				scCommand.Parameters.Add("@PickingListID", SqlDbType.BigInt).Value = CType(lngPickingListID, Long)
-				scCommand.Parameters.Add("@PickingSlipID", SqlDbType.BigInt).Value = CType(lngPickingSlipID, Long)
-				scCommand.Parameters.Add("@PickingListQty", SqlDbType.Int).Value = CType(intPickingListQty, Integer)
-				scCommand.Parameters.Add("@PickingListNote", SqlDbType.NVarChar).Value = CType(strPickingListNote, String)
-				scCommand.Parameters.Add("@ItemID", SqlDbType.BigInt).Value = CType(lngItemID, Long)
+				scCommand.Parameters.Add("@PickingListID", SqlDbType.BigInt).Value = lngPickingListID
+				scCommand.Parameters.Add("@PickingSlipID", SqlDbType.BigInt).Value = lngPickingSlipID
+				scCommand.Parameters.Add("@PickingListQty", SqlDbType.Int).Value = intPickingListQty
+				scCommand.Parameters.Add("@PickingListNote", SqlDbType.NVarChar).Value = strPickingListNote
+				scCommand.Parameters.Add("@ItemID", SqlDbType.BigInt).Value = lngItemID
 
 				'Execute the command
 				scCommand.ExecuteNonQuery()
@@ -591,7 +591,7 @@ Partial Friend NotInheritable Class clsDbiPickingList
 			Using scCommand As New SqlClient.SqlCommand(strSQL, scConnection, stTransaction)
 
 				'Fill the command parameters collection.
-				scCommand.Parameters.Add("@PickingListID", SqlDbType.BigInt).Value = CType(lngPickingListID, Long)
+				scCommand.Parameters.Add("@PickingListID", SqlDbType.BigInt).Value = lngPickingListID
 				' The callers' parameter objects become part of this command and cannot be reused
 				' in another command.
 				scCommand.Parameters.AddRange(aspParams)

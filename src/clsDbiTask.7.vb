@@ -604,7 +604,7 @@ Partial Friend NotInheritable Class clsDbiTask
             Using scCommand As New SqlClient.SqlCommand(strSelect, scConnection)
                 ' AddWithValue infers the parameter type from the Guid, so it is sent as a
                 ' uniqueidentifier.
-                scCommand.Parameters.AddWithValue("@iTaskID", CType(guidiTaskID, System.Guid))
+                scCommand.Parameters.AddWithValue("@iTaskID", guidiTaskID)
 
                 Using sdaDataAdapter As New SqlClient.SqlDataAdapter(scCommand)
                     ' Fill and return DataTable.

@@ -115,7 +115,7 @@ Partial Friend NotInheritable Class clsDbiTempInventory
 				' This exception is raised inside the Try, so it reaches the caller wrapped in the
 				' ApplicationException below.
 				If Not slParam.ParameterName.StartsWith("@") Then
-					Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & CStr(slParam.ParameterName))
+					Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & slParam.ParameterName)
 				End If
 				' The column name is the parameter name with '@' trimmed from both ends, so
 				' "@InventoryID" becomes "[InventoryID] = @InventoryID". The name must therefore
@@ -181,7 +181,7 @@ Partial Friend NotInheritable Class clsDbiTempInventory
 
 			For Each slParam As SqlParameter In aspParams
 				If Not slParam.ParameterName.StartsWith("@") Then
-					Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & CStr(slParam.ParameterName))
+					Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & slParam.ParameterName)
 				End If
 				' Only String values get LIKE, so "%" and "_" inside them act as wildcards. Every
 				' other value, including DBNull and Nothing, is compared with "=", and a DBNull
@@ -315,7 +315,7 @@ Partial Friend NotInheritable Class clsDbiTempInventory
 
 			For Each slParam As SqlParameter In aspParams
 				If Not slParam.ParameterName.StartsWith("@") Then
-					Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & CStr(slParam.ParameterName))
+					Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & slParam.ParameterName)
 				End If
 				alstrWhere.Add("[" & slParam.ParameterName.Trim("@"c) & "] = " & slParam.ParameterName)
 			Next
@@ -381,7 +381,7 @@ Partial Friend NotInheritable Class clsDbiTempInventory
 
 			For Each slParam As SqlParameter In aspParams
 				If Not slParam.ParameterName.StartsWith("@") Then
-					Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & CStr(slParam.ParameterName))
+					Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & slParam.ParameterName)
 				End If
 				' String values use LIKE with wildcards; other values use "=".
 				If TypeOf (slParam.Value) Is String Then
@@ -627,7 +627,7 @@ Partial Friend NotInheritable Class clsDbiTempInventory
 
 			For Each slParam As SqlParameter In aspParams
 				If Not slParam.ParameterName.StartsWith("@") Then
-					Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & CStr(slParam.ParameterName))
+					Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & slParam.ParameterName)
 				End If
 				alstrWhere.Add("[" & slParam.ParameterName.Trim("@"c) & "] = " & slParam.ParameterName)
 			Next
@@ -694,7 +694,7 @@ Partial Friend NotInheritable Class clsDbiTempInventory
 
 			For Each slParam As SqlParameter In aspParams
 				If Not slParam.ParameterName.StartsWith("@") Then
-					Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & CStr(slParam.ParameterName))
+					Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & slParam.ParameterName)
 				End If
 				alstrWhere.Add("[" & slParam.ParameterName.Trim("@"c) & "] = " & slParam.ParameterName)
 			Next
@@ -768,7 +768,7 @@ Partial Friend NotInheritable Class clsDbiTempInventory
 
 			For Each slParam As SqlParameter In aspParams
 				If Not slParam.ParameterName.StartsWith("@") Then
-					Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & CStr(slParam.ParameterName))
+					Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & slParam.ParameterName)
 				End If
 				' String values use LIKE, so "%" matches any run of characters and "_" matches
 				' one; other values use "=".
@@ -835,7 +835,7 @@ Partial Friend NotInheritable Class clsDbiTempInventory
 
 			For Each slParam As SqlParameter In aspParams
 				If Not slParam.ParameterName.StartsWith("@") Then
-					Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & CStr(slParam.ParameterName))
+					Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & slParam.ParameterName)
 				End If
 				' String values use LIKE with wildcards; other values use "=".
 				If TypeOf (slParam.Value) Is String Then
