@@ -42,15 +42,15 @@ Public Class clsPosHardware
     ''' </summary>
     Private Function GetErrorString(ByVal m_nReturnValue As Object) As String
         Select Case m_nReturnValue
-            Case 0
+            Case OPOS_SUCCESS
                 GetErrorString = "OPOS_SUCCESS"
-            Case 1
+            Case OPOS_S_CLOSED
                 GetErrorString = "OPOS_S_CLOSED"
-            Case 2
+            Case OPOS_S_IDLE
                 GetErrorString = "OPOS_S_IDLE"
-            Case 3
+            Case OPOS_S_BUSY
                 GetErrorString = "OPOS_S_BUSY"
-            Case 4
+            Case OPOS_S_ERROR
                 GetErrorString = "OPOS_S_ERROR"
             Case OPOS_E_CLOSED
                 GetErrorString = "OPOS_E_CLOSED"
