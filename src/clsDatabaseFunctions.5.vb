@@ -581,9 +581,7 @@ Partial Public Class clsDatabaseFunctions
                                     ByVal strInvoice As String, _
                                     ByVal strAssignedType As String, _
                                     ByVal intContactID As Long) As Boolean
-        Dim bool As Boolean = False
-
-        Return bool
+        Return False
     End Function
 #End Region
 

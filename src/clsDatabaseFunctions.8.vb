@@ -335,9 +335,7 @@ Partial Public Class clsDatabaseFunctions
 
             ' Nothing is passed in place of a parameter array, since the statement has no
             ' parameters.
-            Dim DS As DataSet = SQLHelper.ExecuteDataSet(gConnectionString, CommandType.Text, strSQL, Nothing)
-
-            Return DS
+            Return SQLHelper.ExecuteDataSet(gConnectionString, CommandType.Text, strSQL, Nothing)
         Catch ex As Exception
 
         End Try

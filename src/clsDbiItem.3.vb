@@ -160,8 +160,7 @@ Partial Friend NotInheritable Class clsDbiItem
                                                           scConnection, stTransaction)
                 ' If no identity value was made, @@Identity is NULL, CLng of DBNull throws, and
                 ' the error reaches the caller as the ApplicationException below.
-                Dim lngID As Long = CLng(scIDCommand.ExecuteScalar)
-                Return lngID
+                Return CLng(scIDCommand.ExecuteScalar)
             End Using
         Catch thrMy As Threading.ThreadAbortException
             Throw
