@@ -46,7 +46,7 @@ Partial Public Class clsDatabaseFunctions
     ''' </summary>
     Public Shared Function InventoryGetID(ByVal lngItemID As Long, ByVal lngLocation As Long) As Long
 
-        Dim lng As Long = 0
+        Dim lngInventoryID As Long = 0
 
         Try
             Dim strSQL As String = "SELECT InventoryID FROM iInventory WHERE (ItemID = " & lngItemID & ") AND (LocationID = " & lngLocation & ")"
@@ -59,7 +59,7 @@ Partial Public Class clsDatabaseFunctions
                 dtrReader = objCommand.ExecuteReader()
 
                 While dtrReader.Read()
-                    lng = dtrReader(0)
+                    lngInventoryID = dtrReader(0)
                 End While
 
                 dtrReader.Close()
@@ -69,7 +69,7 @@ Partial Public Class clsDatabaseFunctions
         Catch ex As Exception
             ' Do nothing.
         End Try
-        Return lng
+        Return lngInventoryID
     End Function
 
     ''' <summary>

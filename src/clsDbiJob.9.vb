@@ -170,11 +170,11 @@ Partial Friend NotInheritable Class clsDbiJob
 	End Function
 
 	Friend Shared Function CheckRecertificationTask(ByVal lngJobID As Long) As Boolean
-		Dim str As String
-		str = "SELECT iTaskID, TaskNumber, TaskDate, JobID, TaskDescription, TaskPriorityID, TaskOrder, TaskDuration, TaskStatusID, TaskStartDate, TaskCompleteDate, TaskAssignToID, TaskPercentageComplete, TaskComment, TaskIsInvoiced, TaskDurationHours, TaskDurationMins, TaskIsFabrication, TaskIsEmailNotification" & " FROM iTask" & " WHERE(JobID = @JobID) AND ()"
+		Dim strSQL As String
+		strSQL = "SELECT iTaskID, TaskNumber, TaskDate, JobID, TaskDescription, TaskPriorityID, TaskOrder, TaskDuration, TaskStatusID, TaskStartDate, TaskCompleteDate, TaskAssignToID, TaskPercentageComplete, TaskComment, TaskIsInvoiced, TaskDurationHours, TaskDurationMins, TaskIsFabrication, TaskIsEmailNotification" & " FROM iTask" & " WHERE(JobID = @JobID) AND ()"
 		Dim check As Boolean = False
 		Using cnn As New SqlConnection(gConnectionString)
-			Dim cmd As New SqlCommand(str, cnn)
+			Dim cmd As New SqlCommand(strSQL, cnn)
 			cnn.Open()
 			With cmd
 				.Parameters.AddWithValue("@JobID", lngJobID).Value = lngJobID
@@ -190,13 +190,13 @@ Partial Friend NotInheritable Class clsDbiJob
 	End Function
 
 	Friend Shared Function CheckItemRemove(ByVal lngJobID As Long) As Boolean
-		Dim str As String
+		Dim strSQL As String
 		' This is true when any issued item on the job still has a positive quantity. TOP (1)
 		' stops at the first match.
-		str = "SELECT TOP (1) JobItemID FROM iJobItem WHERE (JobID = @JobID) AND (JobItemQty > 0)"
+		strSQL = "SELECT TOP (1) JobItemID FROM iJobItem WHERE (JobID = @JobID) AND (JobItemQty > 0)"
 		Dim check As Boolean = False
 		Using cnn As New SqlConnection(gConnectionString)
-			Dim cmd As New SqlCommand(str, cnn)
+			Dim cmd As New SqlCommand(strSQL, cnn)
 			cnn.Open()
 			With cmd
 				.Parameters.AddWithValue("@JobID", lngJobID).Value = lngJobID
@@ -234,10 +234,10 @@ Partial Friend NotInheritable Class clsDbiJob
 	''' </summary>
 	Friend Shared Function GetQuotedPrice(ByVal lngJobID As Long) As Double
 		GetQuotedPrice = 0
-		Dim str As String
-		str = "SELECT JobQuotedPrice FROM iJob WHERE (JobID = @JobID)"
+		Dim strSQL As String
+		strSQL = "SELECT JobQuotedPrice FROM iJob WHERE (JobID = @JobID)"
 		Using cnn As New SqlConnection(gConnectionString)
-			Dim cmd As New SqlCommand(str, cnn)
+			Dim cmd As New SqlCommand(strSQL, cnn)
 			cnn.Open()
 			With cmd
 				.Parameters.AddWithValue("@JobID", lngJobID).Value = lngJobID

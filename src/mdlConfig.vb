@@ -5,7 +5,7 @@ Module mdlConfig
     Public Function RestoreConfig(ByVal strApplicationFolderName As String) As Boolean
         Dim blnSuccessful As Boolean = True
         Dim strSettingsFileName As String = ""
-        Dim str As String = ""
+        Dim strConnectionString As String = ""
         Try
             strSettingsFileName = System.Environment.GetFolderPath _
             (System.Environment.SpecialFolder.LocalApplicationData) & _
@@ -13,12 +13,12 @@ Module mdlConfig
             System.IO.Path.GetFileName(System.Reflection.Assembly.GetExecutingAssembly.Location & ".config")
             If System.IO.File.Exists(strSettingsFileName) = True Then
                 System.IO.File.Copy(strSettingsFileName, Application.StartupPath & "\" & System.IO.Path.GetFileName(strSettingsFileName), True)
-                str = GetNodeValueFromXML("configuration/appSettings", strSettingsFileName)
+                strConnectionString = GetNodeValueFromXML("configuration/appSettings", strSettingsFileName)
             End If
-            If str.Length = 0 OrElse Not ConnectToDatabase(str) Then
+            If strConnectionString.Length = 0 OrElse Not ConnectToDatabase(strConnectionString) Then
                 blnSuccessful = False
             Else
-                gConnectionString = str
+                gConnectionString = strConnectionString
             End If
         Catch ex As Exception
             blnSuccessful = False
