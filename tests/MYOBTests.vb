@@ -31,6 +31,15 @@ Public Class MYOBTests
         m_myob = New clsMYOBInterface(True, ApplicationVariables.gConnectionString)
     End Sub
 
+    ''' <summary>
+    ''' Closes the MYOB synch dialog once its send is done. The send runs in Shown, which may still
+    ''' be under this call, so the dialog is closed when it enables Close.
+    ''' </summary>
+    Private Shared Sub CloseWhenSent(ByVal dlg As Form)
+        Dim btnClose As Button = CType(dlg, frmMYOBSynch).btnClose
+        If btnClose.Enabled Then dlg.Close() Else AddHandler btnClose.EnabledChanged, Sub() dlg.BeginInvoke(New MethodInvoker(AddressOf dlg.Close))
+    End Sub
+
     ' The connection screen's test query, and the card file import run twice.
     <Test>
     Public Sub CustomerCardsAreReadAndImportedOnce()
@@ -108,9 +117,7 @@ Public Class MYOBTests
                             lstDockets.Add(CType(dlg, frmDeliveryDocket).lblJobDescription.Text)
                             dlg.Close()
                         ElseIf TypeOf dlg Is frmMYOBSynch Then
-                            ' The synch runs in Shown, which may still be under this call: close once it enables Close.
-                            Dim btnClose As Button = CType(dlg, frmMYOBSynch).btnClose
-                            If btnClose.Enabled Then dlg.Close() Else AddHandler btnClose.EnabledChanged, Sub() dlg.BeginInvoke(New MethodInvoker(AddressOf dlg.Close))
+                            CloseWhenSent(dlg)
                         Else
                             Dialogs.Click(dlg, If(strJob = "", "No", "Yes"))
                         End If
@@ -139,11 +146,7 @@ Public Class MYOBTests
             frm.Show()
             frm.txtDescription.Text = "  Stage one  "
             frm.txtAmount.Value = 40
-            Dialogs.During(AddressOf frm.btnCreateInvoice.PerformClick, _
-                Sub(dlg)
-                    Dim btnClose As Button = CType(dlg, frmMYOBSynch).btnClose
-                    If btnClose.Enabled Then dlg.Close() Else AddHandler btnClose.EnabledChanged, Sub() dlg.BeginInvoke(New MethodInvoker(AddressOf dlg.Close))
-                End Sub)
+            Dialogs.During(AddressOf frm.btnCreateInvoice.PerformClick, AddressOf CloseWhenSent)
             Assert.AreEqual(40, CDec(frm.txtInvoiced.Value))
             frm.Close()
         End Using
@@ -167,12 +170,7 @@ Public Class MYOBTests
         clsDbiReceivedItem.Insert(lngLineID, 3, Now, False, Nothing, Nothing)
 
         Using frmSynch As New frmMYOBSynch("Purchase Order", Now, strPurchaseOrderNo, "", False)
-            Dialogs.During(Sub() frmSynch.ShowDialog(), Sub(dlg)
-                                                             Do Until frmSynch.btnClose.Enabled
-                                                                 Application.DoEvents()
-                                                             Loop
-                                                             dlg.Close()
-                                                         End Sub)
+            Dialogs.During(Sub() frmSynch.ShowDialog(), AddressOf CloseWhenSent)
         End Using
         ApplicationVariables.gPurchaseOrderID = lngPurchaseOrderID
         Using frm As New frmMYOBPurchaseOrder
