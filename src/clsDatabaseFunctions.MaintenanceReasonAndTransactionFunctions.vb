@@ -45,14 +45,13 @@ Partial Public Class clsDatabaseFunctions
     End Function
 
     ''' <summary>
-    ''' Steps back one day at a time until the day is 1, keeping the time of day. The loop always
-    ''' takes at least one step, so a date already on the 1st moves to the 1st of the previous
-    ''' month. Example: 17 May gives 1 May, but 1 May gives 1 Apr.
+    ''' Steps back one day at a time until the day is 1, keeping the time of day. A date already
+    ''' on the 1st comes back unchanged. Example: 17 May gives 1 May, and 1 May gives 1 May.
     ''' </summary>
     Public Shared Function SetDayToStartOfMonth(ByVal dateCurrentDate As DateTime) As DateTime
         Dim dateNewDate As New DateTime
         dateNewDate = dateCurrentDate
-        Dim lngDay As Long = 31
+        Dim lngDay As Long = dateNewDate.Day
         Try
             Do While lngDay > 1
                 dateNewDate = DateAdd(Microsoft.VisualBasic.DateInterval.Day, -1, dateNewDate)
@@ -65,19 +64,17 @@ Partial Public Class clsDatabaseFunctions
     End Function
 
     ''' <summary>
-    ''' Moves forward one day at a time and stops once the day reaches 30. A 31-day month therefore
-    ''' ends on the 30th unless the input is already the 31st. Example: 10 Jan gives 30 Jan, and 31
-    ''' Jan comes back unchanged. The time of day is kept.
+    ''' Moves forward one day at a time and stops on the month's last day. Example: 10 Jan gives 31
+    ''' Jan, 10 Apr gives 30 Apr, and 10 Feb 2024 gives 29 Feb. The time of day is kept.
     ''' </summary>
     Public Shared Function SetDayToEndOfMonth(ByVal dateCurrentDate As DateTime) As DateTime
         Dim dateNewDate As New DateTime
         dateNewDate = dateCurrentDate
         Dim lngDay As Long = dateNewDate.Day
         Try
-            Do While lngDay < 30
-                ' February stops at the 28th, so 29 Feb is only returned when it is passed in. The
-                ' value 31 is set here only to leave the loop.
-                If dateNewDate.Month = 2 And lngDay >= 28 Then
+            Do While lngDay < 31
+                ' The value 31 is set here only to leave the loop once the last day is reached.
+                If lngDay >= Date.DaysInMonth(dateNewDate.Year, dateNewDate.Month) Then
                     lngDay = 31
                 Else
                     dateNewDate = DateAdd(Microsoft.VisualBasic.DateInterval.Day, 1, dateNewDate)
@@ -130,8 +127,7 @@ Partial Public Class clsDatabaseFunctions
                     Dim dateMonth As DateTime
                     ' Monthly by day number: the start date plus N months, back to the 1st, then
                     ' forward to day N. Example: a start of 10 Jan with 2 months and day 15 gives
-                    ' 15 Mar. A start on the 1st lands a month earlier because of
-                    ' SetDayToStartOfMonth.
+                    ' 15 Mar.
                     lngNoOfDays = dsVariable.Tables(0).Rows(0).Item("MaintenanceOccursNoOfDays")
                     lngNoOfMonths = dsVariable.Tables(0).Rows(0).Item("MaintenanceOccursNoOfMonths")
                     dateMonth = DateAdd(Microsoft.VisualBasic.DateInterval.Month, lngNoOfMonths, dsVariable.Tables(0).Rows(0).Item("MaintenanceStartDate"))

@@ -58,6 +58,10 @@ Public Class clsSendEmail
         objEmail.EmailSubject = strEmailSubject
         objEmail.EmailTo = strEmailTo
         objEmail.EmailBody = strEmailBody
+        ' A file named in strAttachement is sent with the message under its own file name.
+        If (Not String.IsNullOrEmpty(strAttachement)) Then
+            objEmail.Attachments.Add(New clsEmail.Attachment(IO.Path.GetFileName(strAttachement), "application/octet-stream", IO.File.ReadAllBytes(strAttachement)))
+        End If
         objEmail.Send()
     End Sub
 

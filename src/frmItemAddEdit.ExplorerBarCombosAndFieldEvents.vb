@@ -92,12 +92,12 @@ Partial Public Class frmItemAddEdit
                                 ' so the first inventory row can be tracked against them.
                                 palletID = clsDbiPallet.GetID("")
                                 If palletID = 0 Then
-                                    clsDbiPallet.Insert("")
+                                    palletID = clsDbiPallet.Insert("")
                                 End If
 
                                 lotID = clsDbiLot.GetID("")
                                 If lotID = 0 Then
-                                    clsDbiLot.Insert("")
+                                    lotID = clsDbiLot.Insert("")
                                 End If
 
                                 ' The first inventory row needs both a saved item and a default
@@ -151,9 +151,9 @@ Partial Public Class frmItemAddEdit
                                     Next
                                 End If
 
-                                ' blnResult is replaced here by the price insert's result, and
-                                ' that value decides the message below.
-                                blnResult = clsDatabaseFunctions.ItemPriceInsert(gItemID, Today, Convert.ToDouble(curCost.Value), Convert.ToDouble(curAvgCost.Value), Convert.ToDouble(curSalePrice.Value), Convert.ToDouble(txtSalePriceLevel1.Value), Convert.ToDouble(txtSalePriceLevel2.Value), Convert.ToDouble(txtSalePriceLevel3.Value), Convert.ToDouble(txtSalePriceLevel4.Value), Convert.ToDouble(txtSalePriceLevel5.Value), True)
+                                ' The price insert's result is joined to the item save's result,
+                                ' and that value decides the message below.
+                                blnResult = blnResult And clsDatabaseFunctions.ItemPriceInsert(gItemID, Today, Convert.ToDouble(curCost.Value), Convert.ToDouble(curAvgCost.Value), Convert.ToDouble(curSalePrice.Value), Convert.ToDouble(txtSalePriceLevel1.Value), Convert.ToDouble(txtSalePriceLevel2.Value), Convert.ToDouble(txtSalePriceLevel3.Value), Convert.ToDouble(txtSalePriceLevel4.Value), Convert.ToDouble(txtSalePriceLevel5.Value), True)
                             Else
                                 blnResult = False
                                 'Entry not valid
@@ -283,8 +283,7 @@ Partial Public Class frmItemAddEdit
             fdLoadFile.Filter = "All files (*.*)|*.*|All files (*.*)|*.*"
             fdLoadFile.FilterIndex = 2
             fdLoadFile.RestoreDirectory = True
-            ' When the dialog is cancelled, no file is read, but the stored picture is still
-            ' rewritten below with whatever g_bytItemPicture already holds.
+            ' When the dialog is cancelled, no file is read and the stored picture is left as it is.
             If fdLoadFile.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
                 filePath = fdLoadFile.FileName
                 g_bytItemPicture = clsGeneralMethods.ReadImageToByteArray(filePath)
@@ -296,8 +295,8 @@ Partial Public Class frmItemAddEdit
                 End If
 
                 Me.picItem.Image = clsGeneralMethods.GetImageFromByteArray(g_bytItemPicture)
+                clsDbiItem.UpdatePicture(gItemID, g_bytItemPicture)
             End If
-            clsDbiItem.UpdatePicture(gItemID, g_bytItemPicture)
         Catch ex As Exception
             MessageBox.Show("Error Saving picture " & ex.Message)
         End Try

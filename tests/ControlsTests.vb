@@ -7,21 +7,54 @@
 Public Class ControlsTests
 
     ' A new item saves with the Additional tab untouched: its length, width, height and weight are 0.
+    ' With no empty-named pallet and lot yet, the save makes them and tracks the first stock on them.
     <Test>
     Public Sub NewItemSavesWithTheAdditionalTabUntouched()
         Dim strItemNo As String = Database.NewName("CI")
+        Dim strAside As String = Database.NewName("Aside ")
+        SQLHelper.ExecuteNonQuery(gConnectionString, CommandType.Text, "UPDATE iPallet SET PalletDescription = @Aside WHERE PalletDescription = ''", New SqlParameter("@Aside", strAside))
+        SQLHelper.ExecuteNonQuery(gConnectionString, CommandType.Text, "UPDATE iLot SET LotDescription = @Aside WHERE LotDescription = ''", New SqlParameter("@Aside", strAside))
+        Try
+            gItemID = 0
+            Using frm As New frmItemAddEdit
+                frm.Show()
+                frm.txtItem.Text = strItemNo
+                frm.txtDescription.Text = "Untouched sizes"
+                frm.cmbCat.SelectedIndex = 0
+                CollectionAssert.IsEmpty(ScreenTests.MessagesDuring(AddressOf ScreenTests.BarButton(frm.UltraExplorerBar1, "Save").PerformClick))
+                frm.Close()
+            End Using
+            Dim drItem As DataRow = clsDatabaseFunctions.ItemGetDatasetByItemNo(strItemNo, False).Tables(0).Rows(0)
+            Assert.AreEqual(0, CDbl(drItem("ItemLength")))
+            Assert.AreEqual(0, CDbl(drItem("ItemWeight")))
+            Dim drTracking As DataRow = ReceivingTests.TrackingRows(strItemNo).Rows(0)
+            Assert.AreEqual(clsDbiPallet.GetID(""), CLng(drTracking("PalletID")))
+            Assert.AreEqual(clsDbiLot.GetID(""), CLng(drTracking("LotID")))
+        Finally
+            SQLHelper.ExecuteNonQuery(gConnectionString, CommandType.Text, "DELETE FROM iPallet WHERE PalletDescription = ''")
+            SQLHelper.ExecuteNonQuery(gConnectionString, CommandType.Text, "DELETE FROM iLot WHERE LotDescription = ''")
+            SQLHelper.ExecuteNonQuery(gConnectionString, CommandType.Text, "UPDATE iPallet SET PalletDescription = '' WHERE PalletDescription = @Aside", New SqlParameter("@Aside", strAside))
+            SQLHelper.ExecuteNonQuery(gConnectionString, CommandType.Text, "UPDATE iLot SET LotDescription = '' WHERE LotDescription = @Aside", New SqlParameter("@Aside", strAside))
+        End Try
+    End Sub
+
+    ' Picture > Add cancelled leaves the item without a picture, though another item's picture was shown before.
+    <Test>
+    Public Sub CancelledPictureAddLeavesTheItemsPicture()
         gItemID = 0
         Using frm As New frmItemAddEdit
             frm.Show()
-            frm.txtItem.Text = strItemNo
-            frm.txtDescription.Text = "Untouched sizes"
+            frm.txtItem.Text = Database.NewName("CP")
             frm.cmbCat.SelectedIndex = 0
+            frm.rbAssembly.Checked = True
             CollectionAssert.IsEmpty(ScreenTests.MessagesDuring(AddressOf ScreenTests.BarButton(frm.UltraExplorerBar1, "Save").PerformClick))
+            g_bytItemPicture = New Byte() {1, 2, 3}
+            ScreenTests.BarButton(frm.UltraExplorerBar1, "Picture").PerformClick()
+            CollectionAssert.IsEmpty(ScreenTests.MessagesDuring(AddressOf ScreenTests.BarButton(frm.UltraExplorerBar1, "Add").PerformClick,
+                                                                Function(f) f.GetType().Name = "DialogForm", Sub(f) f.Close()))
             frm.Close()
         End Using
-        Dim drItem As DataRow = clsDatabaseFunctions.ItemGetDatasetByItemNo(strItemNo, False).Tables(0).Rows(0)
-        Assert.AreEqual(0, CDbl(drItem("ItemLength")))
-        Assert.AreEqual(0, CDbl(drItem("ItemWeight")))
+        Assert.AreEqual(DBNull.Value, clsDbiItem.GetPicture(gItemID).Tables(0).Rows(0)("ItemPicture"))
     End Sub
 
     ' An item tracked by no date code shows its stock on the remove screen and is taken into the list

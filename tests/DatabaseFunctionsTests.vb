@@ -55,4 +55,14 @@ Public Class DatabaseFunctionsTests
         Assert.AreEqual("", clsDatabaseFunctions.ConfigurationGetValue(strKey))
     End Sub
 
+    ' A month's first day stays where it is, and its last day is the 31st, 30th or 29th where the month has one.
+    <Test>
+    Public Sub MonthStartAndEndFallOnTheMonthsOwnDays()
+        Assert.AreEqual(#5/1/2026 10:00:00 AM#, clsDatabaseFunctions.SetDayToStartOfMonth(#5/1/2026 10:00:00 AM#))
+        Assert.AreEqual(#5/1/2026#, clsDatabaseFunctions.SetDayToStartOfMonth(#5/17/2026#))
+        Assert.AreEqual(#1/31/2026#, clsDatabaseFunctions.SetDayToEndOfMonth(#1/10/2026#))
+        Assert.AreEqual(#4/30/2026#, clsDatabaseFunctions.SetDayToEndOfMonth(#4/10/2026#))
+        Assert.AreEqual(#2/29/2024#, clsDatabaseFunctions.SetDayToEndOfMonth(#2/10/2024#))
+    End Sub
+
 End Class

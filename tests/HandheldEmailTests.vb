@@ -85,6 +85,20 @@ Public Class HandheldEmailTests
         End Try
     End Sub
 
+    ' A file handed to SendEmail goes with the mail under its own name.
+    <Test>
+    Public Sub EmailCarriesItsAttachment()
+        Dim strFolder As String = If(Environment.GetEnvironmentVariable("SMTP_MAIL"), "/tmp/cyrofen-smtp")
+        Dim lstBefore As New List(Of String)(IO.Directory.GetFiles(strFolder))
+        Dim strFile As String = IO.Path.Combine(IO.Path.GetTempPath(), Database.NewName("Parts ") & ".csv")
+        IO.File.WriteAllText(strFile, "A100,2")
+
+        clsSendEmail.SendEmail("", "", "", "", strFile)
+        Dim strMail As String = IO.File.ReadAllText(New List(Of String)(IO.Directory.GetFiles(strFolder)).Find(Function(f) Not lstBefore.Contains(f)))
+        StringAssert.Contains(IO.Path.GetFileName(strFile), strMail)
+        StringAssert.Contains(Convert.ToBase64String(Text.Encoding.ASCII.GetBytes("A100,2")), strMail)
+    End Sub
+
     ''' <summary>Runs the handheld's program on the handheld (Handheld.exe DEVICE ...).</summary>
     Friend Shared Sub Handheld(ByVal ParamArray astrArgs As String())
         Dim lstArgs As New List(Of String) From {IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Device")}

@@ -167,7 +167,7 @@ Public Class ReceivingTests
     End Function
 
     ''' <summary>The tracking rows of the item's stock, a missing serial number read as "".</summary>
-    Private Shared Function TrackingRows(ByVal strItemNo As String) As DataTable
+    Friend Shared Function TrackingRows(ByVal strItemNo As String) As DataTable
         Return SQLHelper.ExecuteDataSet(gConnectionString, CommandType.Text, "SELECT ISNULL(t.SerialNumber, '') AS SerialNumber, t.PalletID, t.LotID, t.Quantity " & _
             "FROM iInventoryItemTracking t INNER JOIN iInventory i ON t.InventoryID = i.InventoryID WHERE (i.ItemID = @ItemID)", _
             New SqlParameter("@ItemID", clsDbiItem.GetID(strItemNo))).Tables(0)
