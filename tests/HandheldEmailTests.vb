@@ -7,6 +7,8 @@
 Public Class HandheldEmailTests
 
     Private Const m_strDevice As String = "Data Source=\My Documents\CyrofenInventory.sdf"
+    ''' <summary>Where the SMTP stand-in keeps each mail it takes (stubs/Smtp/start).</summary>
+    Private Shared ReadOnly m_strMailFolder As String = If(Environment.GetEnvironmentVariable("SMTP_MAIL"), "/tmp/cyrofen-smtp")
 
     ''' <summary>A new, empty handheld for each test.</summary>
     <SetUp>
@@ -64,12 +66,11 @@ Public Class HandheldEmailTests
     ' with a port nothing listens on it says the mail could not be sent.
     <Test>
     Public Sub TestEmailIsSentWithTheSettingsOrSaysItFailed()
-        Dim strFolder As String = If(Environment.GetEnvironmentVariable("SMTP_MAIL"), "/tmp/cyrofen-smtp")
-        Dim lstBefore As New List(Of String)(IO.Directory.GetFiles(strFolder))
+        Dim lstBefore As New List(Of String)(IO.Directory.GetFiles(m_strMailFolder))
         Dim strEmailTo As String = clsDatabaseFunctions.ConfigurationGetValue("SMTPEmailTo")
 
         CollectionAssert.AreEqual({"Email Configuration: The test email was sent to " & strEmailTo & "."}, ScreenTests.MessagesDuring(AddressOf frmEmailConfiguration.SendTestEmail))
-        Dim lstNew As List(Of String) = New List(Of String)(IO.Directory.GetFiles(strFolder)).FindAll(Function(f) Not lstBefore.Contains(f))
+        Dim lstNew As List(Of String) = New List(Of String)(IO.Directory.GetFiles(m_strMailFolder)).FindAll(Function(f) Not lstBefore.Contains(f))
         Assert.AreEqual(1, lstNew.Count)
         StringAssert.Contains("To: " & strEmailTo & vbCrLf, IO.File.ReadAllText(lstNew(0)))
         StringAssert.Contains("Subject: " & clsDatabaseFunctions.ConfigurationGetValue("SMTPEmailSubject") & vbCrLf, IO.File.ReadAllText(lstNew(0)))
@@ -88,13 +89,12 @@ Public Class HandheldEmailTests
     ' A file handed to SendEmail goes with the mail under its own name.
     <Test>
     Public Sub EmailCarriesItsAttachment()
-        Dim strFolder As String = If(Environment.GetEnvironmentVariable("SMTP_MAIL"), "/tmp/cyrofen-smtp")
-        Dim lstBefore As New List(Of String)(IO.Directory.GetFiles(strFolder))
+        Dim lstBefore As New List(Of String)(IO.Directory.GetFiles(m_strMailFolder))
         Dim strFile As String = IO.Path.Combine(IO.Path.GetTempPath(), Database.NewName("Parts ") & ".csv")
         IO.File.WriteAllText(strFile, "A100,2")
 
         clsSendEmail.SendEmail("", "", "", "", strFile)
-        Dim strMail As String = IO.File.ReadAllText(New List(Of String)(IO.Directory.GetFiles(strFolder)).Find(Function(f) Not lstBefore.Contains(f)))
+        Dim strMail As String = IO.File.ReadAllText(New List(Of String)(IO.Directory.GetFiles(m_strMailFolder)).Find(Function(f) Not lstBefore.Contains(f)))
         StringAssert.Contains(IO.Path.GetFileName(strFile), strMail)
         StringAssert.Contains(Convert.ToBase64String(Text.Encoding.ASCII.GetBytes("A100,2")), strMail)
     End Sub
